@@ -1,0 +1,34 @@
+Partial Class ScrollingMarque
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+      If disposing AndAlso components IsNot Nothing Then
+        components.Dispose()
+      End If
+      MyBase.Dispose(disposing)
+    End Sub
+  Friend WithEvents tmrMain As System.Windows.Forms.Timer
+
+  'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+  'NOTE: The following procedure is required by the Windows Form Designer
+  'It can be modified using the Windows Form Designer.  
+  'Do not modify it using the code editor.
+  <System.Diagnostics.DebuggerStepThrough()> _
+  Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Me.tmrMain = New System.Windows.Forms.Timer(Me.components)
+        '
+        'tmrMain
+        '
+        Me.tmrMain.Enabled = True
+        '
+        'ScrollingMarque
+        '
+        Me.Name = "ScrollingMarque"
+        Me.Size = New System.Drawing.Size(596, 32)
+  End Sub
+End Class

@@ -1,0 +1,28 @@
+Option Strict On
+Option Explicit On
+#If Not Old Then
+Imports PrintList
+#End If
+''' <summary>
+''' Values 0 to 3 cover every state of the reply's two-bit leap field.
+''' </summary>
+Public Enum _LeapIndicator As Integer
+    NoWarning = 0
+    LastMinute61 = 1
+    LastMinute59 = 2
+    Alarm = 3
+End Enum
+Public Enum _Mode As Integer
+    SymmetricActive = 0
+    SymmetricPassive = 1
+    Client = 2
+    Server = 3
+    Broadcast = 4
+    Unknown = 5
+End Enum
+Public Enum _Stratum As Integer
+    Unspecified = 0
+    PrimaryReference = 1
+    SecondaryReference = 2
+    Reserved = 3
+End Enum
