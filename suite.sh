@@ -1,7 +1,7 @@
 #!/bin/bash
 # Builds the suite and runs it or its tests under Mono, with what the parts need:
 #   ./suite.sh build            the device stand-in and every project
-#   ./suite.sh test             build, then every test under Xvfb
+#   ./suite.sh test [PROJECT]   build, then every test (or one test project's) under Xvfb
 #   ./suite.sh start PROGRAM    run a built program (e.g. MillenniumSuite), Xvfb where there is no display
 set -e
 ROOT="$(cd "$(dirname "$0")" && pwd)"
@@ -15,13 +15,15 @@ export LC_ALL=en_US.ISO-8859-1
 X="xvfb-run -a"; [ -n "$DISPLAY" ] && X=""
 
 build() {
-  [ ! -f stubs/ftd2xx/ftd2xx.c ] || gcc -shared -fPIC -O2 -o stubs/ftd2xx/libftd2xx.so stubs/ftd2xx/ftd2xx.c
-  dotnet build MillSuite.slnx -nologo -v q
+  if [ -f stubs/ftd2xx/ftd2xx.c ]; then
+    gcc -shared -fPIC -O2 -o stubs/ftd2xx/libftd2xx.so.$$ stubs/ftd2xx/ftd2xx.c && mv stubs/ftd2xx/libftd2xx.so.$$ stubs/ftd2xx/libftd2xx.so
+  fi
+  dotnet build "${1:-MillSuite.slnx}" -nologo -v q
 }
 
 case "$1" in
   build) build ;;
-  test) build; $X dotnet test MillSuite.slnx --no-build -nologo ;;
+  test) build "$2"; $X dotnet test "${2:-MillSuite.slnx}" --no-build -nologo ;;
   start) exe=$(find "$ROOT" -path '*/bin/Debug/*' -name "$2.exe" -not -path '*/tests/*' | head -1)
          shift 2; cd "$(dirname "$exe")"; exec $X mono "$exe" "$@" ;;
   *) echo "usage: $0 build | test | start PROGRAM [ARGS]"; exit 2 ;;

@@ -1319,9 +1319,13 @@ Public Class MILLENNIUMCOM
             'Excecuted in the main thread
             bytes = strWriteBuffer.Length
 
-            ' VBByRefStr marshals the string as ANSI, one byte per character. Character codes
-            ' above 127 therefore pass through the system code page, as they do in Chr and Asc.
-            FT_Status = FT_Write_String(_devHandle, strWriteBuffer, bytes, lngBytesWritten)
+            ' Sent as bytes, one per character through Asc (the code page Chr uses), because
+            ' Mono marshals a VBByRefStr string as UTF-8 cut at the first Chr(0).
+            Dim outBytes(Math.Max(bytes, 1) - 1) As Byte
+            For k As Integer = 0 To bytes - 1
+                outBytes(k) = CByte(Asc(strWriteBuffer(k)) And &HFF)
+            Next
+            FT_Status = FT_Write_Bytes(_devHandle, outBytes(0), bytes, lngBytesWritten)
             If (FT_Status <> FT_OK) Then
                 _flgerror = True
                 _errString = Get_Error_String(0, FT_Status)
@@ -1424,8 +1428,14 @@ Public Class MILLENNIUMCOM
 
                 Loop
 
-                strReadBuffer = Space(rxbytes + 1)
-                FT_Status = FT_Read_String(_devHandle, strReadBuffer, rxbytes, lngBytesRead)
+                ' Read as bytes: Mono cannot marshal bytes of &H80 and above back into a
+                ' VBByRefStr string. strReadBuffer gets one character per byte through Chr.
+                Dim inBytes(Math.Max(rxbytes, 1) - 1) As Byte
+                FT_Status = FT_Read_Bytes(_devHandle, inBytes(0), rxbytes, lngBytesRead)
+                strReadBuffer = ""
+                For k As Integer = 0 To Math.Min(lngBytesRead, rxbytes) - 1
+                    strReadBuffer &= Chr(inBytes(k))
+                Next
                 ' An error is flagged here only when the status is bad and the count also differs.
                 ' A short read with FT_OK falls through and is not parsed.
                 If ((FT_Status <> FT_OK) And (rxbytes <> lngBytesRead)) Then
@@ -1438,7 +1448,7 @@ Public Class MILLENNIUMCOM
                     If rxbytes > 0 And rxbytes = lngBytesRead Then
                         For i = 1 To rxbytes
                             If _flgerror = False Then
-                                byte_value = Asc(Mid(strReadBuffer, i, 1))
+                                byte_value = inBytes(i - 1)
                                 CmdParser(byte_value)
                             End If
                         Next i
@@ -1451,10 +1461,12 @@ Public Class MILLENNIUMCOM
                         ' of the next reply.
                         FT_Status = FT_GetStatus(_devHandle, rxbytes, amtintxq, eventst)
                         If _flgerror = True And rxbytes > 0 Then
-                            FT_Read_String(_devHandle, strReadBuffer, rxbytes, lngBytesRead)
+                            ReDim inBytes(rxbytes - 1)
+                            FT_Read_Bytes(_devHandle, inBytes(0), rxbytes, lngBytesRead)
                             FT_Status = FT_GetStatus(_devHandle, rxbytes, amtintxq, eventst)
                             If rxbytes > 0 Then
-                                FT_Read_String(_devHandle, strReadBuffer, rxbytes, lngBytesRead)
+                                ReDim inBytes(rxbytes - 1)
+                                FT_Read_Bytes(_devHandle, inBytes(0), rxbytes, lngBytesRead)
                             End If
                         End If
                     End If
