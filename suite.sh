@@ -22,7 +22,7 @@ build() {
 }
 
 case "$1" in
-  build) build ;;
+  build) build "$2" ;;
   test) build "$2"; $X dotnet test "${2:-MillSuite.slnx}" --no-build -nologo ;;
   start) exe=$(find "$ROOT" -path '*/bin/Debug/*' -name "$2.exe" -not -path '*/tests/*' | head -1)
          shift 2; cd "$(dirname "$exe")"; exec $X mono "$exe" "$@" ;;

@@ -16,12 +16,24 @@ Public Module TestUnit
         Return dir
     End Function
 
+    ''' <summary>Names a fresh memory image for the next open of the unit.</summary>
+    Public Sub NewImage()
+        Environment.SetEnvironmentVariable("MILL_IMAGE", Path.Combine(NewTempDir(), "unit.img"))
+    End Sub
+
     ''' <summary>A fresh image file, then New MILLENNIUMCOM and Initialize_Device(0) (normal mode).</summary>
     Public Function OpenUnit() As MILLENNIUMCOM
-        Environment.SetEnvironmentVariable("MILL_IMAGE", Path.Combine(NewTempDir(), "unit.img"))
+        NewImage()
         Dim m As New MILLENNIUMCOM
         m.Initialize_Device(0)
         Return m
+    End Function
+
+    ''' <summary>The suite's main form on that unit, as the tools get it for MyMillSuite (not shown).</summary>
+    Public Function NewSuite(ByVal unit As MILLENNIUMCOM) As MillSuite.MillSuite
+        Dim suite As New MillSuite.MillSuite
+        suite.MyMillCom = unit
+        Return suite
     End Function
 
     ''' <summary>Points Globals.MyGlobals.RootFileDir at a fresh folder and returns it.</summary>

@@ -1,0 +1,56 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class MillSuite
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.DeviceInfo = New System.Windows.Forms.Label
+        Me.Tools = New System.Windows.Forms.FlowLayoutPanel
+        Me.SuspendLayout()
+        '
+        'DeviceInfo
+        '
+        Me.DeviceInfo.Dock = System.Windows.Forms.DockStyle.Top
+        Me.DeviceInfo.Name = "DeviceInfo"
+        Me.DeviceInfo.Padding = New System.Windows.Forms.Padding(8)
+        Me.DeviceInfo.Size = New System.Drawing.Size(560, 90)
+        Me.DeviceInfo.TabIndex = 0
+        '
+        'Tools
+        '
+        Me.Tools.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Tools.Name = "Tools"
+        Me.Tools.Padding = New System.Windows.Forms.Padding(8)
+        Me.Tools.TabIndex = 1
+        '
+        'MillSuite
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(560, 300)
+        Me.Controls.Add(Me.Tools)
+        Me.Controls.Add(Me.DeviceInfo)
+        Me.Name = "MillSuite"
+        Me.Text = "Management Suite"
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents DeviceInfo As System.Windows.Forms.Label
+    Friend WithEvents Tools As System.Windows.Forms.FlowLayoutPanel
+
+End Class

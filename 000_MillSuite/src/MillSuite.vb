@@ -1,0 +1,87 @@
+''' <summary>
+''' The suite's main form: opens the unit, shows who it is, and opens each tool form on the same
+''' MILLENNIUMCOM, handing itself over as the tools' MyMillSuite.
+''' </summary>
+Public Class MillSuite
+
+    Public MyMillCom As MILLENNIUMCOM
+
+    ' Licence and technician gates: their logic is not in the project, so they stay closed.
+    Public ReadOnly flLicensed As Boolean = False
+    Public ReadOnly TechFile As Boolean = False
+    ' No unit reply reports a ninth selection group.
+    Public ReadOnly DeviceGrpNine As Integer = 0
+
+    Private Sub MillSuite_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        Globals.MyGlobals.Get_Root_Dir()
+        If MyMillCom Is Nothing Then
+            MyMillCom = New MILLENNIUMCOM
+            MyMillCom.Initialize_Device(0)
+        End If
+        Set_Device_Info()
+    End Sub
+
+#Region "Members the tool forms call"
+    Public ReadOnly Property DeviceSerial() As String
+        Get
+            Return MyMillCom.DeviceSerial
+        End Get
+    End Property
+
+    Public ReadOnly Property DeviceModel() As String
+        Get
+            Return MyMillCom.DeviceModel
+        End Get
+    End Property
+
+    Public ReadOnly Property DeviceVoice() As String
+        Get
+            Return MyMillCom.DeviceVoice
+        End Get
+    End Property
+
+    Public ReadOnly Property DeviceRecordOption() As String
+        Get
+            Return MyMillCom.DeviceRecordOption
+        End Get
+    End Property
+
+    Public ReadOnly Property DeviceSDFatOpt() As String
+        Get
+            Return MyMillCom.DeviceSDFATOption
+        End Get
+    End Property
+
+    Public Sub Exception_Handler(ByVal ex As Exception)
+        common.Basic.Exception_Handler(ex)
+    End Sub
+
+    ''' <summary>Reads the unit's configuration again and shows it.</summary>
+    Public Sub Get_Unknown_Configurations_Click(ByVal sender As Object, ByVal e As EventArgs)
+        MyMillCom.Get_Unknown_Configurations()
+        Set_Device_Info()
+    End Sub
+
+    ''' <summary>Shows the unit's identity and status, or that there is none.</summary>
+    Public Sub Set_Device_Info()
+        If CDbl(MyMillCom.DeviceHandle) = 0 Then
+            DeviceInfo.Text = "No device found: connect a device and restart the Management Suite."
+        Else
+            DeviceInfo.Text = "Serial: " & MyMillCom.DeviceSerial & vbCrLf & _
+                "Model: " & MyMillCom.DeviceModel & "   Revision: " & MyMillCom.DeviceRevision & vbCrLf & _
+                "Library: " & MyMillCom.DeviceLibrary & "   Voice: " & MyMillCom.DeviceVoice & vbCrLf & _
+                "Mode: " & MyMillCom.DeviceMode & "   Status: " & MyMillCom.DeviceStatus
+        End If
+    End Sub
+
+    ''' <summary>Re-reads the unit's identity after a change (library or firmware update), then shows it.</summary>
+    Public Sub ReSet_Device_Info()
+        MyMillCom.Set_All_Device_Conf_and_Info(False)
+        Set_Device_Info()
+    End Sub
+#End Region
+
+#Region "Tools"
+#End Region
+
+End Class
