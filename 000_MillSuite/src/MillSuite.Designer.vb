@@ -21,6 +21,7 @@ Partial Class MillSuite
     Private Sub InitializeComponent()
         Me.DeviceInfo = New System.Windows.Forms.Label
         Me.Tools = New System.Windows.Forms.FlowLayoutPanel
+        Me.SettingsButton = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
         'DeviceInfo
@@ -33,10 +34,17 @@ Partial Class MillSuite
         '
         'Tools
         '
+        Me.Tools.Controls.Add(Me.SettingsButton)
         Me.Tools.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Tools.Name = "Tools"
         Me.Tools.Padding = New System.Windows.Forms.Padding(8)
         Me.Tools.TabIndex = 1
+        '
+        'SettingsButton
+        '
+        Me.SettingsButton.AutoSize = True
+        Me.SettingsButton.Name = "SettingsButton"
+        Me.SettingsButton.Text = "Settings"
         '
         'MillSuite
         '
@@ -52,5 +60,6 @@ Partial Class MillSuite
     End Sub
     Friend WithEvents DeviceInfo As System.Windows.Forms.Label
     Friend WithEvents Tools As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents SettingsButton As System.Windows.Forms.Button
 
 End Class

@@ -82,6 +82,10 @@ Public Class MillSuite
 #End Region
 
 #Region "Tools"
+    Private Sub SettingsButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SettingsButton.Click
+        Dim form As New Global.Settings.Settings
+        form.Show()
+    End Sub
 #End Region
 
 End Class

@@ -26,3 +26,30 @@ Public Enum _Stratum As Integer
     SecondaryReference = 2
     Reserved = 3
 End Enum
+
+''' <summary>
+''' Shows the suite's user settings (My.Settings) for editing; OK saves them, Cancel reloads the
+''' saved values.
+''' </summary>
+Public Class Settings
+
+    Private Sub Settings_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        MySettings = Me
+        PropertyGrid1.SelectedObject = My.Settings
+    End Sub
+
+    Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OK_Button.Click
+        My.Settings.Save()
+        Me.Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Cancel_Button.Click
+        My.Settings.Reload()
+        Me.Close()
+    End Sub
+
+    Private Sub Settings_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        MySettings = Nothing
+    End Sub
+
+End Class
