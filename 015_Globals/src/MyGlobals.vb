@@ -218,7 +218,7 @@ Public Module MyGlobals
         Try
             If cm("MainRootDir") Then
                 str = cm.GetValue("MainRootDir")
-                If Not Directory.Exists(RootFileDir) Then
+                If Not Directory.Exists(str) Then
                     str = ""
                 End If
             End If
@@ -439,9 +439,9 @@ Public Module MyGlobals
                 Dim i As Integer
                 For i = 0 To fileArr.Length - 1
                     ' The 12-character key is serial plus type, so a serial only matches if it is
-                    ' 8 characters. Every matching line is replaced; if none match, the entry is
-                    ' appended.
-                    If fileArr(i).Substring(0, 12) = serial + schType Then
+                    ' 8 characters; a shorter line matches nothing. Every matching line is replaced;
+                    ' if none match, the entry is appended.
+                    If Left(fileArr(i), 12) = serial + schType Then
                         flFoundSerial = True
                         fileArr(i) = schString
                     End If
@@ -480,7 +480,7 @@ Public Module MyGlobals
                 Dim flFoundSerial As Boolean = False
                 Dim i As Integer
                 For i = 0 To fileArr.Length - 1
-                    If fileArr(i).Substring(0, 8) = serial Then
+                    If Left(fileArr(i), 8) = serial Then
                         Dim tStr As String = fileArr(i).Substring(8, 4)
                         If tStr = "0000" Then
                             ScheduleFile = fileArr(i).Substring(12, fileArr(i).Length - 12)
