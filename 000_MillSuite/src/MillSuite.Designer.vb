@@ -21,7 +21,9 @@ Partial Class MillSuite
     Private Sub InitializeComponent()
         Me.DeviceInfo = New System.Windows.Forms.Label
         Me.Tools = New System.Windows.Forms.FlowLayoutPanel
+        Me.TowerBellsSetupButton = New System.Windows.Forms.Button
         Me.SettingsButton = New System.Windows.Forms.Button
+        Me.BackupButton = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
         'DeviceInfo
@@ -34,17 +36,31 @@ Partial Class MillSuite
         '
         'Tools
         '
+        Me.Tools.Controls.Add(Me.TowerBellsSetupButton)
+        Me.Tools.Controls.Add(Me.BackupButton)
         Me.Tools.Controls.Add(Me.SettingsButton)
         Me.Tools.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Tools.Name = "Tools"
         Me.Tools.Padding = New System.Windows.Forms.Padding(8)
         Me.Tools.TabIndex = 1
         '
+        'BackupButton
+        '
+        Me.BackupButton.AutoSize = True
+        Me.BackupButton.Name = "BackupButton"
+        Me.BackupButton.Text = "Backup"
+        '
         'SettingsButton
         '
         Me.SettingsButton.AutoSize = True
         Me.SettingsButton.Name = "SettingsButton"
         Me.SettingsButton.Text = "Settings"
+        '
+        'TowerBellsSetupButton
+        '
+        Me.TowerBellsSetupButton.AutoSize = True
+        Me.TowerBellsSetupButton.Name = "TowerBellsSetupButton"
+        Me.TowerBellsSetupButton.Text = "Tower Bells Setup"
         '
         'MillSuite
         '
@@ -60,6 +76,8 @@ Partial Class MillSuite
     End Sub
     Friend WithEvents DeviceInfo As System.Windows.Forms.Label
     Friend WithEvents Tools As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents TowerBellsSetupButton As System.Windows.Forms.Button
+    Friend WithEvents BackupButton As System.Windows.Forms.Button
     Friend WithEvents SettingsButton As System.Windows.Forms.Button
 
 End Class

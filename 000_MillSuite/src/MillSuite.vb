@@ -82,6 +82,19 @@ Public Class MillSuite
 #End Region
 
 #Region "Tools"
+    Private Sub TowerBellsSetupButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TowerBellsSetupButton.Click
+        Dim form As New Global.TowerBellsSetup.TowerBellsSetup(MyMillCom, Me)
+        form.Show()
+    End Sub
+
+    Private Sub BackupButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BackupButton.Click
+        Dim form As New Global.Backup.Backup
+        form.MyMillCom = MyMillCom
+        form.MyMillSuite = Me
+        form.defFile = MyMillCom.DeviceSerial & ".cbk"
+        form.Show()
+    End Sub
+
     Private Sub SettingsButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SettingsButton.Click
         Dim form As New Global.Settings.Settings
         form.Show()

@@ -8,6 +8,97 @@ Partial Public Class Backup
 
     Private Const GOODFIRMREV As String = "0405"
 
+    Private Delegate Sub UpdateStatusDelegate(ByVal statustxt As String)
+    Private Delegate Sub Disable_ALL_Delegate()
+    Private Delegate Sub Enable_ALL_Delegate()
+    Private Delegate Sub StopProgressDelegate()
+    Private Delegate Sub UpdateProgress1Delegate(ByVal progress As Integer, ByVal enable As Boolean)
+    Private Delegate Sub UpdateProgress2Delegate(ByVal progress As Integer, ByVal enable As Boolean)
+
+    Public Sub Start_BackWorker()
+        Try
+            Disable_All()
+            BackgroundWorker1.RunWorkerAsync()
+
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Public Sub Stop_BackWorker()
+        BackgroundWorker1.CancelAsync()
+    End Sub
+
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+
+        Do
+            While BackgroundWorker1.CancellationPending = False And fluserCancel = False
+                Threading.Thread.Sleep(50)
+            End While
+            If fluserCancel Then
+                Dim Response As Integer = 0
+                Response = MsgBox("Are you sure you want to cancel..." & strTask, MsgBoxStyle.YesNo + MsgBoxStyle.Information, "Management Suite")
+                If Response = 7 Then
+                    fluserCancel = False
+                    Continue Do
+                Else
+                    fluserCancel2 = True
+                End If
+            End If
+            Exit Do
+        Loop
+
+    End Sub
+
+    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        StopProgress()
+    End Sub
+
+    Private Sub StopProgress()
+
+        If Me.InvokeRequired Then
+            Dim d As New StopProgressDelegate(AddressOf StopProgress)
+            Me.Invoke(d)
+        Else
+            MainStatus = ""
+            If MyMillCom.ErrorFlag = True Then
+                MyMillCom.ErrorFlag = False
+                StatusAll.Text = "Ready...Error: " & MyMillCom.ErrorString
+            ElseIf fluserStartCancel Or fluserCancel3 Then
+                fluserStartCancel = False
+                fluserCancel3 = False
+                StatusAll.Text = "Ready"
+            Else
+                If fluserCancel Then
+                    fluserCancel = False
+                    StatusAll.Text = "Ready..." & strTask & " canceled!"
+                Else
+                    StatusAll.Text = "Ready..." & strTask & " completed!"
+                End If
+            End If
+            strTask = ""
+            Enable_All()
+        End If
+
+    End Sub
+
+    Private Sub Disable_All()
+        If Me.InvokeRequired Then
+            Dim d As New Disable_ALL_Delegate(AddressOf Disable_All)
+            Me.Invoke(d)
+        Else
+            Me.Cursor = Cursors.WaitCursor
+            MyMillCom.ErrorFlag = False
+            fluserCancel = False
+            Me.TableLayoutPanel1.Enabled = False
+            Me.OpenToolStripMenuItem1.Enabled = False
+            Me.SaveToolStripMenuItem1.Enabled = False
+            Me.Button2.Enabled = False
+            Me.Button3.Enabled = False
+            Me.Button5.Enabled = False
+        End If
+    End Sub
+
     Private Sub Enable_All()
         ' From another thread, Invoke runs the update on the UI thread and blocks until it
         ' finishes.
@@ -370,7 +461,7 @@ BankBlank:
     ''' While the worker is busy, both answers keep the form open. Yes only sets fluserCancel so the
     ''' operation can stop before the next close.
     ''' </summary>
-    Private Sub Backup_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Backup_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim response As DialogResult
         If BackgroundWorker1.IsBusy Then
             response = MsgBox("The Program is busy..." & Chr(CInt(&HD)) & _

@@ -773,7 +773,7 @@ Next_recordings_bank:
             End If
 
             Wait_Device_Ready()
-            If Good_Firmware(MyMillCom.DeviceRevision, "0511") = True Then
+            If common.Basic.Good_Firmware(MyMillCom.DeviceRevision, "0511") = True Then
                 MyMillCom.Set_Flash_Bootcold(True)
             End If
 

@@ -198,7 +198,7 @@ Partial Public Class Backup
         AboutBU.ShowDialog()
     End Sub
 
-    Private Sub Backup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Backup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If flMillSetup = False Then
             Button3.Visible = False   'Clone/Restore Button
             Button5.Visible = False   'Clone/Restore Button
@@ -227,7 +227,7 @@ Partial Public Class Backup
         End Try
     End Sub
 
-    Private Sub Backup_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Backup_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 
         If Check_for_Device() Then
             UpdateMainStatus("Busy...")

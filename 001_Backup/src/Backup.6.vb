@@ -679,6 +679,48 @@ Partial Public Class Backup
         Return bankExists
     End Function
 
+    Private Sub Create_File_Bank_Table()
+        Create_Bank_Table(Panel3)
+    End Sub
+
+    Private Sub Create_Unit_Bank_Table()
+        Create_Bank_Table(Panel2)
+    End Sub
+
+    ''' <summary>
+    ''' A bank map is a 16 x 16 grid of 10-pixel cells, one per flash bank, drawn on the panel's
+    ''' background image. Cells not drawn yet stay gray.
+    ''' </summary>
+    Private Sub Create_Bank_Table(ByVal panel As Panel)
+        Dim map As New Bitmap(161, 161)
+        Using g As Graphics = Graphics.FromImage(map)
+            g.Clear(Color.Gray)
+        End Using
+        panel.BackgroundImage = map
+    End Sub
+
+    ''' <summary>
+    ''' Draws one bank's cell: 0 = blank (white), 1 = data (green), 255 = bank absent (black),
+    ''' 256 = failure (red).
+    ''' </summary>
+    Private Sub Draw_Bank_to_Panel2(ByVal bank As Integer, ByVal state As Integer, ByVal panel As Panel)
+        Dim cellColor As Color
+        Select Case state
+            Case 0
+                cellColor = Color.White
+            Case 1
+                cellColor = Color.LimeGreen
+            Case 255
+                cellColor = Color.Black
+            Case Else
+                cellColor = Color.Red
+        End Select
+        Using g As Graphics = Graphics.FromImage(panel.BackgroundImage), brush As New SolidBrush(cellColor)
+            g.FillRectangle(brush, (bank Mod 16) * 10 + 1, (bank \ 16) * 10 + 1, 9, 9)
+        End Using
+        panel.Invalidate()
+    End Sub
+
 #End Region
 
 #End Region

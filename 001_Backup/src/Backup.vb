@@ -88,6 +88,16 @@ Partial Public Class Backup
 
 #Region "Initializing"
 
+    Public Sub New()
+        ' This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        ReDim chkBackup(7)
+        ReDim chkRestoreFlgs(7)
+        ReDim RestoreChecked(7)
+        ReDim BackupChecked(7)
+    End Sub
+
     ''' <summary>
     ''' Managed components are released only when disposing is True, not during finalization,
     ''' because other objects may already be collected by then. MyBase.Dispose runs in both cases so

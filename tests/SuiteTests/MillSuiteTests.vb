@@ -3,7 +3,7 @@ Imports MillCom
 Public Class MillSuiteTests
 
     <Fact>
-    Public Sub The_main_form_opens_the_unit_and_shows_who_it_is()
+    Public Sub The_main_form_opens_the_unit_shows_who_it_is_and_opens_a_tool_on_it()
         TestUnit.NewImage()
         Using suite As New MillSuite.MillSuite
             suite.Show()
@@ -12,6 +12,17 @@ Public Class MillSuiteTests
             Assert.Equal("12345678", suite.DeviceSerial)
             Assert.False(suite.flLicensed)
             Assert.False(suite.TechFile)
+
+            CType(suite.Controls.Find("BackupButton", True)(0), Windows.Forms.Button).PerformClick()
+            Dim tool As Backup.Backup = Windows.Forms.Application.OpenForms.OfType(Of Backup.Backup)().Single()
+            Assert.Same(suite.MyMillCom, tool.MyMillCom)
+            Assert.Same(suite, tool.MyMillSuite)
+            ' Backup reads the unit when it opens: let it finish before closing.
+            Dim worker As ComponentModel.BackgroundWorker = CType(tool.GetType().GetField("_BackgroundWorker1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(tool), ComponentModel.BackgroundWorker)
+            Do
+                Windows.Forms.Application.DoEvents()
+            Loop While worker.IsBusy
+            tool.Close()
             suite.MyMillCom.Close_Device()
         End Using
     End Sub
