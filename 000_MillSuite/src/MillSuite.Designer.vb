@@ -23,6 +23,9 @@ Partial Class MillSuite
         Me.Tools = New System.Windows.Forms.FlowLayoutPanel
         Me.TowerBellsSetupButton = New System.Windows.Forms.Button
         Me.SettingsButton = New System.Windows.Forms.Button
+        Me.RemoteControlButton = New System.Windows.Forms.Button
+        Me.UpdateFirmwareButton = New System.Windows.Forms.Button
+        Me.UpdateLibraryButton = New System.Windows.Forms.Button
         Me.BackupButton = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
@@ -38,6 +41,9 @@ Partial Class MillSuite
         '
         Me.Tools.Controls.Add(Me.TowerBellsSetupButton)
         Me.Tools.Controls.Add(Me.BackupButton)
+        Me.Tools.Controls.Add(Me.UpdateLibraryButton)
+        Me.Tools.Controls.Add(Me.UpdateFirmwareButton)
+        Me.Tools.Controls.Add(Me.RemoteControlButton)
         Me.Tools.Controls.Add(Me.SettingsButton)
         Me.Tools.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Tools.Name = "Tools"
@@ -49,6 +55,24 @@ Partial Class MillSuite
         Me.BackupButton.AutoSize = True
         Me.BackupButton.Name = "BackupButton"
         Me.BackupButton.Text = "Backup"
+        '
+        'UpdateLibraryButton
+        '
+        Me.UpdateLibraryButton.AutoSize = True
+        Me.UpdateLibraryButton.Name = "UpdateLibraryButton"
+        Me.UpdateLibraryButton.Text = "Update Library"
+        '
+        'UpdateFirmwareButton
+        '
+        Me.UpdateFirmwareButton.AutoSize = True
+        Me.UpdateFirmwareButton.Name = "UpdateFirmwareButton"
+        Me.UpdateFirmwareButton.Text = "Update Firmware"
+        '
+        'RemoteControlButton
+        '
+        Me.RemoteControlButton.AutoSize = True
+        Me.RemoteControlButton.Name = "RemoteControlButton"
+        Me.RemoteControlButton.Text = "Remote Control"
         '
         'SettingsButton
         '
@@ -78,6 +102,9 @@ Partial Class MillSuite
     Friend WithEvents Tools As System.Windows.Forms.FlowLayoutPanel
     Friend WithEvents TowerBellsSetupButton As System.Windows.Forms.Button
     Friend WithEvents BackupButton As System.Windows.Forms.Button
+    Friend WithEvents UpdateLibraryButton As System.Windows.Forms.Button
+    Friend WithEvents UpdateFirmwareButton As System.Windows.Forms.Button
+    Friend WithEvents RemoteControlButton As System.Windows.Forms.Button
     Friend WithEvents SettingsButton As System.Windows.Forms.Button
 
 End Class

@@ -82,6 +82,21 @@ Public Class MillSuite
 #End Region
 
 #Region "Tools"
+    Private Sub RemoteControlButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RemoteControlButton.Click
+        Dim form As New Global.RemoteControl.RemoteControl(MyMillCom, Me)
+        form.Show()
+    End Sub
+
+    Private Sub UpdateFirmwareButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UpdateFirmwareButton.Click
+        Dim form As New Global.UpdateFirmware.UpdateFirmware(MyMillCom, Me, False)
+        form.Show()
+    End Sub
+
+    Private Sub UpdateLibraryButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UpdateLibraryButton.Click
+        Dim form As New Global.UpdateLibrary.UpdateLibrary(MyMillCom, Me)
+        form.Show()
+    End Sub
+
     Private Sub TowerBellsSetupButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TowerBellsSetupButton.Click
         Dim form As New Global.TowerBellsSetup.TowerBellsSetup(MyMillCom, Me)
         form.Show()

@@ -209,7 +209,7 @@ Public Class UpdateLibrary
 
     Private Sub ClearStatus()
         If Me.InvokeRequired Then
-            Dim d As New UpdateStatusDelegate(AddressOf UpdateStatus)
+            Dim d As New ClearStatusModeDelegate(AddressOf ClearStatus)
             Me.Invoke(d)
         Else
             StatusMode.Text = ""

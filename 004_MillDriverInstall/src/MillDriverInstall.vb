@@ -198,10 +198,11 @@ Public Class MillDriverInstall
 
             End If
         Catch ex As Exception
-            MsgBox(ex.Message & vbCrLf + vbCrLf + "The Millennium+ Carillon drivers may not have been preinstalled." + vbCr + _
+            ' Shown on the form's thread: Mono's Windows Forms fails on a dialog from this worker thread.
+            Me.Invoke(Sub() MsgBox(ex.Message & vbCrLf + vbCrLf + "The Millennium+ Carillon drivers may not have been preinstalled." + vbCr + _
                    "If the drivers cannot be automatically found when the device is connected, " + vbCr + _
                    "drivers can be found in the driver folder located where the Management Suite was installed." + vbCr + vbCr + _
-                   "Please contact GarviVio Systems if you would like assistance.", MsgBoxStyle.Critical, "Driver preinstall error...")
+                   "Please contact GarviVio Systems if you would like assistance.", MsgBoxStyle.Critical, "Driver preinstall error..."))
         Finally
             Stop_BackWorker()
         End Try

@@ -150,7 +150,7 @@ Flag1:
     End Sub
     Private Sub ClearStatus()
         If Me.InvokeRequired Then
-            Dim d As New UpdateStatusDelegate(AddressOf UpdateStatus)
+            Dim d As New ClearStatusModeDelegate(AddressOf ClearStatus)
             Me.Invoke(d, New Object() {})
             Return
         End If

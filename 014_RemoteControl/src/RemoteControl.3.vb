@@ -1,9 +1,4 @@
 Imports MillCom
-#If CONFIG = "Wizard" Then
-Imports common = WizardSecure.common
-#ElseIf CONFIG = "TestReport" Or CONFIG = "Debug" Then
-Imports common = TestReport.common
-#End If
 Imports System.Drawing.Imaging
 Imports System.Drawing.Drawing2D
 Imports WindowsExtendedControls
@@ -13,32 +8,6 @@ Imports Scheduler.Globals
 Partial Public Class RemoteControl
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents Button11 As System.Windows.Forms.Button
-    Friend WithEvents Button12 As System.Windows.Forms.Button
-    Friend WithEvents Button13 As System.Windows.Forms.Button
-    Friend WithEvents Button15 As System.Windows.Forms.Button
-    Friend WithEvents Button16 As System.Windows.Forms.Button
-    Friend WithEvents Button14 As System.Windows.Forms.Button
-    Friend WithEvents TableLayoutPanel5 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents ShapeEx5 As WindowsExtendedControls.ShapeEx
-    Friend WithEvents ShapeEx6 As WindowsExtendedControls.ShapeEx
-    Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents Label5 As System.Windows.Forms.Label
-    Friend WithEvents TableLayoutPanel7 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents ShapeEx7 As WindowsExtendedControls.ShapeEx
-    Friend WithEvents ShapeEx8 As WindowsExtendedControls.ShapeEx
-    Friend WithEvents Label7 As System.Windows.Forms.Label
-    Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents RestoreAllDefaultsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ButtonSizeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ButtonLayoutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents HorizontalLayoutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents VerticalLayoutToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Button29 As System.Windows.Forms.Button
-    Friend WithEvents Timer2 As System.Windows.Forms.Timer
-    Friend WithEvents Button30 As System.Windows.Forms.Button
 #Region "Halt"
     ''' <summary>
     ''' A click anywhere on the display area toggles a manual pause of polling.
@@ -233,7 +202,8 @@ Partial Public Class RemoteControl
                 End If
 
             Catch ex As Exception
-
+                ' A failed pass (such as a display reply under 40 characters) waits too, so the unit is not polled without pause.
+                System.Threading.Thread.Sleep(My.Settings.DisplayRate)
             End Try
         Loop
     End Sub
