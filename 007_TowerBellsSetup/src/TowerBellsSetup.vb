@@ -912,11 +912,13 @@ RESET_BANK_INDEX:
     End Sub
 
     Private Sub NumericUpDown7_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown7.ValueChanged
+        If NumBox(0) Is Nothing Then Exit Sub
         flNumBox = True
         BackSwing.Value = NumericUpDown7.Value
     End Sub
 
     Private Sub NumericUpDown8_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown8.ValueChanged
+        If NumBox(0) Is Nothing Then Exit Sub
         flNumBox = True
 
         Dim i As Decimal

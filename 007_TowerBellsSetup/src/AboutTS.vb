@@ -1,0 +1,3 @@
+Public Class AboutTS
+
+End Class
