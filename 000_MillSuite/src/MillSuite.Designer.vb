@@ -23,6 +23,7 @@ Partial Class MillSuite
         Me.Tools = New System.Windows.Forms.FlowLayoutPanel
         Me.TowerBellsSetupButton = New System.Windows.Forms.Button
         Me.SettingsButton = New System.Windows.Forms.Button
+        Me.SchedulerButton = New System.Windows.Forms.Button
         Me.RemoteControlButton = New System.Windows.Forms.Button
         Me.UpdateFirmwareButton = New System.Windows.Forms.Button
         Me.UpdateLibraryButton = New System.Windows.Forms.Button
@@ -44,6 +45,7 @@ Partial Class MillSuite
         Me.Tools.Controls.Add(Me.UpdateLibraryButton)
         Me.Tools.Controls.Add(Me.UpdateFirmwareButton)
         Me.Tools.Controls.Add(Me.RemoteControlButton)
+        Me.Tools.Controls.Add(Me.SchedulerButton)
         Me.Tools.Controls.Add(Me.SettingsButton)
         Me.Tools.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Tools.Name = "Tools"
@@ -73,6 +75,12 @@ Partial Class MillSuite
         Me.RemoteControlButton.AutoSize = True
         Me.RemoteControlButton.Name = "RemoteControlButton"
         Me.RemoteControlButton.Text = "Remote Control"
+        '
+        'SchedulerButton
+        '
+        Me.SchedulerButton.AutoSize = True
+        Me.SchedulerButton.Name = "SchedulerButton"
+        Me.SchedulerButton.Text = "Scheduler"
         '
         'SettingsButton
         '
@@ -105,6 +113,7 @@ Partial Class MillSuite
     Friend WithEvents UpdateLibraryButton As System.Windows.Forms.Button
     Friend WithEvents UpdateFirmwareButton As System.Windows.Forms.Button
     Friend WithEvents RemoteControlButton As System.Windows.Forms.Button
+    Friend WithEvents SchedulerButton As System.Windows.Forms.Button
     Friend WithEvents SettingsButton As System.Windows.Forms.Button
 
 End Class

@@ -82,6 +82,11 @@ Public Class MillSuite
 #End Region
 
 #Region "Tools"
+    Private Sub SchedulerButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SchedulerButton.Click
+        Dim form As New Global.Scheduler.Scheduler(MyMillCom, Me)
+        form.Show()
+    End Sub
+
     Private Sub RemoteControlButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RemoteControlButton.Click
         Dim form As New Global.RemoteControl.RemoteControl(MyMillCom, Me)
         form.Show()

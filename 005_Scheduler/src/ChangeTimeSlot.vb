@@ -289,6 +289,8 @@ Public Class ChangeTimeSlot
         ' Button2_Click are reached only if these pages are added back.
         TabControl1.TabPages.Remove(TabPage1)
         TabControl1.TabPages.Remove(TabPage3)
+        ' Mono leaves the page that takes over from the removed selected one hidden.
+        TabControl1.SelectedTab.Show()
 
     End Sub
 
@@ -330,7 +332,7 @@ Public Class ChangeTimeSlot
                                 pastestart = sender.SelectionStart
                                 sender.Text = sender.Text.Remove(pastestart, pastelength)
                                 sender.Text = sender.Text.Insert(pastestart, temp)
-                                sender.SelectionStart = CboxSel1.Text.Length
+                                sender.SelectionStart = sender.Text.Length
                             End If
                         End If
                         e.KeyChar = Chr(0)
@@ -728,11 +730,11 @@ Public Class ChangeTimeSlot
     Public Sub Refresh_Listview()
         Try
             ListView1.Items.Clear()
-            ' This copies clones of the schedule's selected rows from its ListView2. Errors are
+            ' This copies the schedule's selected rows from its ListView2. Errors are
             ' swallowed, for example when there is no active schedule.
             If CType(MyScheduler.ActiveMdiChild, SchedList).ListView2.SelectedItems.Count > 0 Then
                 For Each Timeslot As ListViewItem In CType(MyScheduler.ActiveMdiChild, SchedList).ListView2.SelectedItems
-                    ListView1.Items.Add(Timeslot.Clone)
+                    ListView1.Items.Add(CType(MyScheduler.ActiveMdiChild, SchedList).Copy_Slot(Timeslot))
                 Next
             End If
             Me.Text = "Change Timeslots - " & CType(MyScheduler.ActiveMdiChild, SchedList).Text

@@ -36,7 +36,7 @@ Partial Public Class ChmStrk
         Dim skrn As Size
         skrn.Width = ShapeContainer1.Width
         skrn.Height = ShapeContainer1.Height
-        Dim srcPoint As Point = New Point(ShapeContainer1.Bounds.X, ShapeContainer1.Bounds.X)
+        Dim srcPoint As Point = New Point(ShapeContainer1.Bounds.X, ShapeContainer1.Bounds.Y)
         Dim dstPoint As Point = ShapeContainer1.PointToScreen(srcPoint)
 
         ' Copies pixels straight from the screen, so the cells must already be drawn and visible.
@@ -66,9 +66,9 @@ Partial Public Class ChmStrk
     End Sub
 
     Private Sub Form1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ShapeContainer1.Paint
-        ' b1 is assigned only in Form_to_Bitmap, so this depends on the first activation having
-        ' already run.
-        e.Graphics.DrawImage(b1, 0, 0)
+        ' b1 is assigned only in Form_to_Bitmap, on the first activation; paints before it have
+        ' nothing to draw.
+        If b1 IsNot Nothing Then e.Graphics.DrawImage(b1, 0, 0)
     End Sub
     Private Sub _Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 

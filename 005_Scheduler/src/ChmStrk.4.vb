@@ -57,6 +57,18 @@ Partial Public Class ChmStrk
         End Try
     End Sub
 
+    Private Sub ChmStrk_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        CBoxChmStk.SelectedIndex = 0
+        CboxLevel.SelectedIndex = 5
+        RadChmStk.Checked = True
+        'the legend markers
+        Draw_CHM_STK_OFF(rectCHM)
+        Draw_CHM(rectCHM)
+        Draw_CHM_STK_OFF(rectSTK)
+        Draw_STK(rectSTK)
+        Refresh_Timeslots()
+    End Sub
+
     Private Sub ChmStrk_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyValue = Keys.ControlKey Then
             ' Held Ctrl keeps the existing selection when a new mouse-down starts.
@@ -129,6 +141,20 @@ Partial Public Class ChmStrk
         End If
     End Sub
 
+    Private Sub SlotChanger_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ShapeContainer1.MouseUp
+        If blnSelMouseDown Then
+            'end selection: (un)select every slot the dragged rectangle touches
+            ptSelMouseUp = New Point(e.X, e.Y)
+            rtSel = CanvasSelRectangle(ptSelMouseDown, ptSelMouseUp)
+            Dim srRect As RectangleShape
+            For Each srRect In ShapeContainer1.Shapes
+                If rtSel.IntersectsWith(New Rectangle(srRect.Location, srRect.Size)) Then
+                    Select_Slot(srRect)
+                End If
+            Next
+            blnSelMouseDown = False
+        End If
+    End Sub
 
     Private Sub Select_Slot(ByVal srRect As RectangleShape)
         'select?

@@ -48,6 +48,12 @@ Public Class SchOptions
 
     Public Sub Set_IconSize()
 
+        ' Mono's bindings miss the settings' change notice, so each strip reads its size again.
+        MySched.FileStrip.DataBindings("ImageScalingSize").ReadValue()
+        MySched.EditStrip.DataBindings("ImageScalingSize").ReadValue()
+        MySched.DeviceStrip.DataBindings("ImageScalingSize").ReadValue()
+        MySched.ExitStrip.DataBindings("ImageScalingSize").ReadValue()
+
         ' Adding and removing a throwaway button leaves each strip's items unchanged but makes the
         ' strip lay them out again.
         Dim Btn As New ToolStripButton

@@ -74,7 +74,7 @@ Public Class SchedList
     Private Sub SchedList_FormClsing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Only the last remaining MDI child closes the helper windows. Errors are swallowed
         ' because the parent may already be gone.
-        If Me.MdiParent.MdiChildren.Length = 1 Then    'this is the last tab
+        If Not DeviceSchedule AndAlso Me.MdiParent.MdiChildren.Length = 1 Then    'this is the last tab
             Try
                 If CType(Me.Parent.FindForm, Scheduler).MyTChanger IsNot Nothing AndAlso CType(Me.Parent.FindForm, Scheduler).MyTChanger.Visible = True Then
                     CType(Me.Parent.FindForm, Scheduler).MyTChanger.Close()
@@ -791,12 +791,23 @@ Public Class SchedList
     End Sub
 
 
+    ''' <summary>
+    ''' A copy of a slot row, its slot index kept in the Time sub-item's Tag. (Mono's
+    ''' ListViewItem.Clone drops sub-item tags and leaves the copy's sub-items drawn at the
+    ''' original's row.)
+    ''' </summary>
+    Public Function Copy_Slot(ByVal item As ListViewItem) As ListViewItem
+        Dim nLv As New ListViewItem(item.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(x) x.Text).ToArray())
+        nLv.SubItems(1).Tag = item.SubItems(1).Tag
+        Return nLv
+    End Function
+
     Private Sub ViewAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewAll.Click
         View_All()
     End Sub
 
     ''' <summary>
-    ''' Each filter view refills ListView2 with clones from ListView1. It carries the ListView1
+    ''' Each filter view refills ListView2 with copies of ListView1 rows. It carries the ListView1
     ''' selection across and then clears it in ListView1.
     ''' </summary>
     Public Sub View_All()
@@ -806,7 +817,7 @@ Public Class SchedList
         ViewSlotsWithSelectionsORCHMSTK.Checked = False
         ListView2.Items.Clear()
         For i As Integer = 0 To ListView1.Items.Count - 1
-            Dim nLv As ListViewItem = ListView1.Items(i).Clone
+            Dim nLv As ListViewItem = Copy_Slot(ListView1.Items(i))
             ListView2.Items.Add(nLv)
             If ListView1.Items(i).Selected Then
                 nLv.Selected = True
@@ -830,10 +841,10 @@ Public Class SchedList
 
         ListView2.Items.Clear()
         For i As Integer = 0 To ListView1.Items.Count - 1
-            ' A slot is listed when its first selection group is not "0000" or its mode is CHM or
+            ' A slot is listed when its first selection group is not "0000" and its mode is CHM or
             ' STK. Selections need at least 4 characters and mode at least 3, or Substring throws.
-            If ListView1.Items(i).SubItems(4).Text.Substring(0, 4) <> "0000" Or ListView1.Items(i).SubItems(3).Text.Substring(0, 3) = "CHM" Or ListView1.Items(i).SubItems(3).Text.Substring(0, 3) = "STK" Then
-                Dim nLv As ListViewItem = ListView1.Items(i).Clone
+            If ListView1.Items(i).SubItems(4).Text.Substring(0, 4) <> "0000" And (ListView1.Items(i).SubItems(3).Text.Substring(0, 3) = "CHM" Or ListView1.Items(i).SubItems(3).Text.Substring(0, 3) = "STK") Then
+                Dim nLv As ListViewItem = Copy_Slot(ListView1.Items(i))
                 ListView2.Items.Add(nLv)
                 If ListView1.Items(i).Selected Then
                     nLv.Selected = True
@@ -856,7 +867,6 @@ Public Class SchedList
         ViewSlots_Sels_ChmStk.Checked = False
         ListView2.Items.Clear()
         For i As Integer = 0 To ListView1.Items.Count - 1
-            ' Same test as View_Slots_Sels_ChmStk.
             If ListView1.Items(i).SubItems(4).Text.Substring(0, 4) <> "0000" Or ListView1.Items(i).SubItems(3).Text.Substring(0, 3) = "CHM" Or ListView1.Items(i).SubItems(3).Text.Substring(0, 3) = "STK" Then
                 Dim nLv As ListViewItem = ListView1.Items(i).Clone
                 ListView2.Items.Add(nLv)
@@ -882,7 +892,7 @@ Public Class SchedList
         ListView2.Items.Clear()
         For i As Integer = 0 To ListView1.Items.Count - 1
             If ListView1.Items(i).SubItems(4).Text.Substring(0, 4) <> "0000" Then
-                Dim nLv As ListViewItem = ListView1.Items(i).Clone
+                Dim nLv As ListViewItem = Copy_Slot(ListView1.Items(i))
                 ListView2.Items.Add(nLv)
                 If ListView1.Items(i).Selected Then
                     nLv.Selected = True
@@ -906,7 +916,7 @@ Public Class SchedList
         ListView2.Items.Clear()
         For i As Integer = 0 To ListView1.Items.Count - 1
             If ListView1.Items(i).SubItems(3).Text.Substring(0, 3) = "CHM" Or ListView1.Items(i).SubItems(3).Text.Substring(0, 3) = "STK" Then
-                Dim nLv As ListViewItem = ListView1.Items(i).Clone
+                Dim nLv As ListViewItem = Copy_Slot(ListView1.Items(i))
                 ListView2.Items.Add(nLv)
                 If ListView1.Items(i).Selected Then
                     nLv.Selected = True
@@ -974,7 +984,7 @@ Public Class SchedList
     Private Sub SchedList_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' Only the first tab opened is maximized, and the flag is cleared so later tabs keep their
         ' state.
-        If CType(Me.Parent.FindForm, Scheduler).flFirstForm = True Then
+        If Not DeviceSchedule AndAlso CType(Me.Parent.FindForm, Scheduler).flFirstForm = True Then
             CType(Me.Parent.FindForm, Scheduler).flFirstForm = False
 
             Me.WindowState = System.Windows.Forms.FormWindowState.Maximized     'makeing the mdi window state maximized changes the toolbar?

@@ -46,11 +46,11 @@ Partial Class Scheduler
     Public MacroFile(9) As String
     Public MacroFileExists(9) As Boolean
     Public flFirstForm As Boolean = True
-    Public MyDevSchedule As DevSchedule = Nothing
-    Public MyDevTitles As DevTitles = Nothing
-    Public MyChmStk As ChmStk = Nothing
-    Public MyTChanger As TChanger = Nothing
-    Public MyOptions As Options = Nothing
+    Public MyDevSchedule As SchedList = Nothing
+    Public MyDevTitles As TitleList = Nothing
+    Public MyChmStk As ChmStrk = Nothing
+    Public MyTChanger As ChangeTimeSlot = Nothing
+    Public MyOptions As SchOptions = Nothing
     Public fluserCancel As Boolean = False
     Public fluserCancel2 As Boolean = False
     Public fluserStartCancel As Boolean = False

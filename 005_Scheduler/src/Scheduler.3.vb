@@ -162,7 +162,7 @@ Partial Public Class Scheduler
             ' The macro dialog appears only when the device reports a weekly bank, passes the
             ' "0509" firmware check and the suite is licensed. Otherwise the schedule always goes
             ' to bank 255.
-            If CDbl(MyMillCom.DeviceWSchBank) <> 0 AndAlso Good_Firmware(MyMillCom.DeviceRevision, "0509") Then
+            If CDbl(MyMillCom.DeviceWSchBank) <> 0 AndAlso common.Basic.Good_Firmware(MyMillCom.DeviceRevision, "0509") Then
                 If MyMillSuite.flLicensed Then
                     Dim WeeklySchedForm As New WeeklySched(Me)
                     If flRemove = True Then WeeklySchedForm.flRemove = True

@@ -568,7 +568,7 @@ Partial Public Class Scheduler
         Dim mysdtitleexist As Boolean = False
         If MyMillCom.DeviceRecordOption = "Yes" Then mycloned = True
         If MyMillSuite.DeviceSDFatOpt <> 0 Then mysdtitleexist = True
-        MyDevTitles = New TitleList(Globals.MyGlobals.RootFileDir & "\" & MyMillCom.DeviceSerial & ".dtl", MyMillCom.DeviceVoice, mycloned, mysdtitleexist, MyMillSuite.Devicemodel)
+        MyDevTitles = New TitleList(Globals.MyGlobals.RootFileDir & "\" & MyMillSuite.DeviceSerial & ".dtl", MyMillCom.DeviceVoice, mycloned, mysdtitleexist, MyMillSuite.Devicemodel)
         If My.Settings.TitlesOnTop = True Then
             ' With TitlesOnTop, the window is owned by this form and stays above it.
             MyDevTitles.Show(Me)

@@ -112,12 +112,6 @@ Partial Public Class Scheduler
     End Sub
 
     Private Delegate Sub ClearStatusModeDelegate()
-    Private Delegate Sub Disable_ALL_Delegate()
-    Private Delegate Sub Enable_ALL_Delegate()
-    Private Delegate Sub StopProgressDelegate()
     Private Delegate Sub UpdateMainStatusDelegate(ByVal maintxt As String)
-    Private Delegate Sub UpdateProgress1Delegate(ByVal progress As Integer, ByVal enable As Boolean)
-    Private Delegate Sub UpdateProgressDelegate(ByVal progress As Integer)
-    Private Delegate Sub UpdateStatusDelegate(ByVal statustxt As String)
 
 End Class

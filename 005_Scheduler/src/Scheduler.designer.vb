@@ -752,7 +752,6 @@ Partial Class Scheduler
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.AutoSize = True
         Me.ClientSize = New System.Drawing.Size(618, 417)
         Me.Controls.Add(Me.TabStrip1)
         Me.Controls.Add(Me.Panel1)
