@@ -143,6 +143,12 @@ static void seed(void)
 {
     static const char *titles[] = { "Welcome Peal", "Christmas Medley", "Evening Hymn" };
     static const unsigned char cells[] = { 0xE4, 0x84, 0xE4 };   /* season nibble, bit 2 = kept */
+    /* title catalog after the two header records: number, type, 6 flags, title in two 20-char
+       halves; then the library's own records, each starting with blanks */
+    static const char *catalog[] = { "0012CA000000Westminster         Quarters", "0007FB000000Toll",
+        "0030EE000000Amazing Grace", "            Standard bell library", "            (c) bell maker",
+        "", "            library notes" };
+    char row[55];
     unsigned char *c = at(lay[PEND] + 1, 0xFF00);
     char rec[41];
     int i;
@@ -151,6 +157,10 @@ static void seed(void)
     put_text(0, 0, "0002");                           /* catalog: library record 2 */
     snprintf(rec, sizeof rec, "%-32.32s%-8.8s", "Standard bell library", library);
     put_text(0, 2 * 54 - 42, rec);                    /* name lands at 2*54-10 = 98 */
+    for (i = 0; i < 7; i++) {
+        snprintf(row, sizeof row, "%-54.54s", catalog[i]);
+        put_text(0, 108 + i * 54, row);
+    }
 
     memset(c, 0, 34);                                 /* configuration block */
     c[0] = (unsigned char)voice;                      /* voice byte */
