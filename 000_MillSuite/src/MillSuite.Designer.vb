@@ -22,7 +22,10 @@ Partial Class MillSuite
         Me.DeviceInfo = New System.Windows.Forms.Label
         Me.Tools = New System.Windows.Forms.FlowLayoutPanel
         Me.TowerBellsSetupButton = New System.Windows.Forms.Button
+        Me.PMCButton = New System.Windows.Forms.Button
         Me.SettingsButton = New System.Windows.Forms.Button
+        Me.SDTitlesButton = New System.Windows.Forms.Button
+        Me.RecLibButton = New System.Windows.Forms.Button
         Me.SchedulerButton = New System.Windows.Forms.Button
         Me.RemoteControlButton = New System.Windows.Forms.Button
         Me.UpdateFirmwareButton = New System.Windows.Forms.Button
@@ -41,11 +44,14 @@ Partial Class MillSuite
         'Tools
         '
         Me.Tools.Controls.Add(Me.TowerBellsSetupButton)
+        Me.Tools.Controls.Add(Me.PMCButton)
         Me.Tools.Controls.Add(Me.BackupButton)
         Me.Tools.Controls.Add(Me.UpdateLibraryButton)
         Me.Tools.Controls.Add(Me.UpdateFirmwareButton)
         Me.Tools.Controls.Add(Me.RemoteControlButton)
         Me.Tools.Controls.Add(Me.SchedulerButton)
+        Me.Tools.Controls.Add(Me.RecLibButton)
+        Me.Tools.Controls.Add(Me.SDTitlesButton)
         Me.Tools.Controls.Add(Me.SettingsButton)
         Me.Tools.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Tools.Name = "Tools"
@@ -82,6 +88,18 @@ Partial Class MillSuite
         Me.SchedulerButton.Name = "SchedulerButton"
         Me.SchedulerButton.Text = "Scheduler"
         '
+        'RecLibButton
+        '
+        Me.RecLibButton.AutoSize = True
+        Me.RecLibButton.Name = "RecLibButton"
+        Me.RecLibButton.Text = "Recording Librarian"
+        '
+        'SDTitlesButton
+        '
+        Me.SDTitlesButton.AutoSize = True
+        Me.SDTitlesButton.Name = "SDTitlesButton"
+        Me.SDTitlesButton.Text = "SD Titles"
+        '
         'SettingsButton
         '
         Me.SettingsButton.AutoSize = True
@@ -93,6 +111,12 @@ Partial Class MillSuite
         Me.TowerBellsSetupButton.AutoSize = True
         Me.TowerBellsSetupButton.Name = "TowerBellsSetupButton"
         Me.TowerBellsSetupButton.Text = "Tower Bells Setup"
+        '
+        'PMCButton
+        '
+        Me.PMCButton.AutoSize = True
+        Me.PMCButton.Name = "PMCButton"
+        Me.PMCButton.Text = "Annual Events"
         '
         'MillSuite
         '
@@ -109,11 +133,14 @@ Partial Class MillSuite
     Friend WithEvents DeviceInfo As System.Windows.Forms.Label
     Friend WithEvents Tools As System.Windows.Forms.FlowLayoutPanel
     Friend WithEvents TowerBellsSetupButton As System.Windows.Forms.Button
+    Friend WithEvents PMCButton As System.Windows.Forms.Button
     Friend WithEvents BackupButton As System.Windows.Forms.Button
     Friend WithEvents UpdateLibraryButton As System.Windows.Forms.Button
     Friend WithEvents UpdateFirmwareButton As System.Windows.Forms.Button
     Friend WithEvents RemoteControlButton As System.Windows.Forms.Button
     Friend WithEvents SchedulerButton As System.Windows.Forms.Button
+    Friend WithEvents RecLibButton As System.Windows.Forms.Button
+    Friend WithEvents SDTitlesButton As System.Windows.Forms.Button
     Friend WithEvents SettingsButton As System.Windows.Forms.Button
 
 End Class

@@ -16,7 +16,12 @@ Public Class MillSuite
         Globals.MyGlobals.Get_Root_Dir()
         If MyMillCom Is Nothing Then
             MyMillCom = New MILLENNIUMCOM
-            MyMillCom.Initialize_Device(0)
+            If MyMillCom.Initialize_Device(0) Then
+                ' Configuration and record option are read only in slave mode: read them, then
+                ' give the unit back to normal mode.
+                MyMillCom.Get_Unknown_Configurations()
+                MyMillCom.Put_Device_Normal()
+            End If
         End If
         Set_Device_Info()
     End Sub
@@ -82,6 +87,16 @@ Public Class MillSuite
 #End Region
 
 #Region "Tools"
+    Private Sub SDTitlesButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SDTitlesButton.Click
+        Dim form As New Global.SDTitleLoader.SDTitles(MyMillCom, Me)
+        form.Show()
+    End Sub
+
+    Private Sub RecLibButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RecLibButton.Click
+        Dim form As New Global.RecordingLibrarian.RecLib(MyMillCom, Me)
+        form.Show()
+    End Sub
+
     Private Sub SchedulerButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SchedulerButton.Click
         Dim form As New Global.Scheduler.Scheduler(MyMillCom, Me)
         form.Show()
@@ -104,6 +119,13 @@ Public Class MillSuite
 
     Private Sub TowerBellsSetupButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TowerBellsSetupButton.Click
         Dim form As New Global.TowerBellsSetup.TowerBellsSetup(MyMillCom, Me)
+        form.Show()
+    End Sub
+
+    Private Sub PMCButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PMCButton.Click
+        Dim form As New Global.PMC.PerMemCal
+        form.MyMillCom = MyMillCom
+        form.MyMillSuite = Me
         form.Show()
     End Sub
 

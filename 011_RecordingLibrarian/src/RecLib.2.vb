@@ -415,6 +415,11 @@ Partial Public Class RecLib
             Button5.Enabled = True
         End Try
     End Function
+    Private Sub ImportMidi0ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportMidi0ToolStripMenuItem.Click
+        Dim OpenFileDialog1 As New OpenFileDialog
+        OpenFileDialog1.Filter = "Midi Files (*.mid)|*.mid"
+        If OpenFileDialog1.ShowDialog(Me) = DialogResult.OK Then Import_Midi(OpenFileDialog1.FileName)
+    End Sub
     Private Function Convert_Midi_TO_CMS_Format(ByVal MidFile As String, ByVal Transpose As Integer) As Boolean
 
         ' The target ticks per quarter note, not a tempo.

@@ -170,10 +170,6 @@ Partial Public Class RecLib
 #End Region
 
 #Region "Get Title Files"
-    Private Delegate Sub Start_Get_TitlesDelegate()
-
-    Private Delegate Sub Load_Title_FileDelegate()
-
 
     Private Sub GetLibrarianFromDeviceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GetLibrarianFromDeviceToolStripMenuItem.Click
         Start_Get_Titles()

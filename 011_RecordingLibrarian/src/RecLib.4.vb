@@ -265,7 +265,7 @@ Partial Public Class RecLib
             Else
                 EraseIndex = 1
             End If
-            ComboBox1.SelectedIndex = EraseIndex
+            ComboBox2.SelectedIndex = EraseIndex
             ListView1.StartEditing(ComboBox2, e.Item, e.SubItem)
             Exit Sub
         End If

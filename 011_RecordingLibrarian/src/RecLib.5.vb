@@ -422,7 +422,7 @@ Partial Public Class RecLib
                     Else
                         If lvItem1.SubItems(3).Tag = "Editing" Then
                             flEditingAll(3) = True
-                            If lvitem2.SubItems(3).Text = "yes" Then
+                            If lvitem2.SubItems(3).Text = "Yes" Then
                                 LVInsertCheck = True
                             End If
                         End If
@@ -517,7 +517,7 @@ Partial Public Class RecLib
         For Each lvItem1 As ListViewItem In tlist.Items
             Dim lvItem2 As ListViewItem
 
-            lvItem2 = lvItem1.Clone()
+            lvItem2 = New ListViewItem(CType(lvItem1.Clone(), ListViewItem).SubItems.Cast(Of ListViewItem.ListViewSubItem).ToArray(), -1)
 
             ' Rows with "Yes" in column 3 appear only when flShowErased is set.
             If lvItem2.SubItems.Item(3).Text = "Yes" Then
@@ -587,6 +587,166 @@ Partial Public Class RecLib
     Private Delegate Sub UpdateProgress1Delegate(ByVal progress As Integer, ByVal enable As Boolean)
     Private Delegate Sub UpdateProgressDelegate(ByVal progress As Integer)
     Private Delegate Sub UpdateStatusDelegate(ByVal statustxt As String)
+#End Region
+
+#Region "Status"
+    Public Sub Start_BackWorker()
+        ' RunWorkerAsync throws if the worker is already busy, so a second start does nothing.
+        Try
+            Disable_All()
+            'Start the asynchronous operation.
+            Me.BackgroundWorker1.RunWorkerAsync()
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+    Public Sub Stop_BackWorker()
+        'Ask the BackgroundWorker to abort the excecutation
+        Me.BackgroundWorker1.CancelAsync()
+
+    End Sub
+
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+
+        Do
+            ' Polls every 50 ms until a cancel request arrives. Only a user cancel that is
+            ' confirmed sets fluserCancel2, which the device wait loops check and then reset.
+            Do Until (Me.BackgroundWorker1.CancellationPending = True) Or (fluserCancel = True)
+                System.Threading.Thread.Sleep(50)
+            Loop
+            If fluserCancel Then
+                Dim result As Integer = 0
+
+                result = MessageBox.Show("Are you sure you want to cancel... " & strTask, _
+                "Management Suite", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
+
+                If result <> vbNo Then Exit Do
+                fluserCancel = False
+            Else
+                Exit Sub
+            End If
+        Loop
+
+        'Set cancel flag in case of report cancel
+        fluserCancel2 = True
+
+    End Sub
+
+    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+
+        'Stop progress timer indicator
+        Call StopProgress()
+
+    End Sub
+
+    Private Sub StopProgress()
+
+        If Me.InvokeRequired Then
+            Dim d As New StopProgressDelegate(AddressOf StopProgress)
+            Me.Invoke(d)
+        Else
+
+            MainStatus = ""
+
+            If MyMillCom.ErrorFlag Then
+                MyMillCom.ErrorFlag = False
+                Me.StatusAll.Text = "Ready...Error: " & MyMillCom.ErrorString
+            ElseIf fluserStartCancel Then
+                fluserStartCancel = False
+                Me.StatusAll.Text = "Ready"
+            ElseIf fluserCancel Then
+                fluserCancel = False
+                Me.StatusAll.Text = "Ready..." & strTask & " canceled!"
+            Else
+                Me.StatusAll.Text = "Ready..." & strTask & " completed!"
+            End If
+
+            strTask = ""
+            Enable_All()
+        End If
+
+    End Sub
+
+    Private Sub Disable_All()
+
+        If Me.InvokeRequired Then
+            Dim d As New Disable_ALL_Delegate(AddressOf Disable_All)
+            Me.Invoke(d)
+        Else
+            Me.Cursor = Cursors.WaitCursor
+            MyMillCom.ErrorFlag = False
+            fluserCancel = False
+        End If
+    End Sub
+
+    Private Sub Enable_All()
+
+        If Me.InvokeRequired Then
+            Dim d As New Enable_ALL_Delegate(AddressOf Enable_All)
+            Me.Invoke(d)
+        Else
+            Me.Cursor = Cursors.Arrow
+        End If
+
+    End Sub
+
+    Private Function Check_for_Device() As Boolean
+
+        'Make sure we have a device handle
+        If MyMillCom.DeviceHandle = 0 Then
+            MessageBox.Show("No device found...please connect a device and restart the Management Suite")
+            Return False
+        End If
+
+        'Check to make sure device is ready
+        If Not MyMillCom.Check_Device_Ready() Then
+            Return False
+        End If
+
+        Return True
+
+    End Function
+
+    Private Sub UpdateMainStatus(ByVal maintxt As String)
+        If Me.InvokeRequired Then
+            Dim d As New UpdateMainStatusDelegate(AddressOf UpdateMainStatus)
+            Me.Invoke(d, New Object() {maintxt})
+        Else
+
+            MainStatus = maintxt
+            UpdateStatus("")
+
+        End If
+    End Sub
+
+    Private Sub UpdateStatus(ByVal statustxt As String)
+        If Me.InvokeRequired Then
+            Dim d As New UpdateStatusDelegate(AddressOf UpdateStatus)
+            Me.Invoke(d, New Object() {statustxt})
+        Else
+
+            Me.StatusAll.Text = MainStatus & statustxt
+            Me.StatusMode.Text = "(" & MyMillCom.DeviceMode & " " & MyMillCom.DeviceStatus & ")"
+            Me.StatusStrip1.Refresh()
+        End If
+    End Sub
+
+    Private Sub UpdateProgress1(ByVal progress As Integer, ByVal enable As Boolean)
+        If Me.InvokeRequired Then
+            Dim d As New UpdateProgress1Delegate(AddressOf UpdateProgress1)
+            Me.Invoke(d, New Object() {progress, enable})
+        Else
+
+            'Show or Hide Progress Bar
+            If enable Then Me.ProgressBar1.Visible = True Else Me.ProgressBar1.Visible = False
+
+            'Set position of progress bar
+            Me.ProgressBar1.Value = progress
+
+        End If
+    End Sub
 #End Region
 
     Public Class ListViewItemComparer

@@ -43,8 +43,8 @@ Partial Public Class RecLib
     Dim fluserStartCancel As Boolean = False
     Dim strTask As String = ""
 
-    Dim MidiStr() As String = Nothing
-    Dim RecLenStr() As String = Nothing
+    Dim MidiStr As String = Nothing
+    Dim RecLenStr As String = Nothing
 
     Dim fl_out As Boolean = False
     Dim fl_in As Boolean = False
@@ -68,6 +68,10 @@ Partial Public Class RecLib
 
     Dim flGetSpeaker As Boolean = True
 
+
+    Const Key_Buf_MAX_Length As Integer = 6
+    Const RevCode As String = "0611"
+    Const GOODFIRMREV As String = "0509"
 
     Dim Key_Buf(0 To Key_Buf_MAX_Length - 1) As String
     Dim keybuflength As Integer = 0
@@ -161,6 +165,7 @@ Partial Public Class RecLib
                 If msg = Windows.Forms.DialogResult.Yes Then
                     e.Cancel = True
                     Button5_Click(Nothing, Nothing)
+                    Exit Sub
                 End If
             End If
 
@@ -327,7 +332,7 @@ cont:
                 ' ListView1 shows A, C; B goes in at index 1, giving A, B, C. Calling this branch
                 ' while erased rows are already shown would duplicate them.
                 For x As Integer = 0 To DeviceListView.Items.Count - 1
-                    If DeviceListView.Items(x).SubItems(3).Text = "Yes" Then ListView1.Items.Insert(x, DeviceListView.Items(x).Clone)
+                    If DeviceListView.Items(x).SubItems(3).Text = "Yes" Then ListView1.Items.Insert(x, New ListViewItem(CType(DeviceListView.Items(x).Clone, ListViewItem).SubItems.Cast(Of ListViewItem.ListViewSubItem).ToArray(), -1))
                 Next
             End If
 
@@ -413,6 +418,143 @@ cont:
         Catch ex As Exception
         End Try
 
+    End Sub
+
+    Private Sub Set_Display()
+        If Me.InvokeRequired Then
+            Dim d As New Set_Display_Delegate(AddressOf Set_Display)
+            Me.Invoke(d)
+        Else
+            ' Label5 shows the first display line and Label3 the second, 20 characters each.
+            Label5.Text = myMillCom.DisplayString.Substring(0, 20)
+            Label3.Text = myMillCom.DisplayString.Substring(20, 20)
+
+            If myMillCom.DisplayOutsideLight = True Then
+                OutsideLight.FillColor = Color.Yellow
+            Else
+                OutsideLight.FillColor = Color.FromArgb(64, 64, 0)
+            End If
+
+            If myMillCom.DisplayInsideLight = True Then
+                InsideLight.FillColor = Color.Yellow
+            Else
+                InsideLight.FillColor = Color.FromArgb(64, 64, 0)
+            End If
+            ' Refreshes DeviceMode and DeviceStatus, which Timer1_Tick reads next.
+            myMillCom.Set_Device_Status()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Queues one key for Send_Key, which Timer1_Tick sends. Keys are dropped while DeviceHandle is
+    ''' 0, and once Key_Buf_MAX_Length are waiting.
+    ''' </summary>
+    Private Sub Ready_Key(ByVal key As String)
+        Try
+            If myMillCom.DeviceHandle <> 0 Then
+                If keybuflength < Key_Buf_MAX_Length Then
+                    Key_Buf(keybuflength) = key
+                    keybuflength += 1 ' Increment key buffer length
+                End If
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Sends the oldest queued key and shifts the rest down one slot. Call only when keybuflength
+    ''' is above 0.
+    ''' </summary>
+    Private Sub Send_Key()
+        Dim i As Integer
+
+        Try
+            If myMillCom.DeviceHandle <> 0 Then
+                keybuflength -= 1
+                myMillCom.Send_KeyPressed(Key_Buf(0)) 'send first key from buffer
+                For i = 0 To Key_Buf_MAX_Length - 2
+                    Key_Buf(i) = Key_Buf(i + 1)  'move buffer down 1
+                Next
+                Key_Buf(Key_Buf_MAX_Length - 1) = Nothing
+            End If
+        Catch EX As Exception
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' From standby, sends the key taken to open the unit's Record Performance screen (Enter).
+    ''' Anywhere else it sends nothing, so the repeated calls after a title read send one key.
+    ''' </summary>
+    Private Sub Enter_Record_Performance()
+        myMillCom.Set_Device_Status()
+        If myMillCom.DeviceMode = "Normal" And myMillCom.DeviceStatus = "Ready" Then
+            Send_Vol_Key("E")
+        End If
+    End Sub
+
+    Private Sub Disable_Buttons()
+        Button1.Enabled = False
+        Button2.Enabled = False
+        Button3.Enabled = False
+        Button4.Enabled = False
+        Button6.Enabled = False
+    End Sub
+
+    Private Sub Enable_Buttons()
+        Button1.Enabled = True
+        Button2.Enabled = True
+        Button3.Enabled = True
+        Button4.Enabled = True
+        Button6.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' "Record a Performance" opens the record screen; "Go to Standby" cancels out of it, as the
+    ''' rest of the form leaves a screen.
+    ''' </summary>
+    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If Button1.Text = "Record a Performance" Then
+            Enter_Record_Performance()
+        Else
+            myMillCom.Cancel_Selection()
+            myMillCom.Cancel_Selection()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The soft keys are the unit's F1-F4 keys ("1"-"4"); where Button2 reads "Cancel" the unit
+    ''' expects its CANCEL key. Answering Yes to the save question arms the title reload that
+    ''' Timer1_Tick runs after "Saved".
+    ''' </summary>
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+        If Button6.Text = "Yes" Then flSaveBuffer = True
+        Ready_Key("1")
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If Button2.Text = "Play" Then Ready_Key("2") Else Ready_Key("C")
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Ready_Key("3")
+    End Sub
+
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        Ready_Key("4")
+    End Sub
+
+    Private Sub PlaySelectionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlaySelectionToolStripMenuItem.Click
+        If ListView1.SelectedItems.Count = 0 Then Exit Sub
+        myMillCom.Play_Selection(ListView1.SelectedItems(0).Text)
+    End Sub
+
+    Private Sub CancelToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelToolStripMenuItem.Click
+        myMillCom.Cancel_Selection()
+    End Sub
+
+    Private Sub RecLib_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move, TextBox4.Move
+        TT1.Destroy()
     End Sub
 
 End Class

@@ -61,7 +61,7 @@ Partial Public Class SDTitles
                 My.Application.DoEvents()
             End While
         End If
-        ErrorFlag = False
+        MyMillCom.ErrorFlag = False
     End Sub
 
     Private Sub Normal_Mode()
@@ -70,16 +70,16 @@ TryAgain:
         StatusAll.Text = "Waiting for normal mode..."
         ' Keeps asking the device for normal mode until it reports "Normal" or an error is
         ' flagged; DoEvents keeps the window responsive.
-        While DeviceMode <> "Normal" And ErrorFlag = False
+        While MyMillCom.DeviceMode <> "Normal" And MyMillCom.ErrorFlag = False
             My.Application.DoEvents()
-            Put_Device_Normal()
-            Set_Device_Status()
+            MyMillCom.Put_Device_Normal()
+            MyMillCom.Set_Device_Status()
         End While
         ' After a one second pause the mode is read again, and if the device has gone back to
         ' "Slave" the wait starts over.
         System.Threading.Thread.Sleep(1000)
-        Set_Device_Status()
-        If DeviceMode = "Slave" Then
+        MyMillCom.Set_Device_Status()
+        If MyMillCom.DeviceMode = "Slave" Then
             GoTo TryAgain
         End If
     End Sub
@@ -163,7 +163,7 @@ WaitLoop:
             Dim d As New UpdateProgressDelegate(AddressOf UpdateProgress)
             Me.Invoke(d, New Object() {progress})
         Else
-            StatusMode.Text = "(" & DeviceMode & " " & DeviceStatus & ")"
+            StatusMode.Text = "(" & MyMillCom.DeviceMode & " " & MyMillCom.DeviceStatus & ")"
         End If
     End Sub
     Private Sub StopProgress()
@@ -174,9 +174,9 @@ WaitLoop:
             MainStatus = ""
             ' The order sets the message's precedence: an error wins over a declined start, which
             ' wins over a user cancel, which wins over completion.
-            If ErrorFlag Then
-                ErrorFlag = False
-                StatusAll.Text = "Ready...Error: " & ErrorString
+            If MyMillCom.ErrorFlag Then
+                MyMillCom.ErrorFlag = False
+                StatusAll.Text = "Ready...Error: " & MyMillCom.ErrorString
             ElseIf fluserStartCancel Then
                 fluserStartCancel = False
                 StatusAll.Text = "Ready"
@@ -195,7 +195,7 @@ WaitLoop:
             Dim d As New Disable_ALL_Delegate(AddressOf Disable_All)
             Me.Invoke(d)
         Else
-            ErrorFlag = False
+            MyMillCom.ErrorFlag = False
             fluserCancel = False
             StatusMode.Visible = True
             UpdateMainStatus("Busy...")
@@ -249,17 +249,17 @@ WaitLoop:
         End If
     End Function
     Private Function Check_for_Device() As Boolean
-        If DeviceHandle = 0 Then
+        If MyMillCom.DeviceHandle = 0 Then
             Windows.Forms.MessageBox.Show("No device found...please connect a device and restart the Management Suite")
             Return False
         End If
         ' DeviceModel needs at least two characters; a second character of "1" rejects the device.
-        If DeviceModel.Substring(1, 1) = "1" Then 'This means It's a titles only device
+        If MyMillCom.DeviceModel.Substring(1, 1) = "1" Then 'This means It's a titles only device
             Windows.Forms.MessageBox.Show("Sorry, but your device is not compatible with this program.  Please contact GarviVio Systems for an upgrade.", _
             "Device not compatible...", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return False
         End If
-        If Check_Device_Ready() = False Then
+        If MyMillCom.Check_Device_Ready() = False Then
             Return False
         End If
         Return True
@@ -281,7 +281,7 @@ WaitLoop:
             Me.Invoke(d, New Object() {statustxt})
         Else
             StatusAll.Text = MainStatus & statustxt
-            StatusMode.Text = "(" & DeviceMode & " " & DeviceStatus & ")"
+            StatusMode.Text = "(" & MyMillCom.DeviceMode & " " & MyMillCom.DeviceStatus & ")"
             StatusStrip1.Refresh()
             'Repaint the status strip so that changes are immediately available to the user
         End If
@@ -637,6 +637,7 @@ WaitLoop:
                 ' ".sdt" is appended when the chosen name lacks it.
                 If ExtractExtension(SaveFileDialog1.FileName).ToLower <> ".sdt" Then SaveFileDialog1.FileName = SaveFileDialog1.FileName & ".sdt"
                 Save_Titles_to_File(SaveFileDialog1.FileName)
+                My.Settings.PrevFile = SaveFileDialog1.FileName
             End If
         Catch ex As IO.IOException
             MessageBox.Show(ex.Message, "File IO Error...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -689,6 +690,113 @@ WaitLoop:
         Save_DataBase_to_XML()
         LVCount.Text = ListView1.Items.Count
     End Sub
+
+    Private Sub DeleteAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles DeleteAllToolStripMenuItem.Click
+        ListView1.Items.Clear()
+        Save_List_to_DataBase(ActiveList)
+        Save_DataBase_to_XML()
+        LVCount.Text = ListView1.Items.Count
+    End Sub
+
+    Private Sub GetAndCheckActiveSDTitlesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles GetAndCheckActiveSDTitlesToolStripMenuItem.Click
+        If Check_for_Device() = False Then Exit Sub
+        strTask = "Get Active SD Titles List"
+        If Confirm_User_Task(strTask) = True Then Get_Active_SDTitles()
+    End Sub
+
+    Private Sub MakedCheckedSDTitlesActiveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles MakedCheckedSDTitlesActiveToolStripMenuItem.Click
+        If Check_for_Device() = False Then Exit Sub
+        strTask = "Make Checked SD Titles List Active"
+        If Confirm_User_Task(strTask) = True Then Set_Active_SDTitles()
+    End Sub
+
+    ''' <summary>
+    ''' The unit keeps the number (1-6) of its active list in one byte at bank 255, index 32644.
+    ''' Get checks that list's radio button; any other value checks none anew.
+    ''' </summary>
+    Private Sub Get_Active_SDTitles()
+        Start_BackWorker()
+        If MyMillCom.Put_Unit_in_Slave_Mode(False, True) AndAlso MyMillCom.Set_Flash_Bank(255) AndAlso MyMillCom.Set_Flash_Bank_Index(32644) Then
+            Dim spage As String = MyMillCom.Read_Block_from_Device(1)
+            If spage <> "" Then
+                Dim sdbyte() As Byte = System.Text.Encoding.Default.GetBytes(spage)
+                If sdbyte(0) > 0 And sdbyte(0) < 7 Then
+                    For i As Integer = 0 To RadioButtons.Length - 1
+                        RadioButtons(i).Checked = (i = sdbyte(0) - 1)
+                    Next
+                End If
+            End If
+        End If
+        Normal_Mode()
+        Stop_BackWorker()
+    End Sub
+
+    Private Sub Set_Active_SDTitles()
+        Start_BackWorker()
+        Dim list As Integer = Array.FindIndex(RadioButtons, Function(r) r.Checked)
+        If MyMillCom.Put_Unit_in_Slave_Mode(False, True) AndAlso MyMillCom.Set_Flash_Bank(255) AndAlso MyMillCom.Set_Flash_Bank_Index(32644) Then
+            MyMillCom.Write_Block_to_Device(Chr(list + 1))
+        End If
+        Normal_Mode()
+        Stop_BackWorker()
+    End Sub
+
+    Private Sub PrinterSettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles PrinterSettingsToolStripMenuItem.Click
+        PageSetupDialog1.PageSettings = PrintSettings.DefaultPageSettings
+        PageSetupDialog1.PrinterSettings = PrintSettings
+        If PageSetupDialog1.ShowDialog() = DialogResult.OK Then PrintSettings = PageSetupDialog1.PrinterSettings
+    End Sub
+
+    Private Sub PrintPreviewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles PrintPreviewToolStripMenuItem.Click, PreviewPlaylistToolStripMenuItem.Click
+        Print_List(False)
+    End Sub
+
+    Private Sub PrintToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles PrintToolStripMenuItem.Click, PrintPlaylitsToolStripMenuItem.Click
+        PrintDialog1.PrinterSettings = PrintSettings
+        If PrintDialog1.ShowDialog() = DialogResult.OK Then
+            PrintSettings = PrintDialog1.PrinterSettings
+            Print_List(True)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Prints the active SD card's list, or shows its print preview.
+    ''' </summary>
+    Private Sub Print_List(ByVal print As Boolean)
+        Try
+            Dim MyPrint As New PrintList.PrintList(ListView1, PrintSettings, "SD Titles - SD Card " & (ActiveList + 1))
+            If print Then MyPrint.Print() Else MyPrint.PrintPreview()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Printing error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress, TextBox4.KeyPress
+        ' Sel# takes digits only (TextBox4 while it edits the Sel# column).
+        TT1.Destroy()
+        If sender Is TextBox4 And Not fl_sel Then Exit Sub
+        If Not Char.IsNumber(e.KeyChar) And Asc(e.KeyChar) <> 8 And Asc(e.KeyChar) <> 13 Then
+            e.KeyChar = ""
+            If sender.Text.Length = sender.MaxLength Then Exit Sub
+            TT1.Style = CBalloonToolTip.ttStyleEnum.TTBalloon
+            TT1.Icon = CBalloonToolTip.ttIconType.TTIconError
+            TT1.Title = "Unacceptable Character"
+            TT1.TipText = "You can only type a number here."
+            TT1.PopupOnDemand = True
+            TT1.CreateToolTip(sender.Handle.ToInt32())
+            TT1.Show(sender.SelectionStart * 6, sender.Height - 5, sender.Handle.ToInt32())
+        End If
+    End Sub
+
+    Private Sub TextBox1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.LostFocus, TextBox1.Move, TextBox4.LostFocus, TextBox4.Move, Me.Move
+        TT1.Destroy()
+    End Sub
+
+    Private Sub TextBox1_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.Enter, TextBox2.Enter, TextBox3.Enter
+        TT1.Destroy()
+        sender.SelectAll()
+    End Sub
+
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles AboutToolStripMenuItem.Click
         About.ShowDialog()
     End Sub

@@ -159,6 +159,13 @@ Partial Public Class SDTitles
     ''' is ended explicitly.
     ''' </summary>
     Dim MyThread As System.Threading.Thread
+
+    Private Delegate Sub UpdateProgressDelegate(ByVal progress As Integer)
+    Private Delegate Sub StopProgressDelegate()
+    Private Delegate Sub Disable_ALL_Delegate()
+    Private Delegate Sub Enable_ALL_Delegate()
+    Private Delegate Sub UpdateStatusDelegate(ByVal statustxt As String)
+    Private Delegate Sub UpdateProgress1Delegate(ByVal progress As Integer, ByVal enable As Boolean)
 #End Region
 
 End Class
