@@ -24,6 +24,7 @@ Partial Class MillSuite
         Me.TowerBellsSetupButton = New System.Windows.Forms.Button
         Me.PMCButton = New System.Windows.Forms.Button
         Me.SettingsButton = New System.Windows.Forms.Button
+        Me.TempoTransButton = New System.Windows.Forms.Button
         Me.SDTitlesButton = New System.Windows.Forms.Button
         Me.RecLibButton = New System.Windows.Forms.Button
         Me.SchedulerButton = New System.Windows.Forms.Button
@@ -52,6 +53,7 @@ Partial Class MillSuite
         Me.Tools.Controls.Add(Me.SchedulerButton)
         Me.Tools.Controls.Add(Me.RecLibButton)
         Me.Tools.Controls.Add(Me.SDTitlesButton)
+        Me.Tools.Controls.Add(Me.TempoTransButton)
         Me.Tools.Controls.Add(Me.SettingsButton)
         Me.Tools.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Tools.Name = "Tools"
@@ -100,6 +102,12 @@ Partial Class MillSuite
         Me.SDTitlesButton.Name = "SDTitlesButton"
         Me.SDTitlesButton.Text = "SD Titles"
         '
+        'TempoTransButton
+        '
+        Me.TempoTransButton.AutoSize = True
+        Me.TempoTransButton.Name = "TempoTransButton"
+        Me.TempoTransButton.Text = "Tempo and Transposition"
+        '
         'SettingsButton
         '
         Me.SettingsButton.AutoSize = True
@@ -141,6 +149,7 @@ Partial Class MillSuite
     Friend WithEvents SchedulerButton As System.Windows.Forms.Button
     Friend WithEvents RecLibButton As System.Windows.Forms.Button
     Friend WithEvents SDTitlesButton As System.Windows.Forms.Button
+    Friend WithEvents TempoTransButton As System.Windows.Forms.Button
     Friend WithEvents SettingsButton As System.Windows.Forms.Button
 
 End Class

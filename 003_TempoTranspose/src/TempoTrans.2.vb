@@ -30,6 +30,13 @@ Partial Public Class TempoTrans
     Dim fl_CatEndFound As Boolean = False
     Dim fl_TitleFileCreated As Boolean = False
 
+    Private Delegate Sub UpdateProgressDelegate(ByVal progress As Integer)
+    Private Delegate Sub StopProgressDelegate()
+    Private Delegate Sub Disable_ALL_Delegate()
+    Private Delegate Sub Enable_ALL_Delegate()
+    Private Delegate Sub UpdateStatusDelegate(ByVal statustxt As String)
+    Private Delegate Sub UpdateProgress1Delegate(ByVal progress As Integer, ByVal enable As Boolean)
+
     Public Sub New(ByVal newMillCom As MillCom.MILLENNIUMCOM, ByVal msuite As Object)
         InitializeComponent()
         MyMillCom = newMillCom
@@ -202,6 +209,18 @@ Partial Public Class TempoTrans
             Return False
         End If
         Return True
+    End Function
+
+    Public Function Wait_Device_Ready() As Boolean
+        MyMillCom.Set_Device_Status()
+        While MyMillCom.DeviceStatus <> "Ready"
+            My.Application.DoEvents()
+            If fluserCancel2 Then
+                fluserCancel2 = False
+                Exit While
+            End If
+            MyMillCom.Set_Device_Status()
+        End While
     End Function
 #End Region
 #Region "Status and Progress bar updates and Load/Save User Preferences"

@@ -120,7 +120,7 @@ Partial Public Class TempoTrans
     Private m_SortingColumn As ColumnHeader
     Private m_SortingColumn2 As ColumnHeader
     Private listCollection As ListView.ListViewItemCollection
-    Private PrintSettings As System.Drawing.Printing.PrinterSettings
+    Private PrintSettings As New System.Drawing.Printing.PrinterSettings
     Private MyChngTempo As ChngTempo
 
 #End Region

@@ -9,12 +9,59 @@ Imports PrintList
 Partial Public Class TempoTrans
     Inherits System.Windows.Forms.Form
 
+    Private Sub GetTitlesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GetTitlesToolStripMenuItem.Click
+        If Check_for_Device() = False Then Exit Sub
+        strTask = "Get Titles"
+        If Confirm_User_Task(strTask) = True Then
+            Start_BackWorker()
+            UpdateMainStatus("Getting titles...")
+            Get_Titles()
+            cmbTitleTextSet()
+            Load_Title_File()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Fills the title lookup with the series the unit offers; cmbTitleTextSet then selects one.
+    ''' </summary>
+    Private Sub Set_Title_Lookup()
+        Try
+            cmbTitle_Lookup.Items.Clear()
+            cmbTitle_Lookup.Items.AddRange(Title_Series(MyMillCom.DeviceVoice, MyMillCom.DeviceModel, MyMillSuite.DeviceRecordOption = "Yes", MyMillCom.DeviceSDFATOption = True))
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Selects again the series last chosen (cmbTitleText), or the first when the list lacks it.
+    ''' </summary>
+    Private Sub cmbTitleTextSet()
+        If cmbTitle_Lookup.Items.Count > 0 Then cmbTitle_Lookup.SelectedIndex = Math.Max(0, cmbTitle_Lookup.FindStringExact(cmbTitleText))
+    End Sub
+
+    Private Sub cmbTitle_Lookup_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTitle_Lookup.SelectionChangeCommitted
+        cmbTitleText = cmbTitle_Lookup.SelectedItem
+        Load_Title_File()
+    End Sub
+
+    ''' <summary>
+    ''' Lists in ListView2 the titles of the chosen series from the unit's title file.
+    ''' </summary>
+    Private Sub Load_Title_File()
+        Try
+            UnSortLists2()
+            Load_Titles(ListView2, MyGlobals.RootFileDir + "\" + MyMillSuite.DeviceSerial + ".dtl", cmbTitle_Lookup.Text)
+        Catch ex As Exception
+            MyMillSuite.Exception_Handler(ex)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Reads the title catalog bank by bank into the device's .dtl XML file. Failures are reported
     ''' through MyMillCom.ErrorFlag and ErrorString, not by throwing. Exit Sub still runs the
     ''' Finally block, so Stop_BackWorker runs on every path.
     ''' </summary>
-    Private Sub Get_Titles()
+    Public Sub Get_Titles()
 
         Try
             Dim dev_bank As Integer = 0

@@ -149,6 +149,11 @@ waitnormal:
         End Try
 
     End Sub
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        MyChngTempo = New ChngTempo(Me)
+        MyChngTempo.Show(Me)
+    End Sub
+
     Private Sub Add_Item_to_List(ByVal str() As String)
         Try
             'Here is were is is decided to say OK or delete the string.
@@ -296,7 +301,7 @@ waitnormal:
                 lv1.BeginUpdate()
                 lviTagKey = Nothing
                 flSort1Started = False
-                For Each row In lv1.Items
+                For Each row In New ArrayList(lv1.Items)  ' a copy: on Mono, removing items while walking the list skips some
                     If Not row.Tag Is Nothing Then
                         If row.Tag.ToString.Substring(0, 1) = "s" Then
                             lviTagKey = row.Tag.ToString
@@ -403,7 +408,7 @@ waitnormal:
                 lv2.BeginUpdate()
                 lviTagKey = Nothing
                 flSort3Started = False
-                For Each row In lv2.Items
+                For Each row In New ArrayList(lv2.Items)  ' a copy: on Mono, removing items while walking the list skips some
                     If Not row.Tag Is Nothing Then
                         If row.Tag.ToString.Substring(0, 1) = "s" Then
                             lviTagKey = row.Tag.ToString
@@ -560,6 +565,81 @@ waitnormal:
             Save_File()
         End If
     End Sub
+
+    Private Sub PrinterSettingsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrinterSettingsToolStripMenuItem.Click
+        Try
+            PageSetupDialog1.PageSettings = PrintSettings.DefaultPageSettings
+            PageSetupDialog1.PrinterSettings = PrintSettings
+            PageSetupDialog1.AllowOrientation = True
+            PageSetupDialog1.AllowPaper = True
+            PageSetupDialog1.AllowMargins = True
+            PageSetupDialog1.AllowPrinter = True
+            If PageSetupDialog1.ShowDialog = DialogResult.OK Then
+                PrintSettings = PageSetupDialog1.PrinterSettings
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub PrintPreviewToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintPreviewToolStripMenuItem.Click, PreviewPlaylistToolStripMenuItem.Click
+        Print_List(ListView1, "Change Tempo & Transposition - " & CurFile, False)
+    End Sub
+
+    Private Sub PrintToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintToolStripMenuItem.Click, PrintPlaylitsToolStripMenuItem.Click
+        Print_List(ListView1, "Change Tempo & Transposition - " & CurFile, True)
+    End Sub
+
+    Private Sub TitlesPreviewToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TitlesPreviewToolStripMenuItem.Click, PreviewTitlesToolStripMenuItem.Click
+        Print_List(ListView2, "Device Titles - " & cmbTitle_Lookup.Text, False)
+    End Sub
+
+    Private Sub PrintTitlesToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintTitlesToolStripMenuItem.Click, PrintTitlesToolStripMenuItem1.Click
+        Print_List(ListView2, "Device Titles - " & cmbTitle_Lookup.Text, True)
+    End Sub
+
+    ''' <summary>
+    ''' Prints the list after the print dialog, or shows its print preview.
+    ''' </summary>
+    Private Sub Print_List(ByVal lv As ListView, ByVal title As String, ByVal print As Boolean)
+        Try
+            If print = False Then
+                Dim printare As New PrintList.PrintList(lv, PrintSettings, title)
+                printare.PrintPreview()
+            ElseIf Open_PrintDialog() Then
+                Dim printare As New PrintList.PrintList(lv, PrintSettings, title)
+                printare.Print()
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Printing error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Private Function Open_PrintDialog() As Boolean
+        Try
+            PrintDialog1.PrinterSettings = PrintSettings
+            Dim OldLandscape As Boolean = PrintSettings.DefaultPageSettings.Landscape
+            If PrintDialog1.ShowDialog = DialogResult.OK Then
+                PrintSettings = PrintDialog1.PrinterSettings
+                ' When the orientation changes, the margins turn a quarter turn with the page.
+                If OldLandscape And Not PrintSettings.DefaultPageSettings.Landscape Then
+                    Dim tempPageSettings As System.Drawing.Printing.PageSettings = CType(PrintSettings.DefaultPageSettings.Clone(), System.Drawing.Printing.PageSettings)
+                    PrintSettings.DefaultPageSettings.Margins.Left = tempPageSettings.Margins.Top
+                    PrintSettings.DefaultPageSettings.Margins.Right = tempPageSettings.Margins.Bottom
+                    PrintSettings.DefaultPageSettings.Margins.Top = tempPageSettings.Margins.Right
+                    PrintSettings.DefaultPageSettings.Margins.Bottom = tempPageSettings.Margins.Left
+                ElseIf Not OldLandscape And PrintSettings.DefaultPageSettings.Landscape Then
+                    Dim tempPageSettings As System.Drawing.Printing.PageSettings = CType(PrintSettings.DefaultPageSettings.Clone(), System.Drawing.Printing.PageSettings)
+                    PrintSettings.DefaultPageSettings.Margins.Left = tempPageSettings.Margins.Bottom
+                    PrintSettings.DefaultPageSettings.Margins.Right = tempPageSettings.Margins.Top
+                    PrintSettings.DefaultPageSettings.Margins.Top = tempPageSettings.Margins.Left
+                    PrintSettings.DefaultPageSettings.Margins.Bottom = tempPageSettings.Margins.Right
+                End If
+                Return True
+            End If
+        Catch ex As Exception
+        End Try
+        Return False
+    End Function
 
     Private Sub Save_File()
 

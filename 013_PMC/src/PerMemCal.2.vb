@@ -6,6 +6,70 @@ Imports Globals.MyGlobals
 Partial Public Class PerMemCal
     Inherits System.Windows.Forms.Form
 
+    Private Delegate Sub UpdateProgress1Delegate(ByVal progress As Integer, ByVal enable As Boolean)
+
+    Public Sub Start_BackWorker()
+        ' RunWorkerAsync throws if the worker is already busy; the empty catch makes a second
+        ' start do nothing.
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            MyMillCom.ErrorFlag = False
+            fluserCancel = False
+            MenuStrip1.Enabled = False
+            SplitContainer1.Enabled = False
+            'Start the asynchronous operation.
+            Me.BackgroundWorker1.RunWorkerAsync()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Public Sub Stop_BackWorker()
+        'Ask the BackgroundWorker to abort the excecutation
+        Me.BackgroundWorker1.CancelAsync()
+    End Sub
+
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        Do Until (Me.BackgroundWorker1.CancellationPending = True) Or (fluserCancel = True)
+            Thread.Sleep(50)
+        Loop
+        ' A cancel confirmed at closing sets fluserCancel2, which the device loops check and reset.
+        If fluserCancel Then fluserCancel2 = True
+    End Sub
+
+    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        MainStatus = ""
+        If fluserCancel Then
+            fluserCancel = False
+            Me.StatusAll.Text = "Ready..." & strTask & " canceled!"
+        ElseIf MyMillCom.ErrorFlag Then
+            MyMillCom.ErrorFlag = False
+            Me.StatusAll.Text = "Ready...Error: " & MyMillCom.ErrorString
+        Else
+            Me.StatusAll.Text = "Ready..." & strTask & " completed!"
+        End If
+        strTask = ""
+        UpdateProgress1(0, False)
+        MenuStrip1.Enabled = True
+        SplitContainer1.Enabled = True
+        Me.Cursor = Cursors.Arrow
+    End Sub
+
+    Private Sub UpdateMainStatus(ByVal maintxt As String)
+        MainStatus = maintxt
+        UpdateStatus("")
+    End Sub
+
+    Private Sub UpdateStatus(ByVal statustxt As String)
+        Me.StatusAll.Text = MainStatus & statustxt
+        Me.StatusMode.Text = "(" & MyMillCom.DeviceMode & " " & MyMillCom.DeviceStatus & ")"
+        Me.StatusStrip1.Refresh()
+    End Sub
+
+    Private Sub ClearStatus()
+        Me.StatusMode.Text = ""
+    End Sub
+
     Private Sub UpdateProgress1(ByVal progress As Integer, ByVal enable As Boolean)
         ' Calls from the worker thread are marshalled to the UI thread. Invoke blocks the caller
         ' until the update is done.
@@ -75,7 +139,7 @@ Partial Public Class PerMemCal
 
     End Sub
 
-    Private Sub PerMemCal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PerMemCal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Settings are upgraded once, then the flag is cleared so later starts skip it.
         If My.Settings.CallSettingsUpgrade = True Then
             My.Settings.Upgrade()
@@ -171,7 +235,7 @@ Partial Public Class PerMemCal
         Load_Title_File()
     End Sub
 
-    Private Sub Scheduler_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Scheduler_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim answer As DialogResult
         If BackgroundWorker1.IsBusy Then
             answer = MsgBox("The Program is busy..." & Chr(13) & _
@@ -256,7 +320,7 @@ Start:
 
     End Sub
 
-    Private Sub PerMemCal_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub PerMemCal_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' The options window is closed together with the main form.
         If MyOptions IsNot Nothing Then
             MyOptions.Close()
@@ -267,7 +331,7 @@ Start:
         Me.Close()
     End Sub
 
-    Private Sub CboxSel1_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub CboxSel1_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CboxSel1.KeyPress
         Dim unacceptable_char As Boolean = False
 
         ' Any previous balloon is removed so only one is shown.
@@ -299,20 +363,20 @@ Start:
 
     End Sub
 
-    Private Sub CboxSel1_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CboxSel1_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CboxSel1.LostFocus
         TT1.Destroy()
     End Sub
 
-    Private Sub CboxSel1_Move(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CboxSel1_Move(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CboxSel1.Move
         TT1.Destroy()
     End Sub
 
-    Private Sub PerMemCal_Move(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PerMemCal_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move
         TT1.Destroy()
     End Sub
 
     'Add selection to the event list
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Try
             Dim Str(4) As String
             ' The cap is checked before the mode, so edits are also refused once the list holds

@@ -141,6 +141,8 @@ Partial Public Class PerMemCal
                     lvi.Tag = "s" & Convert.ToString(keycnt)
                     lvi.Name = "s" & Convert.ToString(keycnt)
                     Dim lvtmp As ListViewItem = CType(lvi.Clone, ListViewItem)
+                    ' Mono's Clone drops the sub-item tags.
+                    For k As Integer = 0 To lvi.SubItems.Count - 1 : lvtmp.SubItems(k).Tag = lvi.SubItems(k).Tag : Next
                     lvtmp.Name = lvi.Name
                     listview1Save.Items.Add(lvtmp)
                     keycnt += 1
@@ -203,7 +205,8 @@ Partial Public Class PerMemCal
                 ' with a snapshot key, its selection and column 3 text and tag go to the saved
                 ' copy, so edits made while sorted are kept. Only saved copies marked "x" come
                 ' back, so rows removed while sorted stay removed.
-                For Each lvi As ListViewItem In list.Items
+                ' A copy, because Mono enumerates the live collection and skips a row after each Remove.
+                For Each lvi As ListViewItem In list.Items.Cast(Of ListViewItem).ToArray()
                     If Not (lvi.Tag Is Nothing) Then
                         If lvi.Tag.ToString.Substring(0, 1) = "s" Then
                             s1 = lvi.Tag.ToString
@@ -227,6 +230,7 @@ Partial Public Class PerMemCal
                             ' key and the next sort click tags them afresh.
                             lvi.Tag = Nothing
                             Dim lvtmp As ListViewItem = CType(lvi.Clone, ListViewItem)
+                            For k As Integer = 0 To lvi.SubItems.Count - 1 : lvtmp.SubItems(k).Tag = lvi.SubItems(k).Tag : Next
                             ' Name is set on the clone so the Items(key) lookup on the next line
                             ' finds it.
                             lvtmp.Name = lvi.Name
@@ -258,7 +262,7 @@ Partial Public Class PerMemCal
 
     End Sub
 
-    Private Sub ListView2_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub ListView2_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView2.ColumnClick
         '**********************************************************************
         '   Handles click of any column header in listview2 (Event List)
         '   Sorts listview2 ascending-descending-no sort order
@@ -338,7 +342,8 @@ Partial Public Class PerMemCal
 
                 ' Unlike ListView1, only row membership is restored here. Selection and edits made
                 ' while sorted come from the snapshot copy, not the current rows.
-                For Each lvi As ListViewItem In list.Items
+                ' A copy, because Mono enumerates the live collection and skips a row after each Remove.
+                For Each lvi As ListViewItem In list.Items.Cast(Of ListViewItem).ToArray()
                     If Not (lvi.Tag Is Nothing) Then
                         If lvi.Tag.ToString.Substring(0, 1) = "s" Then
                             s1 = lvi.Tag.ToString
@@ -398,6 +403,26 @@ Partial Public Class PerMemCal
 
         Return False
     End Function
+
+    Private Sub File_Open(ByVal path As String)
+        '**********************************************************************
+        '   Open a file written by Save_File, tags included
+        '**********************************************************************
+        Dim xmlDoc As New Xml.XmlDocument
+        ' Tags such as Chr(9) (September, day 9) or a space (day 20) are whitespace only.
+        xmlDoc.PreserveWhitespace = True
+        xmlDoc.Load(path)
+        ListView1.Items.Clear()
+        UnSortLists()
+        For Each xeEntry As Xml.XmlNode In xmlDoc.SelectNodes("/PMC/Entry")
+            Dim lstV As New ListViewItem(New String() {xeEntry("Month").InnerText, xeEntry("Day").InnerText, xeEntry("Time").InnerText, xeEntry("Selection").InnerText, xeEntry("Title").InnerText})
+            lstV.SubItems(0).Tag = xeEntry("MonthD").InnerText
+            lstV.SubItems(1).Tag = xeEntry("DayD").InnerText
+            lstV.SubItems(2).Tag = xeEntry("TimeD").InnerText
+            lstV.SubItems(3).Tag = xeEntry("SelectionD").InnerText
+            ListView1.Items.Add(lstV)
+        Next
+    End Sub
 
     Private Function File_New() As Boolean
         '**********************************************************************

@@ -16,6 +16,61 @@ Partial Public Class PerMemCal
 
     'local instance data declarations
 
+    Private Sub GetTitlesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GetTitlesToolStripMenuItem.Click
+        strTask = "Get Titles"
+        Start_BackWorker()
+        UpdateMainStatus("Getting titles...")
+        Get_Titles()
+        cmbTitleTextSet()
+        Load_Title_File()
+    End Sub
+
+    ''' <summary>
+    ''' Fills the title lookup with the series the unit offers; cmbTitleTextSet then selects one.
+    ''' </summary>
+    Private Sub Set_Title_Lookup()
+        Try
+            cmbTitle_Lookup.Items.Clear()
+            cmbTitle_Lookup.Items.AddRange(Title_Series(MyMillCom.DeviceVoice, MyMillCom.DeviceModel, MyMillSuite.DeviceRecordOption = "Yes", CBool(MyMillCom.DeviceSDFATOption)))
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Selects again the series last chosen (cmbTitleText), or the first when the list lacks it.
+    ''' </summary>
+    Private Sub cmbTitleTextSet()
+        If cmbTitle_Lookup.Items.Count > 0 Then cmbTitle_Lookup.SelectedIndex = Math.Max(0, cmbTitle_Lookup.FindStringExact(cmbTitleText))
+    End Sub
+
+    Private Sub cmbTitle_Lookup_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTitle_Lookup.SelectionChangeCommitted
+        cmbTitleText = cmbTitle_Lookup.SelectedItem
+        Load_Title_File()
+    End Sub
+
+    ''' <summary>
+    ''' Lists in ListView2 the titles of the chosen series from the unit's title file.
+    ''' </summary>
+    Private Sub Load_Title_File()
+        Try
+            UnSortLists2()
+            Load_Titles(ListView2, MyGlobals.RootFileDir + "\" + MyMillSuite.DeviceSerial + ".dtl", cmbTitle_Lookup.Text)
+        Catch ex As Exception
+            MyMillSuite.Exception_Handler(ex)
+        End Try
+    End Sub
+
+    Private Sub Wait_Device_Ready()
+        'Check to make sure device is ready
+        MyMillCom.Set_Device_Status()
+        Do While Not (MyMillCom.DeviceStatus = "Ready")
+            ' The wait ends on Ready or on a confirmed cancel, which it consumes.
+            My.Application.DoEvents()
+            If fluserCancel2 Then fluserCancel2 = False : Exit Do
+            MyMillCom.Set_Device_Status()
+        Loop
+    End Sub
+
 
     ''' <summary>
     ''' Order matters here: the library banks must be parsed first, because only Process_TitleBlock

@@ -144,7 +144,7 @@ Partial Public Class PerMemCal
     ''' <summary>
     ''' WithEvents, so Handles TT1 handlers attach only once an instance is assigned here.
     ''' </summary>
-    Private WithEvents TT1 As CBalloonToolTip
+    Private WithEvents TT1 As New CBalloonToolTip
 #End Region
 
 #Region "Module Level Variables"
@@ -156,7 +156,7 @@ Partial Public Class PerMemCal
     Private strTask As String
     Private CurFile As String
     Private CurFilePath As String
-    Private SelItems As ArrayList
+    Private SelItems As New ArrayList
     Private MyStatus As String
     Private NodeText As String
     Private cmbTitleText As String
@@ -166,8 +166,8 @@ Partial Public Class PerMemCal
     ''' </summary>
     Public Shared cbox1 As ComboBox
     Private flEdit As Boolean
-    Private listview1Save As ListView
-    Private listview2Save As ListView
+    Private listview1Save As New ListView
+    Private listview2Save As New ListView
     Private m_SortingColumn As ColumnHeader
     Private m_SortingColumn2 As ColumnHeader
     Private flSort1Started As Boolean
