@@ -24,6 +24,7 @@ Partial Class MillSuite
         Me.TowerBellsSetupButton = New System.Windows.Forms.Button
         Me.PMCButton = New System.Windows.Forms.Button
         Me.SettingsButton = New System.Windows.Forms.Button
+        Me.OTEButton = New System.Windows.Forms.Button
         Me.TempoTransButton = New System.Windows.Forms.Button
         Me.SDTitlesButton = New System.Windows.Forms.Button
         Me.RecLibButton = New System.Windows.Forms.Button
@@ -54,6 +55,7 @@ Partial Class MillSuite
         Me.Tools.Controls.Add(Me.RecLibButton)
         Me.Tools.Controls.Add(Me.SDTitlesButton)
         Me.Tools.Controls.Add(Me.TempoTransButton)
+        Me.Tools.Controls.Add(Me.OTEButton)
         Me.Tools.Controls.Add(Me.SettingsButton)
         Me.Tools.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Tools.Name = "Tools"
@@ -108,6 +110,12 @@ Partial Class MillSuite
         Me.TempoTransButton.Name = "TempoTransButton"
         Me.TempoTransButton.Text = "Tempo and Transposition"
         '
+        'OTEButton
+        '
+        Me.OTEButton.AutoSize = True
+        Me.OTEButton.Name = "OTEButton"
+        Me.OTEButton.Text = "One Time Events"
+        '
         'SettingsButton
         '
         Me.SettingsButton.AutoSize = True
@@ -150,6 +158,7 @@ Partial Class MillSuite
     Friend WithEvents RecLibButton As System.Windows.Forms.Button
     Friend WithEvents SDTitlesButton As System.Windows.Forms.Button
     Friend WithEvents TempoTransButton As System.Windows.Forms.Button
+    Friend WithEvents OTEButton As System.Windows.Forms.Button
     Friend WithEvents SettingsButton As System.Windows.Forms.Button
 
 End Class

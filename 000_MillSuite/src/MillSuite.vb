@@ -87,6 +87,11 @@ Public Class MillSuite
 #End Region
 
 #Region "Tools"
+    Private Sub OTEButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OTEButton.Click
+        Dim form As New Global.OTE.OneTimeEvents(MyMillCom, Me)
+        form.Show()
+    End Sub
+
     Private Sub TempoTransButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TempoTransButton.Click
         Dim form As New Global.TempoTranspose.TempoTrans(MyMillCom, Me)
         form.Show()

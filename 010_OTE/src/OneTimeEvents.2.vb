@@ -25,8 +25,6 @@ Partial Public Class OneTimeEvents
 
 	Private m_SortingColumn As ColumnHeader
 	Private m_SortingColumn2 As ColumnHeader
-	Private flSort3Started As Boolean
-	Private list1 As Boolean
 
 
     Private Sub Add_Item_to_List(ByVal str() As String)
@@ -317,6 +315,8 @@ Partial Public Class OneTimeEvents
                     objX.Tag = "s" & Convert.ToString(index)
                     objX.Name = "s" & Convert.ToString(index)
                     objY = objX.Clone
+                    ' Mono's Clone drops the sub-item tags.
+                    For k As Integer = 0 To objX.SubItems.Count - 1 : objY.SubItems(k).Tag = objX.SubItems(k).Tag : Next
 
                     objY.Name = objX.Name
 
@@ -365,7 +365,7 @@ Partial Public Class OneTimeEvents
                 flSort1Started = False
 
                 'go to original list "listview1Save" then temp remove hose item(s) that were user sorted from meat list
-                For Each objY In list.Items
+                For Each objY In New ArrayList(list.Items)  ' a copy: on Mono, removing items while walking the list skips some
                     If objY.Tag IsNot Nothing AndAlso objY.Tag.ToString.Substring(0, 1) = "s" Then
                         itemKey = objY.Tag.ToString
                         If listview1Save.Items.ContainsKey(itemKey) = True Then
@@ -383,6 +383,7 @@ Partial Public Class OneTimeEvents
                     If objN.Tag IsNot Nothing AndAlso objN.Tag.ToString = "x" Then
                         objN.Tag = Nothing
                         objO = objN.Clone
+                        For k As Integer = 0 To objN.SubItems.Count - 1 : objO.SubItems(k).Tag = objN.SubItems(k).Tag : Next
 
                         objO.Name = objN.Name
 
@@ -487,7 +488,7 @@ Partial Public Class OneTimeEvents
                 flSort3Started = False
 
                 'go to original list "listview2Save" then temp remove item(s) that were user sorted from meat list
-                For Each objY In list.Items
+                For Each objY In New ArrayList(list.Items)  ' a copy: on Mono, removing items while walking the list skips some
                     If objY.Tag IsNot Nothing AndAlso objY.Tag.ToString.Substring(0, 1) = "s" Then
                         itemKey = objY.Tag.ToString
                         If listview2Save.Items.ContainsKey(itemKey) = True Then
@@ -563,6 +564,8 @@ Partial Public Class OneTimeEvents
                 ' Any other extension is kept and ".ote" is appended to it. For example,
                 ' "plan.txt" becomes "plan.txt.ote".
                 If ExtractExtension(strFileName).ToLower <> ".ote" Then strFileName += ".ote"
+                My.Settings.FilePath = strFileName
+                My.Settings.Save()
                 CurFilePath = ExtractPath(strFileName)
                 CurFile = ExtractFilename(strFileName)
                 ' The title is set without "*" here, even though nothing has been written yet.
@@ -604,6 +607,135 @@ Partial Public Class OneTimeEvents
 		End If
 		Save_or_SaveAs()
 	End Sub
+
+    Private Function Save_or_SaveAs() As Boolean
+        If Not File.Exists(CurFilePath & CurFile) Then
+            If File_SaveAS_Dialog() Then
+                Save_File()
+            Else
+                Return False
+            End If
+            Return True
+        End If
+        Save_File()
+        Return True
+    End Function
+
+    Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
+        If ListView1.Items.Count = 0 Then
+            Exit Sub
+        End If
+        If File_SaveAS_Dialog() Then
+            Save_File()
+        End If
+    End Sub
+
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
+        ' New first asks to save a changed list; Cancel there keeps the list and opens nothing.
+        NewScheduleToolStripMenuItem_Click(sender, e)
+        If File_Has_Changed() Then Exit Sub
+        OpenFileDialog1.Filter = "CMS Non-recurring event Files (*.ote)|*.ote"
+        OpenFileDialog1.InitialDirectory = MyGlobals.RootFileDir + "\OTE\"
+        If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Try
+                File_Open(OpenFileDialog1.FileName)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End Try
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The .ote file holds the texts of the list's columns, one Entry an event, as the .ctt file of
+    ''' Change Tempo &amp; Transposition does; File_Open rebuilds the tags from them.
+    ''' </summary>
+    Private ReadOnly OTEFields() As String = {"Year", "Month", "Day", "Time", "Selection", "Title"}
+
+    Private Sub Save_File()
+        Try
+            ' if the folder does not exist then don't save it because it must have been deleted
+            If Not Directory.Exists(CurFilePath) Then Exit Sub
+            Dim xmlDoc As New Xml.XmlDocument
+            xmlDoc.AppendChild(xmlDoc.CreateProcessingInstruction("xml", "version='1.0' encoding='UTF-8'"))
+            Dim element As Xml.XmlElement = xmlDoc.AppendChild(xmlDoc.CreateElement("OTE"))
+            For Each row As ListViewItem In ListView1.Items
+                Dim subelement As Xml.XmlElement = element.AppendChild(xmlDoc.CreateElement("Entry"))
+                For i As Integer = 0 To 5
+                    subelement.AppendChild(xmlDoc.CreateElement(OTEFields(i))).InnerText = row.SubItems(i).Text
+                Next
+            Next
+            xmlDoc.Save(CurFilePath & CurFile)
+            File_Saved()
+        Catch ex As Exception
+            File_Changed()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Each event of the file is set in the entry boxes and added as Add adds it, so it gets the tags
+    ''' Add builds. The file is remembered in My.Settings.FilePath and reopened at load.
+    ''' </summary>
+    Private Sub File_Open(ByVal FilePath As String)
+        Dim xmlDoc As New Xml.XmlDocument
+        xmlDoc.Load(FilePath)
+        File_New()
+        For Each XN As Xml.XmlNode In xmlDoc.SelectNodes("/OTE/Entry")
+            ComboBox6.Text = XN("Year").InnerText
+            ComboBox1.Text = XN("Month").InnerText
+            ComboBox2.Text = XN("Day").InnerText
+            Dim tm() As String = XN("Time").InnerText.Split(":"c, " "c)
+            ComboBox3.Text = tm(0)
+            ComboBox4.Text = tm(1)
+            ComboBox5.Text = tm(2)
+            Add_Shown_Event(XN("Selection").InnerText, XN("Title").InnerText)
+        Next
+        CurFilePath = ExtractPath(FilePath)
+        CurFile = ExtractFilename(FilePath)
+        Text = "Non-recurring - " + CurFile
+        My.Settings.FilePath = FilePath
+        My.Settings.Save()
+    End Sub
+
+    ''' <summary>
+    ''' Adds the event the entry boxes show, with this selection and title, as Add does.
+    ''' </summary>
+    Private Sub Add_Shown_Event(ByVal sel As String, ByVal title As String)
+        CboxSel1.Text = sel
+        flEdit = False
+        Add_Item_to_List({ComboBox6.Text, ComboBox1.Text, ComboBox2.Text, ComboBox3.Text & ":" & ComboBox4.Text & " " & ComboBox5.Text, sel, title})
+    End Sub
+
+    Private Sub DeleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
+        If ListView1.SelectedItems.Count = 0 Then Exit Sub
+        For Each item As ListViewItem In New ArrayList(ListView1.SelectedItems)
+            item.Remove()
+        Next
+        UnSortLists()
+        File_Changed()
+    End Sub
+
+    Private Sub MoveUpToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveUpToolStripMenuItem.Click
+        Move_Selected(-1)
+    End Sub
+
+    Private Sub MoveDnToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveDnToolStripMenuItem.Click
+        Move_Selected(1)
+    End Sub
+
+    ''' <summary>
+    ''' Moves the selected event one place up (-1) or down (1); the list order is the order the unit
+    ''' searches the events in, so the moved order becomes the unsorted one.
+    ''' </summary>
+    Private Sub Move_Selected(ByVal offset As Integer)
+        If ListView1.SelectedItems.Count = 0 Then Exit Sub
+        Dim item As ListViewItem = ListView1.SelectedItems(0)
+        Dim index As Integer = item.Index + offset
+        If index < 0 Or index >= ListView1.Items.Count Then Exit Sub
+        item.Remove()
+        ListView1.Items.Insert(index, item)
+        UnSortLists()
+        File_Changed()
+    End Sub
 
     '***************************************************************************************************************************************************************
 

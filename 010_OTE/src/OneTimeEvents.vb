@@ -35,6 +35,8 @@ Partial Public Class OneTimeEvents
     Dim fl_CatEndFound As Boolean = False
     Dim fl_TitleFileCreated As Boolean = False
     Public PrintSettings As New Printing.PrinterSettings
+    Dim cmbTitleText As String
+    Private Const GOODFIRMREV As String = "0405"
 
 
 #Region "Background Worker"
@@ -655,6 +657,30 @@ ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Background
 
     End Sub
 
+
+    ''' <summary>
+    ''' Selecting events turns Add into Edit: the checked parts of the entry boxes (year, month and
+    ''' day, time) then go to every selected event.
+    ''' </summary>
+    Private Sub ListView1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
+        Dim edit As Boolean = ListView1.SelectedItems.Count > 0
+        Button1.Text = IIf(edit, "Edit", "Add")
+        CheckBox1.Visible = edit
+        CheckBox2.Visible = edit
+        CheckBox3.Visible = edit
+    End Sub
+
+    Private Sub HelpTopicsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpTopicsToolStripMenuItem.Click
+        Try
+            Help.ShowHelp(Me, Application.StartupPath & Globals.MyGlobals.HelpFilePath)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Management Suite", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Try
+    End Sub
+
+    Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
+        My.Forms.AboutOTE.ShowDialog()
+    End Sub
 
 #End Region
 
