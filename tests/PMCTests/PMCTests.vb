@@ -9,22 +9,6 @@ Imports MillCom
 ''' </summary>
 Public Class PMCTests
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    ''' <summary>A control, field or private method result of the form by name.</summary>
-    Private Shared Function C(ByVal form As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = form.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(form)
-        Return form.GetType().GetField(name, Flags).GetValue(form)
-    End Function
-
-    Private Shared Sub SetField(ByVal form As Object, ByVal name As String, ByVal value As Object)
-        form.GetType().GetField(name, Flags).SetValue(form, value)
-    End Sub
-
-    Private Shared Function CallPrivate(ByVal form As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return form.GetType().GetMethod(name, Flags).Invoke(form, args)
-    End Function
 
     ''' <summary>The tool's last-file setting (My.Settings.FilePath), which Load opens.</summary>
     Private Shared Sub Set_Last_File(ByVal path As String)
@@ -49,12 +33,12 @@ Public Class PMCTests
     ''' <summary>Picks the entries by their texts and presses Add.</summary>
     Private Shared Sub Add(ByVal f As PMC.PerMemCal, ByVal month As String, ByVal day As String, ByVal hour As String, ByVal minute As String, ByVal ampm As String, ByVal sel As String, ByVal title As String)
         For Each pick In {({"ComboBox1", month}), ({"ComboBox2", day}), ({"ComboBox3", hour}), ({"ComboBox4", minute}), ({"ComboBox5", ampm})}
-            Dim cb As ComboBox = C(f, pick(0))
+            Dim cb As ComboBox = Member(f, pick(0))
             cb.SelectedIndex = cb.FindStringExact(pick(1))
         Next
-        C(f, "CboxSel1").Text = sel
-        C(f, "TextBox1").Text = title
-        C(f, "Button1").PerformClick()
+        Member(f, "CboxSel1").Text = sel
+        Member(f, "TextBox1").Text = title
+        Member(f, "Button1").PerformClick()
     End Sub
 
     Private Shared Function Rows(ByVal lv As ListView) As String()
@@ -69,29 +53,29 @@ Public Class PMCTests
         Dim f = Open_New()
         Add(f, "Sep", "20", "11", "45", "PM", "2009", "Hymn")
         Add(f, "Feb", "3rd Fri", "7", "00", "AM", "0101", "Peal")
-        Assert.Equal({Sep_20, Feb_3rdFri}, Rows(C(f, "ListView1")))
+        Assert.Equal({Sep_20, Feb_3rdFri}, Rows(Member(f, "ListView1")))
         Assert.Equal("Annual Events - Untitled.pmc*", f.Text)
         ' The selection box offers the selections used so far.
-        Assert.Equal({"2009", "0101"}, CType(C(f, "CboxSel1"), ComboBox).Items.Cast(Of String).ToArray())
+        Assert.Equal({"2009", "0101"}, CType(Member(f, "CboxSel1"), ComboBox).Items.Cast(Of String).ToArray())
         f.Dispose()
     End Sub
 
     <Fact>
     Public Sub Tag_and_day_list_rules()
         Dim f = Open_New()
-        Dim days As ComboBox = C(f, "ComboBox2")
+        Dim days As ComboBox = Member(f, "ComboBox2")
         ' Each month lists its dates (Feb 29), then the 35 weekday choices.
         For Each m In {({"Jan", 31}), ({"Feb", 29}), ({"Apr", 30})}
-            C(f, "ComboBox1").SelectedIndex = C(f, "ComboBox1").FindStringExact(m(0))
+            Member(f, "ComboBox1").SelectedIndex = Member(f, "ComboBox1").FindStringExact(m(0))
             Assert.Equal(m(1) + 35, days.Items.Count)
             Assert.Equal(0, days.SelectedIndex)
         Next
         ' Hours 10-12 add &H10 to the AM (&H80) or PM (&HA0) byte.
         Add(f, "Dec", "Last Sat", "12", "30", "AM", "9999", "")
-        Assert.Equal("Dec=" & Chr(&H12) & "|Last Sat=" & Chr(&HE7) & "|12:30 AM=" & Chr(&H92) & Chr(&H30) & "|9999=" & Chr(&H99) & Chr(&H99) & "|=", Rows(C(f, "ListView1"))(0))
+        Assert.Equal("Dec=" & Chr(&H12) & "|Last Sat=" & Chr(&HE7) & "|12:30 AM=" & Chr(&H92) & Chr(&H30) & "|9999=" & Chr(&H99) & Chr(&H99) & "|=", Rows(Member(f, "ListView1"))(0))
         ' A selection that is not a number adds nothing.
         Add(f, "Dec", "1", "1", "00", "AM", "12ab", "")
-        Assert.Equal(1, C(f, "ListView1").Items.Count)
+        Assert.Equal(1, Member(f, "ListView1").Items.Count)
         f.Dispose()
     End Sub
 
@@ -99,10 +83,10 @@ Public Class PMCTests
     Public Sub Selection_box_takes_digits_only()
         Dim f = Open_New()
         Dim letter As New KeyPressEventArgs("x"c)
-        CallPrivate(f, "CboxSel1_KeyPress", C(f, "CboxSel1"), letter)
+        Run(f, "CboxSel1_KeyPress", Member(f, "CboxSel1"), letter)
         Assert.Equal(Chr(0), letter.KeyChar)
         Dim digit As New KeyPressEventArgs("7"c)
-        CallPrivate(f, "CboxSel1_KeyPress", C(f, "CboxSel1"), digit)
+        Run(f, "CboxSel1_KeyPress", Member(f, "CboxSel1"), digit)
         Assert.Equal("7"c, digit.KeyChar)
         f.Close()
     End Sub
@@ -112,18 +96,18 @@ Public Class PMCTests
         Dim f = Open_New()
         Add(f, "Sep", "20", "11", "45", "PM", "2009", "Hymn")
         Add(f, "Feb", "3rd Fri", "7", "00", "AM", "0101", "Peal")
-        Dim lv As ListView = C(f, "ListView1")
+        Dim lv As ListView = Member(f, "ListView1")
         For Each expected In {({Feb_3rdFri, Sep_20}), ({Sep_20, Feb_3rdFri}), ({Sep_20, Feb_3rdFri})}
-            CallPrivate(f, "ListView1_ColumnClick", lv, New ColumnClickEventArgs(3))
+            Run(f, "ListView1_ColumnClick", lv, New ColumnClickEventArgs(3))
             Assert.Equal(expected, Rows(lv))
         Next
         Assert.Equal("Selection", lv.Columns(3).Text)
         ' The title list sorts the same way, by any column.
-        Dim titles As ListView = C(f, "ListView2")
+        Dim titles As ListView = Member(f, "ListView2")
         titles.Items.Add(New ListViewItem({"0102", "Wedding Peal", "Bell Ringing/Special"}))
         titles.Items.Add(New ListViewItem({"0101", "Evening Hymn", "Bell Ringing/Special"}))
         For Each first In {"0101", "0102", "0102"}
-            CallPrivate(f, "ListView2_ColumnClick", titles, New ColumnClickEventArgs(1))
+            Run(f, "ListView2_ColumnClick", titles, New ColumnClickEventArgs(1))
             Assert.Equal(first, titles.Items(0).Text)
         Next
         Assert.Equal(2, titles.Items.Count)
@@ -138,11 +122,11 @@ Public Class PMCTests
         Dim dir As String = NewTempDir() & Path.DirectorySeparatorChar
         SetField(f, "CurFilePath", dir)
         SetField(f, "CurFile", "year.pmc")
-        CallPrivate(f, "Save_File")
+        Run(f, "Save_File")
         Assert.Equal("Annual Events - year.pmc", f.Text)
         ' Save on a file that exists writes without asking.
         Add(f, "Feb", "3rd Fri", "7", "00", "AM", "0101", "Peal")
-        C(f, "SaveToolStripMenuItem").PerformClick()
+        Member(f, "SaveToolStripMenuItem").PerformClick()
         Assert.Equal("Annual Events - year.pmc", f.Text)
         Dim doc As New XmlDocument
         doc.Load(dir & "year.pmc")
@@ -151,10 +135,10 @@ Public Class PMCTests
 
         Dim g = Open(OpenUnit())
         Assert.Equal("Annual Events - year.pmc", g.Text)
-        Assert.Equal({Sep_20, Feb_3rdFri}, Rows(C(g, "ListView1")))
+        Assert.Equal({Sep_20, Feb_3rdFri}, Rows(Member(g, "ListView1")))
         ' New (nothing changed, so no question) empties the list.
-        C(g, "NewScheduleToolStripMenuItem").PerformClick()
-        Assert.Equal(0, C(g, "ListView1").Items.Count)
+        Member(g, "NewScheduleToolStripMenuItem").PerformClick()
+        Assert.Equal(0, Member(g, "ListView1").Items.Count)
         Assert.Equal("Annual Events - Untitled.pmc", g.Text)
         g.Close()
     End Sub
@@ -178,11 +162,11 @@ Public Class PMCTests
             Assert.True(unit.Write_Block_to_Device(catalog.Substring(i, Math.Min(256, catalog.Length - i))))
         Next
 
-        C(f, "GetTitlesToolStripMenuItem").PerformClick()
-        Do While C(f, "BackgroundWorker1").IsBusy
+        Member(f, "GetTitlesToolStripMenuItem").PerformClick()
+        Do While Member(f, "BackgroundWorker1").IsBusy
             Application.DoEvents()
         Loop
-        Assert.Equal("Ready...Get Titles completed!", C(f, "StatusAll").Text)
+        Assert.Equal("Ready...Get Titles completed!", Member(f, "StatusAll").Text)
 
         Dim doc As New XmlDocument
         doc.Load(Path.Combine(Globals.MyGlobals.RootFileDir, unit.DeviceSerial & ".dtl"))
@@ -192,19 +176,19 @@ Public Class PMCTests
         Assert.Equal(3, doc.SelectNodes("/LibraryTitles/RecSelection").Count)
 
         ' The lookup offers the unit's series (voice B1) and lists the titles of the chosen one.
-        Dim lookup As ComboBox = C(f, "cmbTitle_Lookup")
+        Dim lookup As ComboBox = Member(f, "cmbTitle_Lookup")
         Assert.Equal("Full Carillon Music", lookup.Text)
-        Assert.Equal({"3101=|Evening Hymn=|Full Carillon Music=", "0101=|Evening Hymn=|Full Carillon Music="}, Rows(C(f, "ListView2")))
+        Assert.Equal({"3101=|Evening Hymn=|Full Carillon Music=", "0101=|Evening Hymn=|Full Carillon Music="}, Rows(Member(f, "ListView2")))
         lookup.SelectedIndex = lookup.FindStringExact("Bell Ringing/Special")
-        CallPrivate(f, "cmbTitle_Lookup_SelectionChangeCommitted", lookup, EventArgs.Empty)
-        Assert.Equal({"0102=|Wedding Peal=|Bell Ringing/Special="}, Rows(C(f, "ListView2")))
+        Run(f, "cmbTitle_Lookup_SelectionChangeCommitted", lookup, EventArgs.Empty)
+        Assert.Equal({"0102=|Wedding Peal=|Bell Ringing/Special="}, Rows(Member(f, "ListView2")))
         f.Close()
     End Sub
 
     <Fact>
     Public Sub Close_without_changes_closes_the_options_too()
         Dim f = Open_New()
-        Dim options As Form = C(f, "MyOptions")
+        Dim options As Form = Member(f, "MyOptions")
         Assert.IsType(Of PMC.PMCOptions)(options)
         f.Close()
         Assert.True(f.IsDisposed)

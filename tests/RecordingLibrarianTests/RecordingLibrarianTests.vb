@@ -12,27 +12,10 @@ Imports RecordingLibrarian
 ''' </summary>
 Public Class RecordingLibrarianTests
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    Private Shared Function C(ByVal form As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = form.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(form)
-        Return form.GetType().GetField(name, Flags).GetValue(form)
-    End Function
-
-    Private Shared Function Run(ByVal form As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return form.GetType().GetMethod(name, Flags).Invoke(form, args)
-    End Function
 
     Private Shared Sub Pump(ByVal ms As Integer)
         Dim sw = Stopwatch.StartNew()
         Do While sw.ElapsedMilliseconds < ms
-            Application.DoEvents()
-        Loop
-    End Sub
-
-    Private Shared Sub WaitIdle(ByVal f As Form)
-        Do While C(f, "BackgroundWorker1").IsBusy
             Application.DoEvents()
         Loop
     End Sub
@@ -46,10 +29,10 @@ Public Class RecordingLibrarianTests
         suite.Get_Unknown_Configurations_Click(Nothing, Nothing)
         Dim f As New RecLib(unit, suite)
         f.Show()
-        Do While CType(C(f, "ListView1"), ListView).Items.Count = 0
+        Do While CType(Member(f, "ListView1"), ListView).Items.Count = 0
             Application.DoEvents()
         Loop
-        WaitIdle(f)
+        WaitWorker(f)
         Return f
     End Function
 
@@ -73,7 +56,7 @@ Public Class RecordingLibrarianTests
     End Sub
 
     Private Shared Function Rows(ByVal f As RecLib) As String()
-        Return CType(C(f, "ListView1"), ListView).Items.Cast(Of ListViewItem)().Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(4).Select(Function(s) s.Text.TrimEnd()))).ToArray()
+        Return CType(Member(f, "ListView1"), ListView).Items.Cast(Of ListViewItem)().Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(4).Select(Function(s) s.Text.TrimEnd()))).ToArray()
     End Function
 
     <Fact>
@@ -100,14 +83,14 @@ Public Class RecordingLibrarianTests
         NewRootDir()
         Dim unit = OpenUnit()
         Dim f = Open(unit)
-        Dim lv = CType(C(f, "ListView1"), ListViewEx.ListViewEx)
-        C(f, "CheckBox1").Checked = True
-        WaitIdle(f)
+        Dim lv = CType(Member(f, "ListView1"), ListViewEx.ListViewEx)
+        Member(f, "CheckBox1").Checked = True
+        WaitWorker(f)
 
         ' Title and random category of 8001 through the cell editors, then 8002 marked erased.
-        Edit(f, lv, 1, 1, Sub() C(f, "TextBox4").Text = "Carol of the Bells")
-        Edit(f, lv, 1, 2, Sub() C(f, "ComboBox1").SelectedItem = "Advent")
-        Edit(f, lv, 2, 3, Sub() C(f, "ComboBox2").SelectedItem = "Yes")
+        Edit(f, lv, 1, 1, Sub() Member(f, "TextBox4").Text = "Carol of the Bells")
+        Edit(f, lv, 1, 2, Sub() Member(f, "ComboBox1").SelectedItem = "Advent")
+        Edit(f, lv, 2, 3, Sub() Member(f, "ComboBox2").SelectedItem = "Yes")
         Assert.Equal("Title Changed, Random Changed", lv.Items(1).SubItems(4).Text)
         Assert.Equal("Erasing Selection", lv.Items(2).SubItems(4).Text)
 
@@ -115,7 +98,7 @@ Public Class RecordingLibrarianTests
         Run(f, "Start_BackWorker")
         Run(f, "Save_Librarian_Changes_to_Device")
         Run(f, "Start_Get_Titles")
-        WaitIdle(f)
+        WaitWorker(f)
 
         Dim bank = CInt(unit.DeviceUBankBeg)
         Dim cells = Read_Block(unit, bank, 0, 15)
@@ -123,7 +106,7 @@ Public Class RecordingLibrarianTests
         Assert.Equal(0, cells(10) And &H4)         ' erased
         Assert.Equal("Carol of the Bells  ", Encoding.Default.GetString(Read_Block(unit, bank, 10260, 20)))
         Assert.Equal("Welcome Peal        ", Encoding.Default.GetString(Read_Block(unit, bank, 10240, 20)))
-        C(f, "CheckBox1").Checked = False
+        Member(f, "CheckBox1").Checked = False
         Assert.Equal({"8000|Welcome Peal|NA|NA", "8001|Carol of the Bells|Advent|No"}, Rows(f))
         f.Close()
     End Sub
@@ -133,7 +116,7 @@ Public Class RecordingLibrarianTests
         lv.Items(row).Selected = True
         Run(f, "ListView1_SubItemClicked", lv, New ListViewEx.SubItemEventArgs(lv.Items(row), col))
         change()
-        lv.GetType().GetMethod("EndEditing", Flags).Invoke(lv, New Object() {True})
+        Run(lv, "EndEditing", True)
         lv.Items(row).Selected = False
     End Sub
 
@@ -144,7 +127,7 @@ Public Class RecordingLibrarianTests
         ' Slot 3: an erased recording (bit 2 clear).
         Write_Block(unit, CInt(unit.DeviceUBankBeg), 15, {&HE0, 0, 0, 0, 0})
         Dim f = Open(unit)
-        Dim menu = C(f, "ShowErasedSelectionsToolStripMenuItem")
+        Dim menu = Member(f, "ShowErasedSelectionsToolStripMenuItem")
         Assert.Equal(3, Rows(f).Length)
 
         menu.Checked = True
@@ -160,9 +143,9 @@ Public Class RecordingLibrarianTests
         Dim unit = OpenUnit()
         Dim f = Open(unit)
         Run(f, "Get_Display")
-        Assert.StartsWith("Ready", C(f, "Label5").Text)
-        Assert.StartsWith("Vol  5", C(f, "Label3").Text)
-        Assert.Equal(Color.Yellow, C(f, "OutsideLight").FillColor)
+        Assert.StartsWith("Ready", Member(f, "Label5").Text)
+        Assert.StartsWith("Vol  5", Member(f, "Label3").Text)
+        Assert.Equal(Color.Yellow, Member(f, "OutsideLight").FillColor)
 
         Run(f, "OutsideLight_Click", Nothing, EventArgs.Empty)
         Run(f, "Get_Display")
@@ -171,7 +154,7 @@ Public Class RecordingLibrarianTests
         unit.Get_Device_Display()
         Assert.False(unit.DisplayOutsideLight)
         Assert.False(unit.DisplayInsideLight)
-        Assert.Equal(Color.FromArgb(64, 64, 0), C(f, "InsideLight").FillColor)
+        Assert.Equal(Color.FromArgb(64, 64, 0), Member(f, "InsideLight").FillColor)
         Run(f, "OutsideLight_Click", Nothing, EventArgs.Empty)
         Run(f, "Get_Display")
         unit.Get_Device_Display()
@@ -190,17 +173,17 @@ Public Class RecordingLibrarianTests
         Dim unit = OpenUnit()
         Dim f = Open(unit)
         ' F1 is key "1"; Button2 sends CANCEL where it reads "Cancel".
-        C(f, "Button6").Text = "Yes"
+        Member(f, "Button6").Text = "Yes"
         Run(f, "Button6_Click", Nothing, EventArgs.Empty)
         Run(f, "Send_Key")
         Assert.Equal(CStr(AscW("1"c)), unit.Get_Key_Press())
-        Assert.True(C(f, "flSaveBuffer"))
-        C(f, "Button2").Text = "Cancel"
+        Assert.True(Member(f, "flSaveBuffer"))
+        Member(f, "Button2").Text = "Cancel"
         Run(f, "Button2_Click", Nothing, EventArgs.Empty)
         Run(f, "Send_Key")
         Assert.Equal(CStr(AscW("C"c)), unit.Get_Key_Press())
 
-        Dim lv = CType(C(f, "ListView1"), ListView)
+        Dim lv = CType(Member(f, "ListView1"), ListView)
         lv.Items(1).Selected = True
         Run(f, "PlaySelectionToolStripMenuItem_Click", Nothing, EventArgs.Empty)
         unit.Set_Device_Status()
@@ -250,7 +233,7 @@ Public Class RecordingLibrarianTests
         Assert.Equal(0, Run(f, "Check_Midi_File", Midi(120, 600000)))
         Assert.True(Run(f, "Put_Midi_in_Device"))
         Run(f, "Stop_BackWorker")
-        WaitIdle(f)
+        WaitWorker(f)
 
         ' Four lead bytes, the events from the first note on through FF 2F, then zeros.
         Dim data() As Byte = {&H90, &H78, 0, 30, &H90, &H3C, &H40, &H78, &H80, &H3C, 0, 0, &HFF, &H2F, 0}
@@ -270,7 +253,7 @@ Public Class RecordingLibrarianTests
         Assert.Equal(1, Answered(Function() Run(f, "Check_Midi_File", Midi(120, 600000, format:=1))))
         Assert.Equal(54, Answered(Function() Run(f, "Check_Midi_File", Midi(120, 600000, notes:=False))))
         Run(f, "Stop_BackWorker")
-        WaitIdle(f)
+        WaitWorker(f)
         f.Close()
     End Sub
 
@@ -285,11 +268,11 @@ Public Class RecordingLibrarianTests
         Dim converted = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\MillSuite\tempMidifile.MID"
         Assert.Equal(0, Run(f, "Check_Midi_File", converted))
         ' The note is two half steps up, its off now a zero-velocity note on.
-        Dim buffer As Byte() = Encoding.Default.GetBytes(CStr(C(f, "MidiStr")))
+        Dim buffer As Byte() = Encoding.Default.GetBytes(CStr(Member(f, "MidiStr")))
         Assert.Equal(New Byte() {&H90, &H3E, &H40}, buffer.Skip(4).Take(3).ToArray())
         Assert.Contains(Encoding.Default.GetString({&H3E, 0}), Encoding.Default.GetString(buffer, 7, 6))
         Run(f, "Stop_BackWorker")
-        WaitIdle(f)
+        WaitWorker(f)
         f.Close()
     End Sub
 

@@ -9,22 +9,11 @@ Imports MillCom
 Public Class RemoteControlTests
     Implements IDisposable
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
     Private Shared ReadOnly Dim_ As Color = Color.FromArgb(64, 64, 0)
 
     ''' <summary>The part's My.Settings (a Friend class), late-bound.</summary>
     Private Shared ReadOnly Settings As Object =
         GetType(RemoteControl.RemoteControl).Assembly.GetType("RemoteControl.My.MySettings").GetProperty("Default").GetValue(Nothing)
-
-    Private Shared Function Member(ByVal o As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = o.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(o)
-        Return o.GetType().GetField(name, Flags).GetValue(o)
-    End Function
-
-    Private Shared Sub Run(ByVal o As Object, ByVal method As String, ParamArray args() As Object)
-        o.GetType().GetMethod(method, Flags).Invoke(o, args)
-    End Sub
 
     Private Shared Sub WaitFor(ByVal done As Func(Of Boolean), Optional ByVal ms As Integer = 5000)
         Dim sw As Stopwatch = Stopwatch.StartNew()

@@ -12,17 +12,6 @@ Imports SDTitleLoader
 ''' </summary>
 Public Class SDTitleLoaderTests
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    Private Shared Function C(ByVal form As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = form.GetType().GetProperty(name, Flags)
-        If p IsNot Nothing Then Return p.GetValue(form)
-        Return form.GetType().GetField(name, Flags).GetValue(form)
-    End Function
-
-    Private Shared Function Run(ByVal form As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return form.GetType().GetMethod(name, Flags).Invoke(form, args)
-    End Function
 
     Private Shared Function Open(ByVal unit As MILLENNIUMCOM) As SDTitles
         Dim f As New SDTitles(unit, NewSuite(unit))
@@ -32,14 +21,14 @@ Public Class SDTitleLoaderTests
     End Function
 
     Private Shared Sub Add(ByVal f As SDTitles, ByVal sel As String, ByVal top As String, ByVal bottom As String)
-        C(f, "TextBox1").Text = sel
-        C(f, "TextBox2").Text = top
-        C(f, "TextBox3").Text = bottom
+        Member(f, "TextBox1").Text = sel
+        Member(f, "TextBox2").Text = top
+        Member(f, "TextBox3").Text = bottom
         Run(f, "CMDAddTitle_Click", Nothing, EventArgs.Empty)
     End Sub
 
     Private Shared Function Rows(ByVal f As SDTitles) As String()
-        Return CType(C(f, "ListView1"), ListView).Items.Cast(Of ListViewItem)().Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(3).Select(Function(s) s.Text))).ToArray()
+        Return CType(Member(f, "ListView1"), ListView).Items.Cast(Of ListViewItem)().Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(3).Select(Function(s) s.Text))).ToArray()
     End Function
 
     ''' <summary>The rows of one card's table in the hidden store.</summary>
@@ -61,10 +50,10 @@ Public Class SDTitleLoaderTests
         Assert.Equal(1, Rows(f).Length)
 
         ' The top line edited in place, kept when the list loses focus.
-        Dim lv = CType(C(f, "ListView1"), ListViewEx.ListViewEx)
+        Dim lv = CType(Member(f, "ListView1"), ListViewEx.ListViewEx)
         Run(f, "ListView1_SubItemClicked", lv, New ListViewEx.SubItemEventArgs(lv.Items(0), 1))
-        C(f, "TextBox4").Text = "morning hymn"
-        lv.GetType().GetMethod("EndEditing", Flags).Invoke(lv, New Object() {True})
+        Member(f, "TextBox4").Text = "morning hymn"
+        Run(lv, "EndEditing", True)
         Run(f, "ListView1_LostFocus", lv, EventArgs.Empty)
         Assert.Equal({"6001|Morning hymn|Choir"}, Stored(1))
 
@@ -87,7 +76,7 @@ Public Class SDTitleLoaderTests
         Add(f, "6001", "One", "")
         Add(f, "6002", "Two", "")
         Add(f, "6003", "Three", "")
-        Dim lv = CType(C(f, "ListView1"), ListView)
+        Dim lv = CType(Member(f, "ListView1"), ListView)
         lv.Items(1).Selected = True
         Run(f, "DeleteToolStripMenuItem_Click", Nothing, EventArgs.Empty)
         Assert.Equal({"6001|One|", "6002|Two|"}, Stored(1))
@@ -124,9 +113,9 @@ Public Class SDTitleLoaderTests
         Assert.Equal(3, Active_Byte(unit, Nothing))
         Active_Byte(unit, 5)
         Run(f, "Get_Active_SDTitles")
-        Dim checks = Enumerable.Range(1, 6).Select(Function(i) CBool(C(f, "RadioButton" & i).Checked)).ToArray()
+        Dim checks = Enumerable.Range(1, 6).Select(Function(i) CBool(Member(f, "RadioButton" & i).Checked)).ToArray()
         Assert.Equal({False, False, False, False, True, False}, checks)
-        Do While C(f, "BackgroundWorker1").IsBusy
+        Do While Member(f, "BackgroundWorker1").IsBusy
             Application.DoEvents()
         Loop
         f.Close()

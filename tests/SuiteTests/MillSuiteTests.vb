@@ -18,10 +18,7 @@ Public Class MillSuiteTests
             Assert.Same(suite.MyMillCom, tool.MyMillCom)
             Assert.Same(suite, tool.MyMillSuite)
             ' Backup reads the unit when it opens: let it finish before closing.
-            Dim worker As ComponentModel.BackgroundWorker = CType(tool.GetType().GetField("_BackgroundWorker1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(tool), ComponentModel.BackgroundWorker)
-            Do
-                Windows.Forms.Application.DoEvents()
-            Loop While worker.IsBusy
+            WaitWorker(tool)
             tool.Close()
             suite.MyMillCom.Close_Device()
         End Using

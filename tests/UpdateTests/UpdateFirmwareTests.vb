@@ -31,7 +31,7 @@ Public Class UpdateFirmwareTests
             Dim suite = NewSuite(unit)
             Using form As New UpdateFirmware.UpdateFirmware(unit, suite, False)
                 form.Show()
-                Using New Answerer(FirmwareFile(Path.Combine(NewTempDir(), "22010801.fir"), 4), DialogResult.OK)
+                Using New DialogAnswers(FirmwareFile(Path.Combine(NewTempDir(), "22010801.fir"), 4), DialogResult.OK) With {.Otherwise = DialogResult.OK}
                     Run(form, "CMDPMCUpdate_Click", form, EventArgs.Empty)
                     WaitWorker(form)
                 End Using
@@ -55,12 +55,12 @@ Public Class UpdateFirmwareTests
         Dim unit As MILLENNIUMCOM = OpenUnit()
         Try
             Using form As New UpdateFirmware.UpdateFirmware(unit, NewSuite(unit), False)
-                Using answers As New Answerer(DialogResult.Yes, DialogResult.No)
+                Using answers As New DialogAnswers(DialogResult.Yes, DialogResult.No) With {.Otherwise = DialogResult.OK}
                     Assert.False(CBool(Run(form, "Confirm_User_Task", "Manually Update Firmware", "/f/22010611.pir")))
                     Assert.Equal(2, answers.Shown.Count)
                     Assert.All(answers.Shown, Sub(s) Assert.Contains("WARNING", s))
                 End Using
-                Using answers As New Answerer(DialogResult.OK)
+                Using answers As New DialogAnswers(DialogResult.OK) With {.Otherwise = DialogResult.OK}
                     Assert.True(CBool(Run(form, "Confirm_User_Task", "Manually Update Firmware", "/f/22010801.fir")))
                     Assert.StartsWith("Management Suite: Confirm", answers.Shown.Single())
                 End Using
@@ -79,7 +79,7 @@ Public Class UpdateFirmwareTests
             File.WriteAllBytes(Path.Combine(dir, "22010801.fir"), New Byte(999) {})
             FirmwareFile(Path.Combine(dir, "22010802.fir"), 3)
             FirmwareFile(Path.Combine(dir, "21000801.fir"), 4)
-            Using form As New UpdateFirmware.UpdateFirmware(unit, NewSuite(unit), False), answers As New Answerer()
+            Using form As New UpdateFirmware.UpdateFirmware(unit, NewSuite(unit), False), answers As New DialogAnswers() With {.Otherwise = DialogResult.OK}
                 form.Show()
                 For Each c In {("22010801.fir", "File is corrupt"), ("22010802.fir", "File Not Valid"), ("21000801.fir", "File not valid")}
                     Run(form, "PMC_All_Flash", Path.Combine(dir, c.Item1))
@@ -105,7 +105,7 @@ Public Class UpdateFirmwareTests
             For Each name In {"22010801.fir", "22010905.fir", "21001299.fir", "22011099x.pir", "22010611.fir"}
                 File.WriteAllBytes(folder & name, {0})
             Next
-            Using form As New UpdateFirmware.UpdateFirmware(unit, NewSuite(unit), False), answers As New Answerer(DialogResult.Cancel)
+            Using form As New UpdateFirmware.UpdateFirmware(unit, NewSuite(unit), False), answers As New DialogAnswers(DialogResult.Cancel) With {.Otherwise = DialogResult.OK}
                 form.Show()
                 Run(form, "CMDAutoUpdate_Click", form, EventArgs.Empty)
                 WaitWorker(form)
@@ -121,7 +121,7 @@ Public Class UpdateFirmwareTests
     Public Sub Load_almanac_writes_only_into_a_blank_season_bank()
         Dim unit As MILLENNIUMCOM = OpenUnit()
         Try
-            Using form As New UpdateFirmware.UpdateFirmware(unit, NewSuite(unit), False), answers As New Answerer()
+            Using form As New UpdateFirmware.UpdateFirmware(unit, NewSuite(unit), False), answers As New DialogAnswers() With {.Otherwise = DialogResult.OK}
                 form.Show()
                 For Each seed In {1, 2}
                     File.WriteAllBytes(Almanac, Pattern(seed).Take(300).ToArray())
@@ -141,7 +141,7 @@ Public Class UpdateFirmwareTests
     Public Sub Help_and_About_dialogs_show_their_text()
         Dim unit As MILLENNIUMCOM = OpenUnit()
         Try
-            Using uf As New UpdateFirmware.UpdateFirmware(unit, NewSuite(unit), False), ul As New UpdateLibrary.UpdateLibrary(unit, NewSuite(unit)), answers As New Answerer()
+            Using uf As New UpdateFirmware.UpdateFirmware(unit, NewSuite(unit), False), ul As New UpdateLibrary.UpdateLibrary(unit, NewSuite(unit)), answers As New DialogAnswers() With {.Otherwise = DialogResult.OK}
                 Run(uf, "PMC_Help_Click", uf, EventArgs.Empty)
                 Run(uf, "AboutToolStripMenuItem_Click", uf, EventArgs.Empty)
                 Run(ul, "AboutToolStripMenuItem_Click", ul, EventArgs.Empty)

@@ -40,7 +40,7 @@ Public Class UpdateLibraryTests
 
     ''' <summary>Update Library with the dialogs answered: by default the file picked, the update confirmed.</summary>
     Private Shared Sub ManualUpdate(ByVal form As UpdateLibrary.UpdateLibrary, ByVal ParamArray answers() As Object)
-        Using New Answerer(If(answers.Length > 1, answers, {answers(0), DialogResult.OK}))
+        Using New DialogAnswers(If(answers.Length > 1, answers, {answers(0), DialogResult.OK})) With {.Otherwise = DialogResult.OK}
             Run(form, "CMDPMCUpdate_Click", form, EventArgs.Empty)
             WaitWorker(form)
         End Using
@@ -94,7 +94,7 @@ Public Class UpdateLibraryTests
         Dim unit As MILLENNIUMCOM = OpenUnit()
         Try
             Dim before As Byte() = ImageBank(0)
-            Using form As New UpdateLibrary.UpdateLibrary(unit, NewSuite(unit)), answers As New Answerer()
+            Using form As New UpdateLibrary.UpdateLibrary(unit, NewSuite(unit)), answers As New DialogAnswers() With {.Otherwise = DialogResult.OK}
                 form.Show()
                 For Each c In {({"plain.cfo", "67584"}, "File not valid for this device!"),
                                ({"short.cfo", "1000"}, "File is corrupt!"),
@@ -126,7 +126,7 @@ Public Class UpdateLibraryTests
                 File.WriteAllBytes(folder & name, {0})
                 File.SetLastWriteTime(folder & name, If(name.Contains("old"), #1/1/2020#, #1/1/2024#))
             Next
-            Using form As New UpdateLibrary.UpdateLibrary(unit, NewSuite(unit)), answers As New Answerer(DialogResult.Cancel)
+            Using form As New UpdateLibrary.UpdateLibrary(unit, NewSuite(unit)), answers As New DialogAnswers(DialogResult.Cancel) With {.Otherwise = DialogResult.OK}
                 form.Show()
                 Run(form, "CMDAutoUpdate_Click", form, EventArgs.Empty)
                 WaitWorker(form)

@@ -2,12 +2,12 @@ Imports System.Reflection
 Imports MillCom
 
 ''' <summary>
-''' What the tests of Change Tempo &amp; Transposition and of One Time Events share: a form's
-''' private members, and a title catalog in the stand-in for Get Titles.
+''' What the tool tests share: a form's private members (controls, fields, methods), and a title
+''' catalog in the stand-in for Get Titles.
 ''' </summary>
 Public Module FormHelpers
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
 
     Public Function Member(ByVal o As Object, ByVal name As String) As Object
         Dim p As PropertyInfo = o.GetType().GetProperty(name, Flags)
@@ -22,6 +22,18 @@ Public Module FormHelpers
     Public Function Run(ByVal o As Object, ByVal method As String, ParamArray args() As Object) As Object
         Return o.GetType().GetMethod(method, Flags).Invoke(o, args)
     End Function
+
+    ''' <summary>Pumps messages until the form's worker has stopped and its completion has run.</summary>
+    Public Sub WaitWorker(ByVal form As Form)
+        Dim bw As ComponentModel.BackgroundWorker = CType(Member(form, "BackgroundWorker1"), ComponentModel.BackgroundWorker)
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        While bw.IsBusy AndAlso sw.Elapsed.TotalSeconds < 60
+            Application.DoEvents()
+            Threading.Thread.Sleep(5)
+        End While
+        Application.DoEvents()
+        Assert.False(bw.IsBusy)
+    End Sub
 
     ''' <summary>
     ''' Library bank 0 from offset 108: 54-byte records, two titles, then the library info record
