@@ -1,13 +1,8 @@
-Public NotInheritable Class AboutBU
+Public Class AboutBU
+    Inherits common.AboutBox
 
-    Private Sub AboutBU_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Text = String.Format("About {0}", Me.ProductName)
-        Me.LabelProductName.Text = Me.ProductName
-        Me.LabelVersion.Text = String.Format("Version {0}", Me.ProductVersion)
-    End Sub
-
-    Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
-        Me.Close()
+    Public Sub New()
+        MyBase.New("Backup")
     End Sub
 
 End Class

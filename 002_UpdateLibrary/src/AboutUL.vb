@@ -1,7 +1,8 @@
-Public NotInheritable Class AboutUL
+Public Class AboutUL
+    Inherits common.AboutBox
 
-    Private Sub AboutUL_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        LabelVersion.Text = String.Format("Version {0}", GetType(AboutUL).Assembly.GetName().Version)
+    Public Sub New()
+        MyBase.New("Update Library")
     End Sub
 
 End Class

@@ -1,7 +1,8 @@
 Public Class AboutSC
+    Inherits common.AboutBox
 
-    Private Sub AboutSC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Label1.Text = My.Application.Info.AssemblyName & " " & My.Application.Info.Version.ToString
+    Public Sub New()
+        MyBase.New("Scheduler")
     End Sub
 
 End Class

@@ -1,7 +1,8 @@
-Public NotInheritable Class AboutUF
+Public Class AboutUF
+    Inherits common.AboutBox
 
-    Private Sub AboutUF_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        LabelVersion.Text = String.Format("Version {0}", GetType(AboutUF).Assembly.GetName().Version)
+    Public Sub New()
+        MyBase.New("Update Firmware")
     End Sub
 
 End Class

@@ -1,3 +1,8 @@
 Public Class AboutTS
+    Inherits common.AboutBox
+
+    Public Sub New()
+        MyBase.New("Tower Bells Setup")
+    End Sub
 
 End Class

@@ -1,7 +1,8 @@
-Public NotInheritable Class AboutOTE
+Public Class AboutOTE
+    Inherits common.AboutBox
 
-    Private Sub AboutOTE_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        LabelVersion.Text = String.Format("Version {0}", GetType(AboutOTE).Assembly.GetName().Version)
+    Public Sub New()
+        MyBase.New("One Time Events")
     End Sub
 
 End Class

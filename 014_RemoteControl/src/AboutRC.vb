@@ -1,7 +1,8 @@
-Public NotInheritable Class AboutRC
+Public Class AboutRC
+    Inherits common.AboutBox
 
-    Private Sub AboutRC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        LabelVersion.Text = String.Format("Version {0}", GetType(AboutRC).Assembly.GetName().Version)
+    Public Sub New()
+        MyBase.New("Remote Control")
     End Sub
 
 End Class

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class AboutRC
+Partial Class AboutBox
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -27,7 +27,6 @@ Partial Class AboutRC
         Me.LabelProductName.Location = New System.Drawing.Point(12, 12)
         Me.LabelProductName.Name = "LabelProductName"
         Me.LabelProductName.TabIndex = 0
-        Me.LabelProductName.Text = "Remote Control"
         '
         'LabelVersion
         '
@@ -46,7 +45,7 @@ Partial Class AboutRC
         Me.OKButton.TabIndex = 2
         Me.OKButton.Text = "&OK"
         '
-        'AboutRC
+        'AboutBox
         '
         Me.AcceptButton = Me.OKButton
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
@@ -59,10 +58,10 @@ Partial Class AboutRC
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = "AboutRC"
+        Me.Name = "AboutBox"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "About Remote Control"
+        Me.Text = "About"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
