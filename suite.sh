@@ -23,7 +23,11 @@ build() {
 
 case "$1" in
   build) build "$2" ;;
-  test) build "$2"; $X dotnet test "${2:-MillSuite.slnx}" --no-build -nologo ;;
+  test) build "$2"; log=$(mktemp)
+        set +e; $X dotnet test "${2:-MillSuite.slnx}" --no-build -nologo | tee "$log"; rc=${PIPESTATUS[0]}
+        # one closing line for all test projects
+        sed -n 's/.*Failed: *\([0-9]*\), Passed: *\([0-9]*\).*/\1 \2/p' "$log" | awk '{f+=$1; p+=$2} END {print p " passed, " f " failed"}'
+        rm -f "$log"; exit $rc ;;
   start) exe=$(find "$ROOT" -path '*/bin/Debug/*' -name "$2.exe" -not -path '*/tests/*' | head -1)
          shift 2; cd "$(dirname "$exe")"; exec $X mono "$exe" "$@" ;;
   *) echo "usage: $0 build | test | start PROGRAM [ARGS]"; exit 2 ;;
