@@ -1,4 +1,9 @@
 Imports MillCom
+#If CONFIG = "Wizard" Then
+Imports common = WizardSecure.common
+#ElseIf CONFIG = "TestReport" Or CONFIG = "Debug" Then
+Imports common = TestReport.common
+#End If
 Imports System.Drawing.Imaging
 Imports System.Drawing.Drawing2D
 Imports WindowsExtendedControls

@@ -138,7 +138,8 @@ static void put_text(int bank, int index, const char *s)
     while (*s) *at(bank, index++) = (unsigned char)*s++;
 }
 
-/* Contents a new image needs so every job's gate passes. */
+/* What a new unit holds: a library catalog, its configuration block and a few user recordings.
+   It passes no licence or technician gate. */
 static void seed(void)
 {
     static const char *titles[] = { "Welcome Peal", "Christmas Medley", "Evening Hymn" };
