@@ -39,6 +39,10 @@ Public Class Settings
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OK_Button.Click
+        ' Mono saves a value still at its default as empty: set each one so it is written as it stands.
+        For Each value As Configuration.SettingsPropertyValue In My.Settings.PropertyValues
+            value.PropertyValue = value.PropertyValue
+        Next
         My.Settings.Save()
         Me.Close()
     End Sub

@@ -7,7 +7,9 @@ Public Class SettingsFormTests
     End Function
 
     <Fact>
-    Public Sub A_value_changed_in_the_form_is_saved_and_read_back_by_a_new_settings_load()
+    Public Sub A_value_changed_in_the_form_is_saved_with_every_untouched_one_and_read_back_by_a_new_settings_load()
+        ' A user.config of its own, so no earlier run has saved the untouched values.
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", TestUnit.NewTempDir())
         Dim suite As MillSuite.MillSuite = TestUnit.NewSuite(TestUnit.OpenUnit())
         suite.Show()
         Control(Of Windows.Forms.Button)(suite, "SettingsButton").PerformClick()
@@ -20,6 +22,7 @@ Public Class SettingsFormTests
 
         Dim reloaded As Object = Activator.CreateInstance(shown.GetType(), True)
         Assert.Equal(newValue, CInt(TypeDescriptor.GetProperties(reloaded)("SODST").GetValue(reloaded)))
+        Assert.Equal("Swng", TypeDescriptor.GetProperties(reloaded)("F1Text").GetValue(reloaded))
         suite.MyMillCom.Close_Device()
     End Sub
 
