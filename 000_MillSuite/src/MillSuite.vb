@@ -87,53 +87,69 @@ Public Class MillSuite
 #End Region
 
 #Region "Tools"
+    ''' <summary>A tool may leave the unit in slave mode: give it back to normal mode and show it.</summary>
+    Private Sub Tool_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
+        MyMillCom.Put_Device_Normal()
+        Set_Device_Info()
+    End Sub
+
     Private Sub OTEButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OTEButton.Click
         Dim form As New Global.OTE.OneTimeEvents(MyMillCom, Me)
+        AddHandler form.FormClosed, AddressOf Tool_FormClosed
         form.Show()
     End Sub
 
     Private Sub TempoTransButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TempoTransButton.Click
         Dim form As New Global.TempoTranspose.TempoTrans(MyMillCom, Me)
+        AddHandler form.FormClosed, AddressOf Tool_FormClosed
         form.Show()
     End Sub
 
     Private Sub SDTitlesButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SDTitlesButton.Click
         Dim form As New Global.SDTitleLoader.SDTitles(MyMillCom, Me)
+        AddHandler form.FormClosed, AddressOf Tool_FormClosed
         form.Show()
     End Sub
 
     Private Sub RecLibButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RecLibButton.Click
         Dim form As New Global.RecordingLibrarian.RecLib(MyMillCom, Me)
+        AddHandler form.FormClosed, AddressOf Tool_FormClosed
         form.Show()
     End Sub
 
     Private Sub SchedulerButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SchedulerButton.Click
         Dim form As New Global.Scheduler.Scheduler(MyMillCom, Me)
+        AddHandler form.FormClosed, AddressOf Tool_FormClosed
         form.Show()
     End Sub
 
     Private Sub RemoteControlButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RemoteControlButton.Click
         Dim form As New Global.RemoteControl.RemoteControl(MyMillCom, Me)
+        AddHandler form.FormClosed, AddressOf Tool_FormClosed
         form.Show()
     End Sub
 
     Private Sub UpdateFirmwareButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UpdateFirmwareButton.Click
         Dim form As New Global.UpdateFirmware.UpdateFirmware(MyMillCom, Me, False)
+        AddHandler form.FormClosed, AddressOf Tool_FormClosed
         form.Show()
     End Sub
 
     Private Sub UpdateLibraryButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UpdateLibraryButton.Click
         Dim form As New Global.UpdateLibrary.UpdateLibrary(MyMillCom, Me)
+        AddHandler form.FormClosed, AddressOf Tool_FormClosed
         form.Show()
     End Sub
 
     Private Sub TowerBellsSetupButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TowerBellsSetupButton.Click
         Dim form As New Global.TowerBellsSetup.TowerBellsSetup(MyMillCom, Me)
+        AddHandler form.FormClosed, AddressOf Tool_FormClosed
         form.Show()
     End Sub
 
     Private Sub PMCButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PMCButton.Click
         Dim form As New Global.PMC.PerMemCal
+        AddHandler form.FormClosed, AddressOf Tool_FormClosed
         form.MyMillCom = MyMillCom
         form.MyMillSuite = Me
         form.Show()
@@ -141,6 +157,7 @@ Public Class MillSuite
 
     Private Sub BackupButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BackupButton.Click
         Dim form As New Global.Backup.Backup
+        AddHandler form.FormClosed, AddressOf Tool_FormClosed
         form.MyMillCom = MyMillCom
         form.MyMillSuite = Me
         form.defFile = MyMillCom.DeviceSerial & ".cbk"

@@ -3,7 +3,7 @@ Imports MillCom
 Public Class MillSuiteTests
 
     <Fact>
-    Public Sub The_main_form_opens_the_unit_shows_who_it_is_and_opens_a_tool_on_it()
+    Public Sub The_main_form_opens_the_unit_shows_who_it_is_opens_a_tool_on_it_and_gets_the_unit_back_to_normal()
         TestUnit.NewImage()
         Using suite As New MillSuite.MillSuite
             suite.Show()
@@ -20,6 +20,9 @@ Public Class MillSuiteTests
             ' Backup reads the unit when it opens: let it finish before closing.
             WaitWorker(tool)
             tool.Close()
+            ' Backup left the unit in slave mode; closing it gives the unit back to normal mode.
+            Assert.Equal(3, suite.MyMillCom.Get_Mode_Status())
+            Assert.Contains("Mode: Normal", suite.Controls("DeviceInfo").Text)
             suite.MyMillCom.Close_Device()
         End Using
     End Sub
