@@ -9,8 +9,6 @@ Public Class MillSuite
     ' Licence and technician gates: their logic is not in the project, so they stay closed.
     Public ReadOnly flLicensed As Boolean = False
     Public ReadOnly TechFile As Boolean = False
-    ' No unit reply reports a ninth selection group.
-    Public ReadOnly DeviceGrpNine As Integer = 0
 
     Private Sub MillSuite_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Globals.MyGlobals.Get_Root_Dir()
@@ -48,6 +46,13 @@ Public Class MillSuite
     Public ReadOnly Property DeviceRecordOption() As String
         Get
             Return MyMillCom.DeviceRecordOption
+        End Get
+    End Property
+
+    ''' <summary>The unit's user group bank (group nine); 0 where the unit has none.</summary>
+    Public ReadOnly Property DeviceGrpNine() As Integer
+        Get
+            Return CInt(MyMillCom.DeviceUGrpBank)
         End Get
     End Property
 
