@@ -235,6 +235,17 @@ waitnormal:
 
     End Sub
 
+    ''' <summary>
+    ''' A copy of a row with its sub-item Tags. (Mono's ListViewItem.Clone drops sub-item Tags and
+    ''' leaves the copy's sub-items drawn at the original's row.)
+    ''' </summary>
+    Private Function Copy_Item(ByVal lvi As ListViewItem) As ListViewItem
+        Copy_Item = New ListViewItem(lvi.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(x) x.Text).ToArray())
+        For n As Integer = 0 To lvi.SubItems.Count - 1
+            Copy_Item.SubItems(n).Tag = lvi.SubItems(n).Tag
+        Next
+    End Function
+
     Private Sub ListView1_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView1.ColumnClick
 
         Dim lv1 As ListView = CType(sender, ListView)
@@ -259,7 +270,7 @@ waitnormal:
                 For Each lvi In lv1.Items
                     lvi.Tag = "s" & Convert.ToString(n) ' here we make sure all the Tags have something so we can sort back to the original order
                     lvi.Name = "s" & Convert.ToString(n)
-                    lvi2 = lvi.Clone
+                    lvi2 = Copy_Item(lvi)
                     lvi2.Name = lvi.Name
                     listview1Save.Items.Add(lvi2)   ' Here we copy all the items weakly as we don't need the first column or the process column, just the sort order.
                     n += 1
@@ -319,7 +330,7 @@ waitnormal:
                     If Not lvi3.Tag Is Nothing Then
                         If lvi3.Tag.ToString = "x" Then
                             lvi3.Tag = Nothing
-                            clonedItem = lvi3.Clone
+                            clonedItem = Copy_Item(lvi3)
                             clonedItem.Name = lvi3.Name
                             lv1.Items.Add(clonedItem)
                             lv1.Items.Item(clonedItem.Name).Selected = lvi3.Selected
@@ -365,7 +376,7 @@ waitnormal:
                 For Each lvi In lv2.Items
                     lvi.Tag = "s" & Convert.ToString(n) ' here we make sure all the Tags have something so we can sort back to the original order
                     lvi.Name = "s" & Convert.ToString(n)
-                    lvi2 = lvi.Clone
+                    lvi2 = Copy_Item(lvi)
                     lvi2.Name = lvi.Name
                     listview2Save.Items.Add(lvi2)   ' Here we copy all the items weakly as we don't need the first column or the process column, just the sort order.
                     n += 1
@@ -423,7 +434,7 @@ waitnormal:
                     If Not lvi3.Tag Is Nothing Then
                         If lvi3.Tag.ToString = "x" Then
                             lvi3.Tag = Nothing
-                            lv2.Items.Add(lvi3.Clone)
+                            lv2.Items.Add(Copy_Item(lvi3))
                         End If
                     End If
                 Next

@@ -73,9 +73,12 @@ Public Class TempoTransposeTests
     Public Sub Column_click_sorts_up_then_down_then_back_to_the_order_of_entry()
         Dim tt As TempoTrans = Open()
         Add(tt, "0300", 0, "c")
-        Add(tt, "0100", 0, "a")
-        Add(tt, "0200", 0, "b")
+        Add(tt, "0100", 1, "a")
+        Add(tt, "0200", 2, "b")
         Dim lv As ListView = Member(tt, "ListView1")
+        ' Each row's texts and codes (sub-item Tags), in list order.
+        Dim rows = Function() lv.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text & "=" & CStr(s.Tag)))).ToArray
+        Dim entered = rows()
         Dim click = Sub() Run(tt, "ListView1_ColumnClick", lv, New ColumnClickEventArgs(0))
         click()
         Assert.Equal({"0100", "0200", "0300"}, Column(lv, 0))
@@ -85,6 +88,12 @@ Public Class TempoTransposeTests
         click()
         Assert.Equal({"0300", "0100", "0200"}, Column(lv, 0))
         Assert.Equal("Selection", lv.Columns(0).Text)
+        For col As Integer = 0 To 3
+            For n As Integer = 1 To 3
+                Run(tt, "ListView1_ColumnClick", lv, New ColumnClickEventArgs(col))
+            Next
+            Assert.Equal(entered, rows())
+        Next
         Quit(tt)
     End Sub
 
