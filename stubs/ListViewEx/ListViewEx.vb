@@ -3,7 +3,7 @@
 ' A click on a cell raises SubItemClicked; StartEditing raises SubItemBeginEditing and lays the
 ' given editor control, on the list's parent, over the cell with the cell's text; Enter or
 ' leaving the editor raises SubItemEndEditing and writes its DisplayText into the cell, Escape
-' drops the edit.
+' drops the edit; after Enter or Escape the list has the focus again.
 Namespace Global.ListViewEx
 
     Public Class SubItemEventArgs
@@ -73,9 +73,11 @@ Namespace Global.ListViewEx
             If e.KeyChar = ChrW(Keys.Return) Then
                 e.Handled = True
                 EndEditing(True)
+                Focus()
             ElseIf e.KeyChar = ChrW(Keys.Escape) Then
                 e.Handled = True
                 EndEditing(False)
+                Focus()
             End If
         End Sub
 

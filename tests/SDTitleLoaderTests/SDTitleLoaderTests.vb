@@ -49,23 +49,28 @@ Public Class SDTitleLoaderTests
         Answered(Sub() Add(f, "7001", "Carol", ""))
         Assert.Equal(1, Rows(f).Length)
 
-        ' The top line edited in place, kept when the list loses focus.
+        ' Two cells edited in place, each ended with Enter, kept when card 2 is chosen.
         Dim lv = CType(Member(f, "ListView1"), ListViewEx.ListViewEx)
-        Run(f, "ListView1_SubItemClicked", lv, New ListViewEx.SubItemEventArgs(lv.Items(0), 1))
-        Member(f, "TextBox4").Text = "morning hymn"
-        Run(lv, "EndEditing", True)
-        Run(f, "ListView1_LostFocus", lv, EventArgs.Empty)
-        Assert.Equal({"6001|Morning hymn|Choir"}, Stored(1))
+        Dim edit = Sub(col As Integer, text As String)
+                       lv.Focus()   ' the click on the cell
+                       Run(f, "ListView1_SubItemClicked", lv, New ListViewEx.SubItemEventArgs(lv.Items(0), col))
+                       Member(f, "TextBox4").Text = text
+                       Run(Member(f, "TextBox4"), "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Return)))
+                   End Sub
+        edit(1, "morning hymn")
+        edit(2, "Bells")
+        Member(f, "Button3").Focus()
+        Run(f, "Button3_Click", Nothing, EventArgs.Empty)
+        Assert.Equal({"6001|Morning hymn|Bells"}, Stored(1))
 
         ' Card 2 has its own list.
-        Run(f, "Button3_Click", Nothing, EventArgs.Empty)
         Assert.Empty(Rows(f))
         Add(f, "6002", "Peal", "")
         Assert.Equal({"6002|Peal|"}, Stored(2))
         f.Close()
 
         Dim g = Open(unit)
-        Assert.Equal({"6001|Morning hymn|Choir"}, Rows(g))
+        Assert.Equal({"6001|Morning hymn|Bells"}, Rows(g))
         g.Close()
     End Sub
 
