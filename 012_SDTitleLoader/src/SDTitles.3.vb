@@ -748,23 +748,36 @@ WaitLoop:
     End Sub
 
     Private Sub PrintPreviewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles PrintPreviewToolStripMenuItem.Click, PreviewPlaylistToolStripMenuItem.Click
-        Print_List(False)
+        Print_List(False, sender)
     End Sub
 
     Private Sub PrintToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles PrintToolStripMenuItem.Click, PrintPlaylitsToolStripMenuItem.Click
         PrintDialog1.PrinterSettings = PrintSettings
         If PrintDialog1.ShowDialog() = DialogResult.OK Then
             PrintSettings = PrintDialog1.PrinterSettings
-            Print_List(True)
+            Print_List(True, sender)
         End If
     End Sub
 
     ''' <summary>
-    ''' Prints the active SD card's list, or shows its print preview.
+    ''' Prints an SD card's list, or shows its print preview: from a card button's menu the card
+    ''' clicked, else the active card.
     ''' </summary>
-    Private Sub Print_List(ByVal print As Boolean)
+    Private Sub Print_List(ByVal print As Boolean, ByVal sender As Object)
         Try
-            Dim MyPrint As New PrintList.PrintList(ListView1, PrintSettings, "SD Titles - SD Card " & (ActiveList + 1))
+            Dim list As Integer = ActiveList
+            Dim lv As ListView = ListView1
+            If CType(sender, ToolStripItem).Owner Is ContextMenuStrip2 Then list = Array.IndexOf(ButtonsArray, ContextMenuStrip2.SourceControl)
+            If list <> ActiveList Then
+                lv = New ListView
+                For Each col As ColumnHeader In ListView1.Columns
+                    lv.Columns.Add(col.Text, col.Width)
+                Next
+                For Each row As DataRow In dsSDCards.Tables(list).Rows
+                    lv.Items.Add(New ListViewItem(New String() {row(0), row(1), row(2)}))
+                Next
+            End If
+            Dim MyPrint As New PrintList.PrintList(lv, PrintSettings, "SD Titles - SD Card " & (list + 1))
             If print Then MyPrint.Print() Else MyPrint.PrintPreview()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Printing error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
