@@ -69,6 +69,8 @@ namespace PrintList
                 pageSettings.Margins.Top = 15;
                 pageSettings.Margins.Bottom = 20;
                 pageSettings.PaperSize = pp;
+                // The orientation chosen in the printer settings: under Mono the page does not take it from them.
+                pageSettings.Landscape = ps.DefaultPageSettings.Landscape;
             }
             pd.PrinterSettings = ps;
             MyTitle = title;
