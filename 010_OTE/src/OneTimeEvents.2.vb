@@ -586,19 +586,24 @@ Partial Public Class OneTimeEvents
     End Function
 
     Private Sub NewScheduleToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewScheduleToolStripMenuItem.Click
+        If Save_Asked() Then File_New()
+    End Sub
+
+    ''' <summary>Offers a changed list for saving; False when the user cancels.</summary>
+    Private Function Save_Asked() As Boolean
         If File_Has_Changed() Then
             Dim x = MessageBox.Show("File has changed..." & vbNewLine + vbNewLine + CurFilePath + CurFile + vbNewLine + vbNewLine + _
                     "Do you want to save the file?", "File has changed...", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information)
-            ' After Yes, the list is cleared whatever the save outcome. No discards the changes,
-            ' and only Cancel keeps the current list.
+            ' After Yes, the caller goes on whatever the save outcome. No discards the changes,
+            ' and only Cancel stops it.
             If x = DialogResult.Yes Then
                 Save_or_SaveAs()
             ElseIf x = DialogResult.Cancel Then
-                Return
+                Return False
             End If
         End If
-        File_New()
-    End Sub
+        Return True
+    End Function
 
 	Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click
 		' An empty list is never saved and opens no dialog.
@@ -631,9 +636,9 @@ Partial Public Class OneTimeEvents
     End Sub
 
     Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
-        ' New first asks to save a changed list; Cancel there keeps the list and opens nothing.
-        NewScheduleToolStripMenuItem_Click(sender, e)
-        If File_Has_Changed() Then Exit Sub
+        ' A changed list is offered for saving first; Cancel there or in the file dialog, or a file
+        ' that cannot be read, keeps the list.
+        If Not Save_Asked() Then Exit Sub
         OpenFileDialog1.Filter = "CMS Non-recurring event Files (*.ote)|*.ote"
         OpenFileDialog1.InitialDirectory = MyGlobals.RootFileDir + "\OTE\"
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -678,6 +683,7 @@ Partial Public Class OneTimeEvents
     Private Sub File_Open(ByVal FilePath As String)
         Dim xmlDoc As New Xml.XmlDocument
         xmlDoc.Load(FilePath)
+        If xmlDoc.DocumentElement.Name <> "OTE" Then Throw New Xml.XmlException("Not a file of non-recurring events: " & FilePath)
         File_New()
         For Each XN As Xml.XmlNode In xmlDoc.SelectNodes("/OTE/Entry")
             ComboBox6.Text = XN("Year").InnerText
@@ -687,7 +693,7 @@ Partial Public Class OneTimeEvents
             ComboBox3.Text = tm(0)
             ComboBox4.Text = tm(1)
             ComboBox5.Text = tm(2)
-            Add_Shown_Event(XN("Selection").InnerText, XN("Title").InnerText)
+            Add_Shown_Event(XN("Year").InnerText, XN("Selection").InnerText, XN("Title").InnerText)
         Next
         CurFilePath = ExtractPath(FilePath)
         CurFile = ExtractFilename(FilePath)
@@ -697,9 +703,15 @@ Partial Public Class OneTimeEvents
     End Sub
 
     ''' <summary>
-    ''' Adds the event the entry boxes show, with this selection and title, as Add does.
+    ''' Adds the event the entry boxes show, with this selection and title, as Add does. An event of
+    ''' a year the year list lacks (a past one) is left out, and the user told: the year box kept
+    ''' the year it showed.
     ''' </summary>
-    Private Sub Add_Shown_Event(ByVal sel As String, ByVal title As String)
+    Private Sub Add_Shown_Event(ByVal year As String, ByVal sel As String, ByVal title As String)
+        If ComboBox6.Text <> year Then
+            MessageBox.Show("The event of " & year & ", selection " & sel & ", is of a past year and is left out.", "Past event...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return
+        End If
         CboxSel1.Text = sel
         flEdit = False
         Add_Item_to_List({ComboBox6.Text, ComboBox1.Text, ComboBox2.Text, ComboBox3.Text & ":" & ComboBox4.Text & " " & ComboBox5.Text, sel, title})

@@ -108,7 +108,7 @@ Partial Public Class OneTimeEvents
         ComboBox3.SelectedValue = "&H" & Hex(Asc(rec(3)) And &H1F)
         ComboBox4.SelectedValue = rec(4).ToString
         ComboBox5.SelectedIndex = IIf((Asc(rec(3)) And &H20) = 0, 0, 1)
-        Add_Shown_Event(Hex(Asc(rec(5))).PadLeft(2, "0"c) & Hex(Asc(rec(6))).PadLeft(2, "0"c), "")
+        Add_Shown_Event("20" & Hex(Asc(rec(0))).PadLeft(2, "0"c), Hex(Asc(rec(5))).PadLeft(2, "0"c) & Hex(Asc(rec(6))).PadLeft(2, "0"c), "")
     End Sub
 #End Region
 

@@ -157,6 +157,38 @@ Public Class OTETests
     End Sub
 
     <Fact>
+    Public Sub Open_leaves_out_an_event_of_a_past_year_and_says_so()
+        Dim f = Open()
+        Dim file As String = Path.Combine(Globals.MyGlobals.RootFileDir, "OTE", "old.ote")
+        Dim entry = Function(y As Integer, sel As String) "<Entry><Year>" & y & "</Year><Month>Jan</Month><Day>1</Day><Time>12:00 PM</Time><Selection>" & sel & "</Selection><Title /></Entry>"
+        IO.File.WriteAllText(file, "<OTE>" & entry(Now.Year - 2, "0123") & entry(Now.Year + 1, "2001") & "</OTE>")
+        Using answers As New DialogAnswers(file, DialogResult.OK)
+            Run(f, "OpenToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(2, answers.Seen.Count)     ' the file dialog, then the word on the event left out
+        End Using
+        Assert.Equal({(Now.Year + 1) & "|Jan|1|12:00 PM|2001|"}, Rows(f))
+        Quit(f)
+    End Sub
+
+    <Fact>
+    Public Sub Open_cancelled_or_of_a_file_not_of_events_keeps_the_list()
+        ' a fresh form for each: Mono shows the same file dialog form again, which the answerer has had
+        For Each answer As Object In {DialogResult.Cancel, "other.ote"}
+            Dim f = Open()
+            Add3(f)
+            Dim rows0 = Rows(f), title0 = f.Text
+            IO.File.WriteAllText(Path.Combine(Globals.MyGlobals.RootFileDir, "OTE", "other.ote"), "<CTT><Entry /></CTT>")
+            ' keep the changes unsaved (No), then Cancel in the file dialog / pick the other file and OK the error
+            Using New DialogAnswers(DialogResult.No, answer, DialogResult.OK)
+                Run(f, "OpenToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            End Using
+            Assert.Equal(rows0, Rows(f))
+            Assert.Equal(title0, f.Text)
+            Quit(f)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub Selection_box_takes_digits_only()
         Dim f = Open()
         Dim e As New KeyPressEventArgs("x"c)
