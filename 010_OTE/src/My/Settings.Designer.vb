@@ -214,7 +214,7 @@ Namespace My
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("560")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("700")>  _
         Public Property S1Dis() As Integer
             Get
                 Return CType(Me("S1Dis"),Integer)
