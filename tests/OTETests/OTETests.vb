@@ -197,15 +197,6 @@ Public Class OTETests
         Quit(f)
     End Sub
 
-    ''' <summary>Waits for the form's worker to stop, as the user waits for "completed".</summary>
-    Private Shared Sub Finish(ByVal f As OneTimeEvents)
-        Dim bw As ComponentModel.BackgroundWorker = Member(f, "BackgroundWorker1")
-        Do While bw.IsBusy
-            Application.DoEvents()
-        Loop
-        Assert.DoesNotContain("Error", CType(Member(f, "StatusAll"), ToolStripStatusLabel).Text)
-    End Sub
-
     <Fact>
     Public Sub Put_then_get_gives_the_same_events_in_the_same_order_and_keeps_the_annual_events()
         Dim f = Open()
@@ -217,11 +208,13 @@ Public Class OTETests
         Dim tags0 = Tags(f)
         f.Start_BackWorker()
         Run(f, "Put_OTE")
-        Finish(f)
+        WaitWorker(f)
+        Assert.DoesNotContain("Error", CType(Member(f, "StatusAll"), ToolStripStatusLabel).Text)
         Run(f, "File_New")
         f.Start_BackWorker()
         Run(f, "Get_OTE")
-        Finish(f)
+        WaitWorker(f)
+        Assert.DoesNotContain("Error", CType(Member(f, "StatusAll"), ToolStripStatusLabel).Text)
         Assert.Equal(tags0, Tags(f))
         Assert.Equal((Now.Year + 2) & "|Dec|31|5:45 PM|2001|", Rows(f)(1))
         Assert.Equal("ANNUAL", Run(f, "Read_Events", 6))
@@ -235,7 +228,8 @@ Public Class OTETests
         f.Start_BackWorker()
         Run(f, "Get_Titles")
         f.Stop_BackWorker()
-        Finish(f)
+        WaitWorker(f)
+        Assert.DoesNotContain("Error", CType(Member(f, "StatusAll"), ToolStripStatusLabel).Text)
         Run(f, "Set_Title_Lookup")
         Run(f, "cmbTitleTextSet")
         Run(f, "Load_Title_File")

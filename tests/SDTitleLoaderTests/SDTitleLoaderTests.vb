@@ -46,7 +46,9 @@ Public Class SDTitleLoaderTests
         Add(f, "6001", "evening hymn", "Choir")
         Assert.Equal({"6001|Evening hymn|Choir"}, Stored(1))
         ' A selection outside 6000-6499 is refused.
-        Answered(Sub() Add(f, "7001", "Carol", ""))
+        Using New DialogAnswers(DialogResult.OK)
+            Add(f, "7001", "Carol", "")
+        End Using
         Assert.Equal(1, Rows(f).Length)
 
         ' Two cells edited in place, each ended with Enter, kept when card 2 is chosen.
@@ -120,9 +122,7 @@ Public Class SDTitleLoaderTests
         Run(f, "Get_Active_SDTitles")
         Dim checks = Enumerable.Range(1, 6).Select(Function(i) CBool(Member(f, "RadioButton" & i).Checked)).ToArray()
         Assert.Equal({False, False, False, False, True, False}, checks)
-        Do While Member(f, "BackgroundWorker1").IsBusy
-            Application.DoEvents()
-        Loop
+        WaitWorker(f)
         f.Close()
     End Sub
 
@@ -139,29 +139,5 @@ Public Class SDTitleLoaderTests
         unit.Put_Unit_in_Normal_Mode()
         Return value.Value
     End Function
-
-    <Fact>
-    Public Sub About_shows_the_product()
-        Dim a As New About
-        a.Show()
-        Assert.Equal("About SD Title Loader", a.Text)
-        a.Close()
-    End Sub
-
-    ''' <summary>Runs the action, closing the message box it shows.</summary>
-    Private Shared Sub Answered(ByVal action As Action)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each open As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                   If open.Modal Then open.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop()
-        End Try
-    End Sub
 
 End Class

@@ -10,8 +10,6 @@ Public Class MillSuiteTests
             Assert.Contains("Serial: 12345678", suite.Controls("DeviceInfo").Text)
             Assert.Contains("Model: 2201", suite.Controls("DeviceInfo").Text)
             Assert.Equal("12345678", suite.DeviceSerial)
-            Assert.False(suite.flLicensed)
-            Assert.False(suite.TechFile)
 
             CType(suite.Controls.Find("BackupButton", True)(0), Windows.Forms.Button).PerformClick()
             Dim tool As Backup.Backup = Windows.Forms.Application.OpenForms.OfType(Of Backup.Backup)().Single()

@@ -140,10 +140,7 @@ Public Class TempoTransposeTests
         tt.Get_Titles()
         Run(tt, "cmbTitleTextSet")
         Run(tt, "Load_Title_File")
-        Dim bw As ComponentModel.BackgroundWorker = Member(tt, "BackgroundWorker1")
-        Do While bw.IsBusy
-            Application.DoEvents()
-        Loop
+        WaitWorker(tt)
         Assert.DoesNotContain("Error", CType(Member(tt, "StatusAll"), ToolStripStatusLabel).Text)
         Dim doc As New XmlDocument
         doc.Load(Path.Combine(Globals.MyGlobals.RootFileDir, tt.MyMillSuite.DeviceSerial & ".dtl"))

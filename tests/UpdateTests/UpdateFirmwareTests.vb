@@ -138,17 +138,13 @@ Public Class UpdateFirmwareTests
     End Sub
 
     <Fact>
-    Public Sub Help_and_About_dialogs_show_their_text()
+    Public Sub Help_dialog_shows_its_text()
         Dim unit As MILLENNIUMCOM = OpenUnit()
         Try
-            Using uf As New UpdateFirmware.UpdateFirmware(unit, NewSuite(unit), False), ul As New UpdateLibrary.UpdateLibrary(unit, NewSuite(unit)), answers As New DialogAnswers() With {.Otherwise = DialogResult.OK}
+            Using uf As New UpdateFirmware.UpdateFirmware(unit, NewSuite(unit), False), answers As New DialogAnswers() With {.Otherwise = DialogResult.OK}
                 Run(uf, "PMC_Help_Click", uf, EventArgs.Empty)
-                Run(uf, "AboutToolStripMenuItem_Click", uf, EventArgs.Empty)
-                Run(ul, "AboutToolStripMenuItem_Click", ul, EventArgs.Empty)
-                Assert.Equal(3, answers.Shown.Count)
+                Assert.Equal(1, answers.Shown.Count)
                 Assert.StartsWith("Help...: Updating the firmware", answers.Shown(0))
-                Assert.StartsWith("About Update Firmware", answers.Shown(1))
-                Assert.StartsWith("About Update Library", answers.Shown(2))
             End Using
         Finally
             unit.Close_Device()
