@@ -90,6 +90,7 @@ Partial Public Class Backup
             Me.Cursor = Cursors.WaitCursor
             MyMillCom.ErrorFlag = False
             fluserCancel = False
+            fluserCancel2 = False
             Me.TableLayoutPanel1.Enabled = False
             Me.OpenToolStripMenuItem1.Enabled = False
             Me.SaveToolStripMenuItem1.Enabled = False

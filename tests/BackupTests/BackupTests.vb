@@ -104,6 +104,24 @@ Public Class BackupTests
     End Sub
 
     <Fact>
+    Public Sub Backup_after_a_cancelled_backup_writes_the_whole_file()
+        Dim full As Long = New FileInfo(Backup_All()).Length
+        ' Closing the form while the backup reads a whole bank: Yes to stop the job, Yes to cancel it.
+        Dim closer As New Timer With {.Interval = 20}
+        AddHandler closer.Tick, Sub()
+                                    If CStr(Member("StatusAll").Text).Contains("saving Schedule Macros") Then closer.Stop() : form.Close()
+                                End Sub
+        Using answers As New DialogAnswers(DialogResult.OK, NewFile("cut.cbk"), DialogResult.Yes, DialogResult.Yes)
+            closer.Start()
+            Member("Button1").PerformClick()
+            WaitIdle()
+            Assert.Equal({"Management Suite", "Choose file to backup to...", "Backup", "Management Suite"}, answers.Seen)
+        End Using
+
+        Assert.Equal(full, New FileInfo(Backup_All()).Length)
+    End Sub
+
+    <Fact>
     Public Sub Restore_writes_the_file_sections_back_into_the_unit()
         Dim uopts As Integer = CInt(unit.DeviceUOptsBank)
         Poke(256, 0, "SCHEDULE")

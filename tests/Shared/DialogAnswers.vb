@@ -28,6 +28,8 @@ Public Class DialogAnswers
             Shown.Add(dialog.Text & ": " & If(text, dialog.Controls.Cast(Of Control).FirstOrDefault()?.Text))
             Dim answer As Object = If(answers.Count > 0, answers.Dequeue(), Otherwise)
             dialog.Tag = answer
+            ' A file dialog is reused by the next ShowDialog: it is answered again once shown again.
+            AddHandler dialog.VisibleChanged, Sub() If Not dialog.Visible Then dialog.Tag = Nothing
             If TypeOf answer Is String Then
                 Dim all As List(Of Control) = AllControls(dialog)
                 all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = CStr(answer)
