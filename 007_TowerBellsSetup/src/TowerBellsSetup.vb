@@ -733,6 +733,7 @@ RESET_BANK_INDEX:
                         cyc = -cyc
                         BellCycle(i).Value = cyc
                     End If
+                    Call Set_NumBox(i)
 
                     'Set motor cycling (only if time-line) and only if not
                     'flag for uninstall
