@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Text
 Imports System.Windows.Forms
 Imports MillCom
@@ -21,7 +20,7 @@ Public Class BackupTests
         ' A message box at start (e.g. an unreadable remembered file) is dismissed, not waited on.
         Using New DialogAnswers()
             form.Show()
-            WaitIdle()
+            WaitWorker(form)
         End Using
     End Sub
 
@@ -31,26 +30,6 @@ Public Class BackupTests
     End Sub
 
 #Region "Helpers"
-
-    Private Function Member(ByVal name As String) As Object
-        Dim p As PropertyInfo = GetType(Backup.Backup).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
-        If p IsNot Nothing Then Return p.GetValue(form)
-        Return GetType(Backup.Backup).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(form)
-    End Function
-
-    Private Function CallPrivate(ByVal name As String, ByVal ParamArray args() As Object) As Object
-        Return GetType(Backup.Backup).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, args)
-    End Function
-
-    ''' <summary>Pumps events until the form's worker has stopped and the form is enabled again.</summary>
-    Private Sub WaitIdle()
-        Dim worker As System.ComponentModel.BackgroundWorker = Member("BackgroundWorker1")
-        Dim until As DateTime = DateTime.Now.AddSeconds(60)
-        Do
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop Until (Not worker.IsBusy AndAlso Member("TableLayoutPanel1").Enabled) OrElse DateTime.Now > until
-    End Sub
 
     ''' <summary>Writes text into a unit bank at an index (slave mode, as the tool leaves it after a job).</summary>
     Private Sub Poke(ByVal bank As Integer, ByVal index As Integer, ByVal text As String)
@@ -64,7 +43,7 @@ Public Class BackupTests
     End Function
 
     Private Function Box(ByVal n As Integer) As CheckBox
-        Return Member("CheckBox" & n)
+        Return Member(form, "CheckBox" & n)
     End Function
 
     Private Function NewFile(ByVal name As String) As String
@@ -74,10 +53,10 @@ Public Class BackupTests
     ''' <summary>Backs up the sections ticked by "All" into a new file, through Button1.</summary>
     Private Function Backup_All() As String
         Dim file As String = NewFile("unit.cbk")
-        Member("CheckBoxAll").Checked = True
+        Member(form, "CheckBoxAll").Checked = True
         Using answers As New DialogAnswers(DialogResult.OK, file, DialogResult.OK)
-            Member("Button1").PerformClick()
-            WaitIdle()
+            Member(form, "Button1").PerformClick()
+            WaitWorker(form)
             Assert.Equal({"Management Suite", "Choose file to backup to...", "Backup results..."}, answers.Seen)
         End Using
         Return file
@@ -100,7 +79,7 @@ Public Class BackupTests
             Dim offset As Integer = BitConverter.ToInt32(bytes.Skip(entry + 3).Take(4).Reverse().ToArray(), 0)
             Assert.Equal(If(tag = "<A>", &H1BFF, &HFFFF), CInt(bytes(offset + 2)) * 256 + bytes(offset + 3))
         Next
-        Assert.Contains("Ready...Backup Device completed!", CStr(Member("StatusAll").Text))
+        Assert.Contains("Ready...Backup Device completed!", CStr(Member(form, "StatusAll").Text))
     End Sub
 
     <Fact>
@@ -109,12 +88,12 @@ Public Class BackupTests
         ' Closing the form while the backup reads a whole bank: Yes to stop the job, Yes to cancel it.
         Dim closer As New Timer With {.Interval = 20}
         AddHandler closer.Tick, Sub()
-                                    If CStr(Member("StatusAll").Text).Contains("saving Schedule Macros") Then closer.Stop() : form.Close()
+                                    If CStr(Member(form, "StatusAll").Text).Contains("saving Schedule Macros") Then closer.Stop() : form.Close()
                                 End Sub
         Using answers As New DialogAnswers(DialogResult.OK, NewFile("cut.cbk"), DialogResult.Yes, DialogResult.Yes)
             closer.Start()
-            Member("Button1").PerformClick()
-            WaitIdle()
+            Member(form, "Button1").PerformClick()
+            WaitWorker(form)
             Assert.Equal({"Management Suite", "Choose file to backup to...", "Backup", "Management Suite"}, answers.Seen)
         End Using
 
@@ -130,11 +109,11 @@ Public Class BackupTests
         Poke(256, 0, "CHANGED!")
         Poke(uopts, 0, "CHANGED")
 
-        Member("RadioButton2").Checked = True
+        Member(form, "RadioButton2").Checked = True
         Assert.Equal("Restore - unit.cbk", form.Text)
         Using answers As New DialogAnswers(DialogResult.OK, DialogResult.OK)
-            Member("Button1").PerformClick()
-            WaitIdle()
+            Member(form, "Button1").PerformClick()
+            WaitWorker(form)
             Assert.Equal({"Management Suite", "Restore results..."}, answers.Seen)
         End Using
 
@@ -152,7 +131,7 @@ Public Class BackupTests
         IO.File.WriteAllBytes(file, bytes)
 
         Using answers As New DialogAnswers(file)
-            Member("OpenToolStripMenuItem1").PerformClick()
+            Member(form, "OpenToolStripMenuItem1").PerformClick()
             Assert.Equal({"Open"}, answers.Seen)
         End Using
 
@@ -170,7 +149,7 @@ Public Class BackupTests
         Dim target As String = NewFile("b")
 
         Using answers As New DialogAnswers(target)
-            Member("SaveToolStripMenuItem1").PerformClick()
+            Member(form, "SaveToolStripMenuItem1").PerformClick()
         End Using
 
         Assert.Equal("SorCMS backup", IO.File.ReadAllText(target & ".cbk"))
@@ -181,11 +160,11 @@ Public Class BackupTests
     <Fact>
     Public Sub Clone_writes_every_data_bank_and_restore_puts_them_back()
         Poke(0, &H8000, "BANKZERO")
-        Member("RadioButton3").Checked = True
+        Member(form, "RadioButton3").Checked = True
         Dim file As String = NewFile("unit.clnf")
         Using answers As New DialogAnswers(file, DialogResult.Yes)
-            Member("Button2").PerformClick()
-            WaitIdle()
+            Member(form, "Button2").PerformClick()
+            WaitWorker(form)
             Assert.Equal({"Save As", "Confirm clone flash banks..."}, answers.Seen)
         End Using
 
@@ -193,15 +172,15 @@ Public Class BackupTests
         Dim length As Long = New FileInfo(file).Length
         Assert.True(length > 520 + 33792)
         Assert.Equal(0L, (length - 520 - 33792) Mod 67584)
-        Dim map As Bitmap = Member("Panel3").BackgroundImage
+        Dim map As Bitmap = Member(form, "Panel3").BackgroundImage
         Assert.Equal(Color.LimeGreen.ToArgb(), map.GetPixel(5, 5).ToArgb())     ' bank 0: data
         Assert.Equal(Color.Black.ToArgb(), map.GetPixel(155, 155).ToArgb())     ' bank 255: absent
 
         ' Restoring a clone is a setup-mode job: its button stays hidden, so drive the method below it.
-        Assert.False(Member("Button3").Visible)
+        Assert.False(Member(form, "Button3").Visible)
         Poke(0, &H8000, "CHANGED!")
         Using answers As New DialogAnswers(DialogResult.Yes)
-            CallPrivate("Clone_File_Restore", file)
+            Run(form, "Clone_File_Restore", file)
             Assert.Equal({"Confirm restore from clone file..."}, answers.Seen)
         End Using
         Assert.False(unit.ErrorFlag, unit.ErrorString)
@@ -211,19 +190,19 @@ Public Class BackupTests
     <Fact>
     Public Sub About_shows_and_exit_closes()
         Using answers As New DialogAnswers(DialogResult.OK)
-            Member("AboutBackupToolStripMenuItem").PerformClick()
+            Member(form, "AboutBackupToolStripMenuItem").PerformClick()
             Assert.Equal({"About Backup"}, answers.Seen)
         End Using
-        Member("ExitToolStripMenuItem1").PerformClick()
+        Member(form, "ExitToolStripMenuItem1").PerformClick()
         Assert.True(form.IsDisposed)
     End Sub
 
     <Fact>
     Public Sub Firmware_gate_takes_month_and_year_from_MMYY()
-        Assert.True(CallPrivate("Good_Firmware", "0405"))
-        Assert.True(CallPrivate("Good_Firmware", "0106"))   ' a later year passes with an earlier month
-        Assert.False(CallPrivate("Good_Firmware", "0305"))
-        Assert.False(CallPrivate("Good_Firmware", "0404"))
+        Assert.True(Run(form, "Good_Firmware", "0405"))
+        Assert.True(Run(form, "Good_Firmware", "0106"))   ' a later year passes with an earlier month
+        Assert.False(Run(form, "Good_Firmware", "0305"))
+        Assert.False(Run(form, "Good_Firmware", "0404"))
         Assert.True(Backup.Backup.Save_Spare_Area("0712"))   ' settings saved as "T" with the spare area
         Assert.False(Backup.Backup.Save_Spare_Area("0307"))
     End Sub
@@ -241,7 +220,7 @@ Public Class BackupTests
         For Each file As String In {notCms, cut}
             form.BackupFilePath = file
             Using answers As New DialogAnswers(DialogResult.OK)
-                CallPrivate("Restore_Device")
+                Run(form, "Restore_Device")
                 Assert.Equal({If(file = cut, "File is corrupt!", "File not valid!")}, answers.Seen)
             End Using
             Assert.True(unit.ErrorFlag)

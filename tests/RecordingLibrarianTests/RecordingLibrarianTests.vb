@@ -250,8 +250,10 @@ Public Class RecordingLibrarianTests
         Dim f = Open(unit)
         Assert.Equal(2, Run(f, "Check_Midi_File", Midi(480, 600000)))
         Assert.Equal(2, Run(f, "Check_Midi_File", Midi(120, 500000)))
-        Assert.Equal(1, Answered(Function() Run(f, "Check_Midi_File", Midi(120, 600000, format:=1))))
-        Assert.Equal(54, Answered(Function() Run(f, "Check_Midi_File", Midi(120, 600000, notes:=False))))
+        Using New DialogAnswers()
+            Assert.Equal(1, Run(f, "Check_Midi_File", Midi(120, 600000, format:=1)))
+            Assert.Equal(54, Run(f, "Check_Midi_File", Midi(120, 600000, notes:=False)))
+        End Using
         Run(f, "Stop_BackWorker")
         WaitWorker(f)
         f.Close()
@@ -275,21 +277,5 @@ Public Class RecordingLibrarianTests
         WaitWorker(f)
         f.Close()
     End Sub
-
-    ''' <summary>Runs the action, answering (closing) the message box it shows.</summary>
-    Private Shared Function Answered(ByVal action As Func(Of Object)) As Object
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each open As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                   If open.Modal Then open.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            Return action()
-        Finally
-            t.Stop()
-        End Try
-    End Function
 
 End Class
