@@ -136,7 +136,9 @@ Public Class SchedList
             End Try
 
         Catch Ex As Exception
-            Throw Ex
+            ' Under Mono an exception leaving Load ends the program: the failed tab is disposed
+            ' instead (closing it here would close the Scheduler too).
+            Me.Dispose()
         End Try
     End Sub
 

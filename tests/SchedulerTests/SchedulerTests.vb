@@ -323,6 +323,31 @@ Public Class SchedulerTests
     End Sub
 
     <Fact>
+    Public Sub BadScheduleFiles_ShowTheirMessage_AndLeaveTheSchedulerOpen()
+        Dim s = OpenScheduler()
+        Dim tab = NewTab(s)
+        Dim dir As String = Path.Combine(Globals.MyGlobals.RootFileDir, "Schedules")
+        Directory.CreateDirectory(dir)
+        Dim good As String = Path.Combine(dir, "good.sc")
+        tab.GetType().GetField("_FileandPath", Any).SetValue(tab, good)
+        tab.Save_Schedule()
+        File.WriteAllLines(Path.Combine(dir, "short.sch"), Enumerable.Repeat(Space(63), 600))
+        File.WriteAllText(Path.Combine(dir, "broken.sc"), "<Schedule><Timeslot>")
+        Using answers As New DialogAnswers(Path.Combine(dir, "short.sch"), DialogResult.OK, DialogResult.OK)
+            Click(s, "OpenToolStripMenuItem")
+            ' What File > Open does with each further file chosen; the last one is gone since.
+            s.Open_Schedule_Tab(Path.Combine(dir, "broken.sc"))
+            s.Open_Schedule_Tab(Path.Combine(dir, "gone.sc"))
+            Application.DoEvents()
+            Assert.Equal({"File is corrupt", "File not found"}, answers.Seen.Where(Function(t) t.StartsWith("File ")))
+        End Using
+        Assert.Equal({tab}, s.MdiChildren)
+        s.Open_Schedule_Tab(good)
+        Assert.Equal(Rows(tab), Rows(s.ActiveMdiChild))
+        Quit(s)
+    End Sub
+
+    <Fact>
     Public Sub UnsavedSchedules_AreAskedForOnSaveAll_CloseOthers_AndExit()
         Dim s = OpenScheduler()
         Dim dir As String = Globals.MyGlobals.RootFileDir
