@@ -870,7 +870,7 @@ Public Class SchedList
         ListView2.Items.Clear()
         For i As Integer = 0 To ListView1.Items.Count - 1
             If ListView1.Items(i).SubItems(4).Text.Substring(0, 4) <> "0000" Or ListView1.Items(i).SubItems(3).Text.Substring(0, 3) = "CHM" Or ListView1.Items(i).SubItems(3).Text.Substring(0, 3) = "STK" Then
-                Dim nLv As ListViewItem = ListView1.Items(i).Clone
+                Dim nLv As ListViewItem = Copy_Slot(ListView1.Items(i))
                 ListView2.Items.Add(nLv)
                 If ListView1.Items(i).Selected Then
                     nLv.Selected = True
@@ -930,8 +930,8 @@ Public Class SchedList
     End Sub
 
     ''' <summary>
-    ''' The OR view is not dispatched here. If no handled view is checked, ListView2 keeps its
-    ''' current contents. Errors, such as having no parent form, are swallowed.
+    ''' If no view is checked, ListView2 keeps its current contents. Errors, such as having no
+    ''' parent form, are swallowed.
     ''' </summary>
     Public Sub View_Checked()
         Try
@@ -943,6 +943,8 @@ Public Class SchedList
                 View_CHM_STK()
             ElseIf ViewSlots_Sels_ChmStk.Checked = True Then
                 View_Slots_Sels_ChmStk()
+            ElseIf ViewSlotsWithSelectionsORCHMSTK.Checked = True Then
+                View_Slots_Sels_OR_ChmStk()
             End If
             If Not DeviceSchedule Then
                 If CType(Me.Parent.FindForm, Scheduler).MyTChanger IsNot Nothing Then

@@ -348,6 +348,26 @@ Public Class SchedulerTests
     End Sub
 
     <Fact>
+    Public Sub ORView_EditFromSelections_ChangesTheSelectedSlot_AndShowsIt()
+        Dim s = OpenScheduler()
+        Dim tab = NewTab(s)
+        SetSlot(tab, 136, "6", "CHM", Blank)
+        Click(tab, "ViewSlotsWithSelectionsORCHMSTK")
+        Dim shown = Slots(tab, "ListView2")
+        shown.Items(0).Selected = True
+        Click(s, "CreateToolStripMenuItem")
+        Dim ed As ChangeTimeSlot = s.MyTChanger
+        Dim tabs = CType(Run(ed, "TabControl1"), TabControl)
+        tabs.SelectedTab = tabs.TabPages.Cast(Of TabPage)().First(Function(p) CStr(p.Tag) = "Selected")
+        CType(Run(ed, "CboxSel1"), ComboBox).Text = "Pau1"
+        Click(ed, "Button2")
+        Assert.Equal("Mon|10:00 AM|6|CHM|Pau1 0000 0000 0000 ", Rows(tab)(136))
+        Assert.Equal("Sun|12:00 AM|6|OFF|" & Blank, Rows(tab)(0))
+        Assert.Equal(Rows(tab)(136), Row(shown.Items(0)))
+        Quit(s)
+    End Sub
+
+    <Fact>
     Public Sub UnsavedSchedules_AreAskedForOnSaveAll_CloseOthers_AndExit()
         Dim s = OpenScheduler()
         Dim dir As String = Globals.MyGlobals.RootFileDir
