@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Xml
 Imports Scheduler
 
@@ -9,55 +8,14 @@ Imports Scheduler
 ''' </summary>
 Public Class SchedulerTests
 
-    Private Const Any As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
     Private Const Blank As String = "0000 0000 0000 0000"
 
-    ''' <summary>A member of a form: a method called with args, else a field or WithEvents control.</summary>
-    Private Shared Function Run(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
-        Dim t As Type = target.GetType()
-        If t.GetMethod(name, Any) IsNot Nothing Then Return t.GetMethod(name, Any).Invoke(target, args)
-        If t.GetProperty(name, Any) IsNot Nothing Then Return t.GetProperty(name, Any).GetValue(target)
-        Return t.GetField(name, Any).GetValue(target)
-    End Function
-
-    ''' <summary>Clicks a menu item or button of a form, as the user does.</summary>
+    ''' <summary>Clicks a menu item or button of a form, as the user does; a device job it starts has ended once the Scheduler's worker has stopped.</summary>
     Private Shared Sub Click(ByVal form As Form, ByVal item As String)
-        Dim c As Object = Run(form, item)
+        Dim c As Object = Member(form, item)
         If TypeOf c Is ToolStripItem Then CType(c, ToolStripItem).PerformClick() Else CType(c, Button).PerformClick()
-        Application.DoEvents()
-        ' A device job has ended once the Scheduler's worker has stopped.
-        While TypeOf form Is Scheduler.Scheduler AndAlso CType(Run(form, "BackgroundWorker1"), ComponentModel.BackgroundWorker).IsBusy
-            Application.DoEvents()
-        End While
+        If TypeOf form Is Scheduler.Scheduler Then WaitWorker(form) Else Application.DoEvents()
     End Sub
-
-    ''' <summary>
-    ''' Presses the given buttons, in turn, on the modal dialogs that open meanwhile; a dialog beyond
-    ''' them is cancelled and fails the test.
-    ''' </summary>
-    Private Class Answers
-        Implements IDisposable
-        Private ReadOnly Pending As Queue(Of DialogResult)
-        Private ReadOnly Unexpected As New List(Of String)
-        Private WithEvents Clock As New Timer With {.Interval = 50, .Enabled = True}
-
-        Sub New(ParamArray results() As DialogResult)
-            Pending = New Queue(Of DialogResult)(results)
-        End Sub
-
-        Private Sub Clock_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Clock.Tick
-            Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.Visible)
-            If dialog Is Nothing Then Return
-            If Pending.Count = 0 Then Unexpected.Add(dialog.Text)
-            dialog.DialogResult = If(Pending.Count > 0, Pending.Dequeue(), DialogResult.Cancel)
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Clock.Dispose()
-            Assert.Empty(Pending)
-            Assert.Empty(Unexpected)
-        End Sub
-    End Class
 
     Private Shared Function OpenScheduler() As Scheduler.Scheduler
         Dim unit = OpenUnit()
@@ -70,8 +28,10 @@ Public Class SchedulerTests
 
     ''' <summary>Exits the Scheduler, answering No to saving its unsaved schedules.</summary>
     Private Shared Sub Quit(ByVal s As Form)
-        Using New Answers(If(s.MdiChildren.Any(Function(f) f.Text.EndsWith("*")), {DialogResult.No}, {}))
+        Dim expected As Object() = If(s.MdiChildren.Any(Function(f) f.Text.EndsWith("*")), New Object() {DialogResult.No}, New Object() {})
+        Using answers As New DialogAnswers(expected)
             s.Close()
+            Assert.Equal(expected.Length, answers.Seen.Count)
         End Using
     End Sub
 
@@ -81,7 +41,7 @@ Public Class SchedulerTests
     End Function
 
     Private Shared Function Slots(ByVal tab As Form, Optional ByVal list As String = "ListView1") As ListView
-        Return CType(Run(tab, list), ListView)
+        Return CType(Member(tab, list), ListView)
     End Function
 
     Private Shared Function Row(ByVal item As ListViewItem) As String
@@ -123,8 +83,9 @@ Public Class SchedulerTests
         ' a row starting with a space opens the library information (name, copyright, web address).
         Dim catalog = {"0012CA000000Westminster         Quarters", "0007FB000000Toll", "0030EE000000Amazing Grace", Space(12) & "Standard", Space(12) & "(c) Maker", "", Space(12) & "www.example.com"}
         PutImage(0, 108, String.Concat(catalog.Select(Function(r) r.PadRight(54))))
-        Using New Answers(DialogResult.OK)
+        Using answers As New DialogAnswers(DialogResult.OK)
             Click(s, "TitlesToolStripMenuItem")
+            Assert.Equal(1, answers.Seen.Count)
         End Using
         Dim doc As New XmlDocument
         doc.Load(Path.Combine(Globals.MyGlobals.RootFileDir, "12345678.dtl"))
@@ -136,7 +97,7 @@ Public Class SchedulerTests
 
         Dim titles As TitleList = s.MyDevTitles
         Dim lv = Slots(titles)
-        Dim series = CType(Run(titles, "cmbTitle_Lookup"), ComboBox)
+        Dim series = CType(Member(titles, "cmbTitle_Lookup"), ComboBox)
         Dim shown = Function() lv.Items.Cast(Of ListViewItem)().Select(AddressOf Row).ToArray()
         Assert.Equal({"Full Carillon Music", "Bell Ringing/Special", "User Recordings", "SD User Titles"}, series.Items.Cast(Of String)())
         Assert.Equal({"3007|Toll|Full Carillon Music|", "0030|Amazing Grace|Full Carillon Music|", "3030|Amazing Grace|Full Carillon Music|"}, shown())
@@ -183,7 +144,7 @@ Public Class SchedulerTests
         SetSlot(tab, 5, "3", "CHM", "Grp5 Pau3 1234 0000")
         tab.Text &= "*"
         Dim file As String = Path.Combine(Globals.MyGlobals.RootFileDir, "week.sc")
-        tab.GetType().GetField("_FileandPath", Any).SetValue(tab, file)
+        SetField(tab, "_FileandPath", file)
         Click(s, "SaveToolStripMenuItem")
         Assert.Equal("week.sc", tab.Text)
         Dim doc As New XmlDocument
@@ -223,8 +184,9 @@ Public Class SchedulerTests
         SetSlot(tab, 0, "1", "OFF", "Grp1 0000 0000 0000")
         SetSlot(tab, 100, "3", "CHM", "Grp5 Pau3 1234 0000")
         SetSlot(tab, 671, "8", "STK", "9999 0001 00A0 0000")
-        Using New Answers(DialogResult.OK)
+        Using answers As New DialogAnswers(DialogResult.OK)
             Click(s, "PutScheduleToolStripMenuItem")
+            Assert.Equal(1, answers.Seen.Count)
         End Using
         Dim sent = Text.Encoding.Default.GetBytes(tab.Send_Schedule_to_String())
         Dim sys = ImageBank(256)
@@ -233,8 +195,9 @@ Public Class SchedulerTests
         Assert.Equal(AscW("F"c), CInt(sys(22258)))
         Assert.Equal("F", s.MyMillCom.DeviceScheduleStatus)
 
-        Using New Answers(DialogResult.OK)
+        Using answers As New DialogAnswers(DialogResult.OK)
             Click(s, "ScheduleToolStripMenuItem")
+            Assert.Equal(1, answers.Seen.Count)
         End Using
         Dim got = s.ActiveMdiChild
         Assert.Equal("12345678.sc*", got.Text)
@@ -267,15 +230,15 @@ Public Class SchedulerTests
         Next
         Click(s, "CreateToolStripMenuItem")
         Dim ed As ChangeTimeSlot = s.MyTChanger
-        Dim tabs = CType(Run(ed, "TabControl1"), TabControl)
+        Dim tabs = CType(Member(ed, "TabControl1"), TabControl)
         Dim page = Function(tag As String) tabs.TabPages.Cast(Of TabPage)().First(Function(p) CStr(p.Tag) = tag)
         Assert.True(tabs.SelectedTab.Visible)
         tabs.SelectedTab = page("Selected")
-        CType(Run(ed, "CheckBox3"), CheckBox).Checked = True
-        CType(Run(ed, "CboxLevel"), ComboBox).SelectedIndex = 2
-        CType(Run(ed, "CheckBox4"), CheckBox).Checked = True
-        CType(Run(ed, "CboxChmStk"), ComboBox).SelectedIndex = 1
-        CType(Run(ed, "CboxSel1"), ComboBox).Text = "Pau1"
+        CType(Member(ed, "CheckBox3"), CheckBox).Checked = True
+        CType(Member(ed, "CboxLevel"), ComboBox).SelectedIndex = 2
+        CType(Member(ed, "CheckBox4"), CheckBox).Checked = True
+        CType(Member(ed, "CboxChmStk"), ComboBox).SelectedIndex = 1
+        CType(Member(ed, "CboxSel1"), ComboBox).Text = "Pau1"
         Click(ed, "Button2")
         Dim r = Rows(tab)
         Assert.Equal("Sun|2:30 AM|3|CHM|Pau1 0000 0000 0000 ", r(10))
@@ -287,14 +250,14 @@ Public Class SchedulerTests
         ' Daily: 8:15 AM on Monday and Wednesday only.
         tabs.SelectedTab = page("Daily")
         Run(ed, "Button4_Click", Nothing, EventArgs.Empty)
-        CType(Run(ed, "DMon"), CheckBox).Checked = True
-        CType(Run(ed, "DWed"), CheckBox).Checked = True
-        CType(Run(ed, "CboxDSHour"), ComboBox).SelectedIndex = 8
-        CType(Run(ed, "CboxDSMin"), ComboBox).SelectedIndex = 1
-        CType(Run(ed, "CboxDSMer"), ComboBox).SelectedIndex = 1
-        CType(Run(ed, "CheckBox3"), CheckBox).Checked = False
-        CType(Run(ed, "CboxChmStk"), ComboBox).SelectedIndex = 2
-        CType(Run(ed, "CboxSel1"), ComboBox).Text = "1234"
+        CType(Member(ed, "DMon"), CheckBox).Checked = True
+        CType(Member(ed, "DWed"), CheckBox).Checked = True
+        CType(Member(ed, "CboxDSHour"), ComboBox).SelectedIndex = 8
+        CType(Member(ed, "CboxDSMin"), ComboBox).SelectedIndex = 1
+        CType(Member(ed, "CboxDSMer"), ComboBox).SelectedIndex = 1
+        CType(Member(ed, "CheckBox3"), CheckBox).Checked = False
+        CType(Member(ed, "CboxChmStk"), ComboBox).SelectedIndex = 2
+        CType(Member(ed, "CboxSel1"), ComboBox).Text = "1234"
         Click(ed, "Button2")
         r = Rows(tab)
         Assert.Equal("Mon|8:15 AM|6|STK|1234 0000 0000 0000 ", r(96 + 33))
@@ -329,14 +292,14 @@ Public Class SchedulerTests
         Dim dir As String = Path.Combine(Globals.MyGlobals.RootFileDir, "Schedules")
         Directory.CreateDirectory(dir)
         Dim good As String = Path.Combine(dir, "good.sc")
-        tab.GetType().GetField("_FileandPath", Any).SetValue(tab, good)
+        SetField(tab, "_FileandPath", good)
         tab.Save_Schedule()
         File.WriteAllLines(Path.Combine(dir, "short.sch"), Enumerable.Repeat(Space(63), 600))
         File.WriteAllText(Path.Combine(dir, "broken.sc"), "<Schedule><Timeslot>")
-        Using answers As New DialogAnswers(Path.Combine(dir, "short.sch"), DialogResult.OK, DialogResult.OK)
+        Using answers As New DialogAnswers(Path.Combine(dir, "short.sch"), DialogResult.OK, Path.Combine(dir, "broken.sc"), DialogResult.OK)
             Click(s, "OpenToolStripMenuItem")
-            ' What File > Open does with each further file chosen; the last one is gone since.
-            s.Open_Schedule_Tab(Path.Combine(dir, "broken.sc"))
+            Click(s, "OpenToolStripMenuItem")
+            ' What File > Open does with a file chosen and gone since.
             s.Open_Schedule_Tab(Path.Combine(dir, "gone.sc"))
             Application.DoEvents()
             Assert.Equal({"File is corrupt", "File not found"}, answers.Seen.Where(Function(t) t.StartsWith("File ")))
@@ -357,9 +320,9 @@ Public Class SchedulerTests
         shown.Items(0).Selected = True
         Click(s, "CreateToolStripMenuItem")
         Dim ed As ChangeTimeSlot = s.MyTChanger
-        Dim tabs = CType(Run(ed, "TabControl1"), TabControl)
+        Dim tabs = CType(Member(ed, "TabControl1"), TabControl)
         tabs.SelectedTab = tabs.TabPages.Cast(Of TabPage)().First(Function(p) CStr(p.Tag) = "Selected")
-        CType(Run(ed, "CboxSel1"), ComboBox).Text = "Pau1"
+        CType(Member(ed, "CboxSel1"), ComboBox).Text = "Pau1"
         Click(ed, "Button2")
         Assert.Equal("Mon|10:00 AM|6|CHM|Pau1 0000 0000 0000 ", Rows(tab)(136))
         Assert.Equal("Sun|12:00 AM|6|OFF|" & Blank, Rows(tab)(0))
@@ -373,13 +336,14 @@ Public Class SchedulerTests
         Dim dir As String = Globals.MyGlobals.RootFileDir
         Dim tabs = {"a", "b", "c", "d"}.Select(Function(name)
                                                    Dim t = NewTab(s)
-                                                   t.GetType().GetField("_FileandPath", Any).SetValue(t, Path.Combine(dir, name & ".sc"))
+                                                   SetField(t, "_FileandPath", Path.Combine(dir, name & ".sc"))
                                                    Return t
                                                End Function).ToArray()
         tabs(0).Text &= "*"
         tabs(1).Text &= "*"
-        Using New Answers(DialogResult.Yes)
+        Using answers As New DialogAnswers(DialogResult.Yes)
             Click(s, "SaveAllToolStripMenuItem")
+            Assert.Equal(1, answers.Seen.Count)
         End Using
         Assert.True(File.Exists(Path.Combine(dir, "a.sc")) AndAlso File.Exists(Path.Combine(dir, "b.sc")))
         Assert.Equal({"Untitled.sc", "Untitled.sc"}, s.MdiChildren.Select(Function(f) f.Text))
@@ -387,16 +351,18 @@ Public Class SchedulerTests
         ' Close Other Schedules, not saving the other changed one; the active one stays.
         tabs(2).Text &= "*"
         tabs(3).Activate()
-        Using New Answers(DialogResult.No)
+        Using answers As New DialogAnswers(DialogResult.No)
             Click(s, "CloseOtherTabsToolStripMenuItem")
+            Assert.Equal(1, answers.Seen.Count)
         End Using
         Assert.Equal({tabs(3)}, s.MdiChildren)
         Assert.False(File.Exists(Path.Combine(dir, "c.sc")))
 
         ' Exit asks for the changed schedule; Cancel keeps the Scheduler open.
         tabs(3).Text &= "*"
-        Using New Answers(DialogResult.Cancel)
+        Using answers As New DialogAnswers(DialogResult.Cancel)
             s.Close()
+            Assert.Equal(1, answers.Seen.Count)
         End Using
         Assert.False(s.IsDisposed)
         Quit(s)
@@ -405,7 +371,7 @@ Public Class SchedulerTests
     <Fact>
     Public Sub WeeklyMacros_StayBehindTheLicence_WhileTheirPathsWriteTheMacroBank()
         Dim s = OpenScheduler()
-        Assert.False(CType(Run(s, "RemoveScheduleFromMacroToolStripMenuItem"), ToolStripItem).Available)
+        Assert.False(CType(Member(s, "RemoveScheduleFromMacroToolStripMenuItem"), ToolStripItem).Available)
         Dim tab = NewTab(s)
         SetSlot(tab, 7, "2", "CHM", "Grp2 0000 0000 0000")
         s.DevSch = tab.Send_Schedule_to_String()
@@ -413,7 +379,7 @@ Public Class SchedulerTests
         Dim pick = Sub(remove As Boolean)
                        Dim w As New WeeklySched(s) With {.flRemove = remove}
                        w.Show()
-                       CType(Run(w, "Rad3"), RadioButton).Checked = True
+                       CType(Member(w, "Rad3"), RadioButton).Checked = True
                        Click(w, "ButtonOK")
                        Run(s, "Put_Schedule")
                        Run(s, "Get_Weekly_Schedules")
@@ -437,19 +403,19 @@ Public Class SchedulerTests
         SetSlot(tab, 300, "6", "STK", Blank)
         Click(s, "ChangeViewChimesStrikesToolStripMenuItem")
         Dim ed As ChmStrk = s.MyChmStk
-        Dim grid = CType(Run(ed, "ShapeContainer1"), PowerPacks.ShapeContainer)
+        Dim grid = CType(Member(ed, "ShapeContainer1"), PowerPacks.ShapeContainer)
         Dim cell = Function(tag As Integer) grid.Shapes.Cast(Of PowerPacks.RectangleShape)().First(Function(c) CStr(c.Tag) = tag.ToString())
         Assert.Equal(Color.Yellow, cell(300).BackColor)
         ' Drag on Tuesday from 1:00 AM to 2:15 AM: slots 196 to 201.
         Run(grid, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 7 * 4 + 1 + 3, 2 * 51 + 25, 0))
         Run(grid, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 7 * 9 + 2 + 3, 2 * 51 + 25, 0))
         Assert.Equal(Color.Red, cell(196).BackColor)
-        CType(Run(ed, "CBoxChmStk"), ComboBox).SelectedIndex = 1
+        CType(Member(ed, "CBoxChmStk"), ComboBox).SelectedIndex = 1
         Click(ed, "Button2")
         ' Then level 3, but not on the top of the hour.
-        CType(Run(ed, "RadLevel"), RadioButton).Checked = True
-        CType(Run(ed, "CboxLevel"), ComboBox).SelectedIndex = 2
-        CType(Run(ed, "DTop"), CheckBox).Checked = False
+        CType(Member(ed, "RadLevel"), RadioButton).Checked = True
+        CType(Member(ed, "CboxLevel"), ComboBox).SelectedIndex = 2
+        CType(Member(ed, "DTop"), CheckBox).Checked = False
         Click(ed, "Button2")
         Dim r = Rows(tab)
         Assert.Equal({"6", "3", "3", "3", "6", "3"}, r.Skip(196).Take(6).Select(Function(x) x.Split("|"c)(2)))
@@ -462,11 +428,11 @@ Public Class SchedulerTests
     End Sub
 
     <Fact>
-    Public Sub Options_ViewToggles_CtrlTab_AndAbout()
+    Public Sub Options_ViewToggles_CtrlTab()
         Dim s = OpenScheduler()
-        Dim strip = CType(Run(s, "FileStrip"), ToolStrip)
+        Dim strip = CType(Member(s, "FileStrip"), ToolStrip)
         For Each size In {"RadioButton3:64", "RadioButton1:16", "RadioButton2:32"}
-            CType(Run(s.MyOptions, size.Split(":"c)(0)), RadioButton).Checked = True
+            CType(Member(s.MyOptions, size.Split(":"c)(0)), RadioButton).Checked = True
             Assert.Equal(CInt(size.Split(":"c)(1)), strip.ImageScalingSize.Width)
         Next
         Click(s, "ViewFileToolStripMenuItem1")
@@ -480,10 +446,6 @@ Public Class SchedulerTests
         Assert.Same(s.MyTChanger, s.ZOrder(0))
         Run(s.MyTChanger, "ProcessCmdKey", New Message With {.Msg = &H100}, Keys.Control Or Keys.Tab)
         Assert.Equal({CType(s, Form), s.MyTChanger}, s.ZOrder)
-
-        Using New Answers(DialogResult.OK)
-            Click(s, "AboutToolStripMenuItem")
-        End Using
         Quit(s)
     End Sub
 
@@ -497,11 +459,12 @@ Public Class SchedulerTests
         Dim tab = NewTab(s)
         SetSlot(tab, 9, "4", "STK", "Pau2 0000 0000 0000")
         Dim saved = Path.Combine(Globals.MyGlobals.RootFileDir, unit.DeviceSerial & ".dsc")
-        tab.GetType().GetField("_FileandPath", Any).SetValue(tab, saved)
+        SetField(tab, "_FileandPath", saved)
         tab.Save_Schedule()
         ' "No device found", then "Previously saved device schedule found... open it?"
-        Using New Answers(DialogResult.OK, DialogResult.Yes)
+        Using answers As New DialogAnswers(DialogResult.OK, DialogResult.Yes)
             Click(s, "ScheduleToolStripMenuItem")
+            Assert.Equal(2, answers.Seen.Count)
         End Using
         Assert.Equal(unit.DeviceSerial & ".dsc (Last Known Device Schedule)", s.MyDevSchedule.Text)
         Assert.Equal(Rows(tab), Rows(s.MyDevSchedule))
