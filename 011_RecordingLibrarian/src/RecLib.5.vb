@@ -700,7 +700,8 @@ Partial Public Class RecLib
             Return False
         End If
 
-        'Check to make sure device is ready; a unit in a menu passes (Get_Titles cancels out of it)
+        'Check to make sure device is ready
+        ' (a unit in a menu passes: Get_Titles cancels out of it)
         MyMillCom.Set_Device_Status()
         If MyMillCom.DeviceStatus <> "Menu" AndAlso Not MyMillCom.Check_Device_Ready() Then
             Return False
