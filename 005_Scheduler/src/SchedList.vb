@@ -930,8 +930,8 @@ Public Class SchedList
     End Sub
 
     ''' <summary>
-    ''' If no view is checked, ListView2 keeps its current contents. Errors, such as having no
-    ''' parent form, are swallowed.
+    ''' Every view is dispatched here. If no view is checked, ListView2 keeps its
+    ''' current contents. Errors, such as having no parent form, are swallowed.
     ''' </summary>
     Public Sub View_Checked()
         Try
