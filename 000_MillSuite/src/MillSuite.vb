@@ -98,75 +98,61 @@ Public Class MillSuite
         Set_Device_Info()
     End Sub
 
-    Private Sub OTEButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OTEButton.Click
-        Dim form As New Global.OTE.OneTimeEvents(MyMillCom, Me)
+    ''' <summary>Shows a tool form opened on the unit, the unit given back to normal mode when it closes.</summary>
+    Private Sub Show_Tool(ByVal form As Form)
         AddHandler form.FormClosed, AddressOf Tool_FormClosed
         form.Show()
+    End Sub
+
+    Private Sub OTEButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OTEButton.Click
+        Show_Tool(New Global.OTE.OneTimeEvents(MyMillCom, Me))
     End Sub
 
     Private Sub TempoTransButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TempoTransButton.Click
-        Dim form As New Global.TempoTranspose.TempoTrans(MyMillCom, Me)
-        AddHandler form.FormClosed, AddressOf Tool_FormClosed
-        form.Show()
+        Show_Tool(New Global.TempoTranspose.TempoTrans(MyMillCom, Me))
     End Sub
 
     Private Sub SDTitlesButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SDTitlesButton.Click
-        Dim form As New Global.SDTitleLoader.SDTitles(MyMillCom, Me)
-        AddHandler form.FormClosed, AddressOf Tool_FormClosed
-        form.Show()
+        Show_Tool(New Global.SDTitleLoader.SDTitles(MyMillCom, Me))
     End Sub
 
     Private Sub RecLibButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RecLibButton.Click
-        Dim form As New Global.RecordingLibrarian.RecLib(MyMillCom, Me)
-        AddHandler form.FormClosed, AddressOf Tool_FormClosed
-        form.Show()
+        Show_Tool(New Global.RecordingLibrarian.RecLib(MyMillCom, Me))
     End Sub
 
     Private Sub SchedulerButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SchedulerButton.Click
-        Dim form As New Global.Scheduler.Scheduler(MyMillCom, Me)
-        AddHandler form.FormClosed, AddressOf Tool_FormClosed
-        form.Show()
+        Show_Tool(New Global.Scheduler.Scheduler(MyMillCom, Me))
     End Sub
 
     Private Sub RemoteControlButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RemoteControlButton.Click
-        Dim form As New Global.RemoteControl.RemoteControl(MyMillCom, Me)
-        AddHandler form.FormClosed, AddressOf Tool_FormClosed
-        form.Show()
+        Show_Tool(New Global.RemoteControl.RemoteControl(MyMillCom, Me))
     End Sub
 
     Private Sub UpdateFirmwareButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UpdateFirmwareButton.Click
-        Dim form As New Global.UpdateFirmware.UpdateFirmware(MyMillCom, Me, False)
-        AddHandler form.FormClosed, AddressOf Tool_FormClosed
-        form.Show()
+        Show_Tool(New Global.UpdateFirmware.UpdateFirmware(MyMillCom, Me, False))
     End Sub
 
     Private Sub UpdateLibraryButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles UpdateLibraryButton.Click
-        Dim form As New Global.UpdateLibrary.UpdateLibrary(MyMillCom, Me)
-        AddHandler form.FormClosed, AddressOf Tool_FormClosed
-        form.Show()
+        Show_Tool(New Global.UpdateLibrary.UpdateLibrary(MyMillCom, Me))
     End Sub
 
     Private Sub TowerBellsSetupButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TowerBellsSetupButton.Click
-        Dim form As New Global.TowerBellsSetup.TowerBellsSetup(MyMillCom, Me)
-        AddHandler form.FormClosed, AddressOf Tool_FormClosed
-        form.Show()
+        Show_Tool(New Global.TowerBellsSetup.TowerBellsSetup(MyMillCom, Me))
     End Sub
 
     Private Sub PMCButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PMCButton.Click
         Dim form As New Global.PMC.PerMemCal
-        AddHandler form.FormClosed, AddressOf Tool_FormClosed
         form.MyMillCom = MyMillCom
         form.MyMillSuite = Me
-        form.Show()
+        Show_Tool(form)
     End Sub
 
     Private Sub BackupButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BackupButton.Click
         Dim form As New Global.Backup.Backup
-        AddHandler form.FormClosed, AddressOf Tool_FormClosed
         form.MyMillCom = MyMillCom
         form.MyMillSuite = Me
         form.defFile = MyMillCom.DeviceSerial & ".cbk"
-        form.Show()
+        Show_Tool(form)
     End Sub
 
     Private Sub SettingsButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SettingsButton.Click
