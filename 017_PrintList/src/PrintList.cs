@@ -138,9 +138,9 @@ namespace PrintList
                 // check column widths size the column to ensure the entire string can print
                 foreach (ListViewItem item in ListView1.Items)
                 {
-                    // Assumes every item has at least as many subitems as there are columns; fewer
-                    // would throw when indexing SubItems.
-                    for (int j = 0; j <= ListView1.Columns.Count - 1; j++)
+                    // An item may have fewer subitems than there are columns; missing cells are
+                    // skipped.
+                    for (int j = 0; j <= ListView1.Columns.Count - 1 && j < item.SubItems.Count; j++)
                     {
                         sz = myg.MeasureString(item.SubItems[j].Text, f);
                         lcount = (int)Math.Round(sz.Width);
@@ -254,7 +254,7 @@ namespace PrintList
                     x = pd.DefaultPageSettings.Margins.Left; // margin left
                     for (int j = 0; j <= ListView1.Columns.Count - 1; j++)
                     {
-                        myg.DrawString(li.SubItems[j].Text, f, b, x, y);
+                        if (j < li.SubItems.Count) myg.DrawString(li.SubItems[j].Text, f, b, x, y);
                         x = x + (cols[j] + 5);
                     }
                     y = y + fontheight;
