@@ -10,6 +10,7 @@ Public Class PrintListTests
         For i As Integer = 1 To 40
             lv.Items.Add(New ListViewItem({CStr(8000 + i), "Title " & i}))
         Next
+        lv.Items(39).SubItems.RemoveAt(1) ' a row whose trailing cell is blank has fewer sub-items than columns
         Dim list As New PrintList.PrintList(lv, New PrinterSettings(), "Device titles")
         Dim pd As PrintDocument = CType(GetType(PrintList.PrintList).GetField("_pd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(list), PrintDocument)
         Dim preview As New PreviewPrintController
