@@ -461,12 +461,8 @@ Public Class MILLENNIUMCOM
     Private ExStr As String
     Private RdStr As String
     Private fileBufIndex As Long
-    ''' <summary>
-    ''' FT_MODEM_STATUS_RI is &amp;H40, used here only as the number 64, so these arrays are 2 by
-    ''' 64.
-    ''' </summary>
-    Private fileBuf(1, FT_MODEM_STATUS_RI - 1) As String
-    Private unitBuf(1, FT_MODEM_STATUS_RI - 1) As String
+    Private fileBuf(1, 63) As String
+    Private unitBuf(1, 63) As String
     Private MilBank As Byte
     Private MilIndexLo As Byte
     Private MilIndexHi As Byte
@@ -1843,15 +1839,14 @@ Public Class MILLENNIUMCOM
 
     ''' <summary>
     ''' The signature fields carry the header values the structure needs. The string fields get
-    ''' space-filled buffers of 32, 16, 64 and 16 characters, with FT_MODEM_STATUS_DSR and
-    ''' FT_MODEM_STATUS_RI used as the numbers 32 and 64. An exception from the read is swallowed
-    ''' and FT_Status keeps its previous value. mftData changes only on FT_OK.
+    ''' space-filled buffers of 32, 16, 64 and 16 characters. An exception from the read is
+    ''' swallowed and FT_Status keeps its previous value. mftData changes only on FT_OK.
     ''' </summary>
     Public Function FTEEpromRead(ByVal ftHandle As Integer, ByRef mftData As FT_PROGRAM_DATA) As Integer
         Dim ftData As New FT_PROGRAM_DATA
-        Dim ftManufacturer As String = Space(FT_MODEM_STATUS_DSR)
+        Dim ftManufacturer As String = Space(32)
         Dim ftManufacturerId As String = Space(16)
-        Dim ftDescription As String = Space(FT_MODEM_STATUS_RI)
+        Dim ftDescription As String = Space(64)
         Dim ftSerialNumber As String = Space(16)
         ftData.Signature1 = &H0
         ftData.Signature2 = &HFFFFFFFF
@@ -2361,9 +2356,8 @@ Public Class MILLENNIUMCOM
         'calc number of c banks for 2101's and lower
         If Convert.ToInt16(DeviceModel.Substring(0, 2)) <= 21 Then
             ' For models 21 and below, the C banks are four banks placed by the P bank end.
-            ' FT_EEPROM_NOT_PROGRAMMED is used below only as the number 15. Examples: ends &H7A
-            ' (122) and &H6D (109) both give 124 to 127, while ends 45, 50 and 58 give 60 to 63.
-            ' Any other end gives no C banks.
+            ' Examples: ends &H7A (122) and &H6D (109) both give 124 to 127, while ends 45, 50
+            ' and 58 give 60 to 63. Any other end gives no C banks.
             If _devPEnd = &H7A Then
                 _devCBeg = _devPEnd + 2
                 _devCEnd = _devCBeg + 3
@@ -2373,11 +2367,11 @@ Public Class MILLENNIUMCOM
                 _devCEnd = &H3F
                 _devNumCBanks = 4
             ElseIf _devPEnd = &H6D Then
-                _devCBeg = _devPEnd + FT_EEPROM_NOT_PROGRAMMED
+                _devCBeg = _devPEnd + 15
                 _devCEnd = _devCBeg + 3
                 _devNumCBanks = 4
             ElseIf _devPEnd = 45 Then
-                _devCBeg = _devPEnd + FT_EEPROM_NOT_PROGRAMMED
+                _devCBeg = _devPEnd + 15
                 _devCEnd = _devCBeg + 3
                 _devNumCBanks = 4
             ElseIf _devPEnd = 58 Then
@@ -2454,8 +2448,8 @@ Public Class MILLENNIUMCOM
 
     ''' <summary>
     ''' A first byte of &amp;HFF reports "INVALID!". A 40-character text keeps 8 characters from
-    ''' offset 32 (FT_MODEM_STATUS_DSR used as the number 32), trimmed. An 8-character text, as read
-    ''' from the catalog, is only trimmed. Any other length reports "Error!".
+    ''' offset 32, trimmed. An 8-character text, as read from the catalog, is only trimmed. Any
+    ''' other length reports "Error!".
     ''' </summary>
     Private Sub Set_Device_Library()
         Dim bytearray() As Byte
@@ -2464,7 +2458,7 @@ Public Class MILLENNIUMCOM
         If bytearray(0) = &HFF Then
             _devLibrary = "INVALID!"
         ElseIf (_devLibrary.Length = 40) Then
-            _devLibrary = _devLibrary.Substring(FT_MODEM_STATUS_DSR, 8).Trim
+            _devLibrary = _devLibrary.Substring(32, 8).Trim
         ElseIf (_devLibrary.Length = 8) Then
             _devLibrary = _devLibrary.Trim
         Else
