@@ -3546,8 +3546,8 @@ Public Class MILLENNIUMCOM
         Public PnP As Short                     '   0 = disabled, 1 = enabled
         Public SelfPowered As Short             '   0 = bus powered, 1 = self powered
         Public RemoteWakeup As Short            '   0 = not capable, 1 = capable
-        'Rev4 (FT644B) extensions
-        Public Rev4 As Byte                     '   non-zero if type FT644B EEPROM format
+        'Rev4 (FT232B) extensions
+        Public Rev4 As Byte                     '   non-zero if type FT232B EEPROM format
         Public IsoIn As Byte                    '   non-zero if in endpoint is isochronous
         Public IsoOut As Byte                   '   non-zero if out endpoint is isochronous
         Public PullDownEnable As Byte           '   non-zero if pull down enabled
