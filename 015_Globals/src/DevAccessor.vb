@@ -582,7 +582,7 @@ Public Class DevAccessor
         End If
         Try
             Dim b As Byte()
-            Dim sFile As String = sPath + "\" + MyMillCom.DeviceSerial.ToString + ".msce"
+            Dim sFile As String = sPath + "\" + MyMillCom.DeviceSerial + ".msce"
             b = System.Text.Encoding.Default.GetBytes(userString)
 
             If index = -1 Then
@@ -608,7 +608,7 @@ Public Class DevAccessor
             Return ""
         End If
 
-        Dim sFile As String = sPath + "\" + MyMillCom.DeviceSerial.ToString + ".msce"
+        Dim sFile As String = sPath + "\" + MyMillCom.DeviceSerial + ".msce"
 
         Dim sReader As BinaryReader = Nothing
         Dim strUserString As String = Nothing
