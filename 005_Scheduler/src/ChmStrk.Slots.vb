@@ -219,7 +219,7 @@ Partial Public Class ChmStrk
     End Sub
 
     Private Function CanvasSelRectangle(ByVal Point1 As Point, ByVal Point2 As Point, _
-    Optional ByVal ByValInflate As Integer = 0) As Rectangle
+    Optional ByVal inflateBy As Integer = 0) As Rectangle
         'calculate selection rectangle from given points
 
         Dim Y1, X2, Y2, X1 As Integer
@@ -252,7 +252,7 @@ Partial Public Class ChmStrk
 
         rcSelection = Rectangle.FromLTRB(X1, Y1, X2, Y2)
         'Inflate?
-        rcSelection.Inflate(ByValInflate, ByValInflate)
+        rcSelection.Inflate(inflateBy, inflateBy)
 
 
         'return
@@ -282,27 +282,27 @@ Partial Public Class ChmStrk
         ' Needs a Bitmap already set as BackgroundImage, which Draw_CHM_STK_OFF provides. All
         ' pixels stay inside the cleared 7 by 10 corner.
         Dim BarImage As Bitmap = CType(bar1.BackgroundImage, Bitmap)
-        Dim Pix25 As Color = Color.Black
+        Dim MarkColor As Color = Color.Black
 
-        BarImage.SetPixel(3, 1, Pix25)
-        BarImage.SetPixel(4, 1, Pix25)
-        BarImage.SetPixel(3, 2, Pix25)
-        BarImage.SetPixel(4, 2, Pix25)
-        BarImage.SetPixel(5, 2, Pix25)
-        BarImage.SetPixel(3, 3, Pix25)
-        BarImage.SetPixel(5, 3, Pix25)
-        BarImage.SetPixel(3, 4, Pix25)
-        BarImage.SetPixel(5, 4, Pix25)
-        BarImage.SetPixel(3, 5, Pix25)
-        BarImage.SetPixel(2, 6, Pix25)
-        BarImage.SetPixel(3, 6, Pix25)
-        BarImage.SetPixel(4, 6, Pix25)
-        BarImage.SetPixel(1, 7, Pix25)
-        BarImage.SetPixel(2, 7, Pix25)
-        BarImage.SetPixel(3, 7, Pix25)
-        BarImage.SetPixel(4, 7, Pix25)
-        BarImage.SetPixel(2, 8, Pix25)
-        BarImage.SetPixel(3, 8, Pix25)
+        BarImage.SetPixel(3, 1, MarkColor)
+        BarImage.SetPixel(4, 1, MarkColor)
+        BarImage.SetPixel(3, 2, MarkColor)
+        BarImage.SetPixel(4, 2, MarkColor)
+        BarImage.SetPixel(5, 2, MarkColor)
+        BarImage.SetPixel(3, 3, MarkColor)
+        BarImage.SetPixel(5, 3, MarkColor)
+        BarImage.SetPixel(3, 4, MarkColor)
+        BarImage.SetPixel(5, 4, MarkColor)
+        BarImage.SetPixel(3, 5, MarkColor)
+        BarImage.SetPixel(2, 6, MarkColor)
+        BarImage.SetPixel(3, 6, MarkColor)
+        BarImage.SetPixel(4, 6, MarkColor)
+        BarImage.SetPixel(1, 7, MarkColor)
+        BarImage.SetPixel(2, 7, MarkColor)
+        BarImage.SetPixel(3, 7, MarkColor)
+        BarImage.SetPixel(4, 7, MarkColor)
+        BarImage.SetPixel(2, 8, MarkColor)
+        BarImage.SetPixel(3, 8, MarkColor)
         bar1.BackgroundImage = BarImage
     End Sub
 
@@ -310,28 +310,28 @@ Partial Public Class ChmStrk
         ' Needs a Bitmap already set as BackgroundImage, which Draw_CHM_STK_OFF provides. All
         ' pixels stay inside the cleared 7 by 10 corner.
         Dim BarImage As Bitmap = CType(bar1.BackgroundImage, Bitmap)
-        Dim Pix25 As Color = Color.Black
+        Dim MarkColor As Color = Color.Black
 
-        BarImage.SetPixel(2, 2, Pix25)
-        BarImage.SetPixel(3, 2, Pix25)
-        BarImage.SetPixel(4, 2, Pix25)
-        BarImage.SetPixel(5, 2, Pix25)
-        BarImage.SetPixel(2, 3, Pix25)
-        BarImage.SetPixel(3, 3, Pix25)
-        BarImage.SetPixel(4, 3, Pix25)
-        BarImage.SetPixel(5, 3, Pix25)
-        BarImage.SetPixel(2, 4, Pix25)
-        BarImage.SetPixel(3, 4, Pix25)
-        BarImage.SetPixel(4, 4, Pix25)
-        BarImage.SetPixel(5, 4, Pix25)
-        BarImage.SetPixel(3, 5, Pix25)
-        BarImage.SetPixel(4, 5, Pix25)
-        BarImage.SetPixel(3, 6, Pix25)
-        BarImage.SetPixel(4, 6, Pix25)
-        BarImage.SetPixel(3, 7, Pix25)
-        BarImage.SetPixel(4, 7, Pix25)
-        BarImage.SetPixel(3, 8, Pix25)
-        BarImage.SetPixel(4, 8, Pix25)
+        BarImage.SetPixel(2, 2, MarkColor)
+        BarImage.SetPixel(3, 2, MarkColor)
+        BarImage.SetPixel(4, 2, MarkColor)
+        BarImage.SetPixel(5, 2, MarkColor)
+        BarImage.SetPixel(2, 3, MarkColor)
+        BarImage.SetPixel(3, 3, MarkColor)
+        BarImage.SetPixel(4, 3, MarkColor)
+        BarImage.SetPixel(5, 3, MarkColor)
+        BarImage.SetPixel(2, 4, MarkColor)
+        BarImage.SetPixel(3, 4, MarkColor)
+        BarImage.SetPixel(4, 4, MarkColor)
+        BarImage.SetPixel(5, 4, MarkColor)
+        BarImage.SetPixel(3, 5, MarkColor)
+        BarImage.SetPixel(4, 5, MarkColor)
+        BarImage.SetPixel(3, 6, MarkColor)
+        BarImage.SetPixel(4, 6, MarkColor)
+        BarImage.SetPixel(3, 7, MarkColor)
+        BarImage.SetPixel(4, 7, MarkColor)
+        BarImage.SetPixel(3, 8, MarkColor)
+        BarImage.SetPixel(4, 8, MarkColor)
         bar1.BackgroundImage = BarImage
     End Sub
 

@@ -236,7 +236,7 @@ Public Class SchedList
             Dim flevent As Boolean = False
             Dim SchedsArray(8) As Byte
             Dim tada1 As Boolean = False
-            Dim tada2 As Integer = 0
+            Dim slotIndex As Integer = 0
 
             ' The empty week is built first so each decoded record overwrites the matching slot in
             ' order.
@@ -248,7 +248,7 @@ Public Class SchedList
                 ScheduleByte = System.Text.Encoding.Default.GetBytes(DevSchStr)
 
                 If ss1 < ss2 Then
-                    Dim lsvIt As ListViewItem = ListView1.Items(tada2)
+                    Dim lsvIt As ListViewItem = ListView1.Items(slotIndex)
                     For i As Integer = 0 To 8
                         SchedsArray(i) = ScheduleByte(ss1 + i)
                     Next
@@ -307,7 +307,7 @@ Public Class SchedList
                         strz = "0000 0000 0000 0000"
                     End If
                     lsvIt.SubItems(4).Text = strz
-                    tada2 += 1
+                    slotIndex += 1
                 Else
                     flevent = True
                 End If
@@ -315,7 +315,7 @@ Public Class SchedList
             ViewSlots_Sels_ChmStk.Checked = True      'default view
             View_Checked()
 
-            If tada2 = 672 Then
+            If slotIndex = 672 Then
                 Return True
             End If
             Return False
