@@ -321,7 +321,7 @@ Partial Public Class TempoTrans
     End Sub
 #End Region
 #Disable Warning IDE1006 ' Naming Styles
-    Private Sub PerMemCal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub TempoTrans_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 #Enable Warning IDE1006 ' Naming Styles
         ' Upgrade pulls settings saved by an earlier build. Clearing the flag limits this to the
         ' first run after it is set.

@@ -8,7 +8,7 @@ Imports Globals
 Partial Public Class TempoTrans
     Inherits System.Windows.Forms.Form
 
-    Private Sub Scheduler_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub TempoTrans_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim response As DialogResult
 
         If BackgroundWorker1.IsBusy Then
@@ -71,7 +71,7 @@ waitnormal:
         If MyMillCom.DeviceMode = "Slave" Then GoTo waitnormal ' Sometimes after going normal mode it bounces into slave mode. Make sure it stays in Normal.
     End Sub
 
-    Private Sub PerMemCal_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub TempoTrans_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         Try
             MyChngTempo.Close()
@@ -119,7 +119,7 @@ waitnormal:
         TT1.Destroy()
     End Sub
 
-    Private Sub PerMemCal_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move
+    Private Sub TempoTrans_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move
         TT1.Destroy()
     End Sub
 

@@ -481,7 +481,7 @@ Partial Public Class ChmStrk
         End If
     End Sub
 
-    Private Sub RectangleShape680_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label1.Click, Label2.Click, Label3.Click, Label4.Click, Label5.Click, Label6.Click, Label7.Click
+    Private Sub DayLabel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label1.Click, Label2.Click, Label3.Click, Label4.Click, Label5.Click, Label6.Click, Label7.Click
         Dim slot As RectangleShape
         For Each slot In ShapeContainer1.Shapes
             UnSelect_Slot(slot)

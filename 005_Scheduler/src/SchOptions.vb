@@ -28,7 +28,7 @@ Public Class SchOptions
     ''' Checking a radio button here fires its CheckedChanged handler, which rewrites ToolSize and
     ''' reapplies the size.
     ''' </summary>
-    Private Sub JBOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SchOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim csize As Size, cs2 As Size
 

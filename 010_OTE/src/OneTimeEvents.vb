@@ -467,7 +467,7 @@ ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Background
         Load_Title_File()
     End Sub
 
-    Private Sub Scheduler_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub OneTimeEvents_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         Dim response As DialogResult
 

@@ -1,6 +1,6 @@
 Public NotInheritable Class About
 
-    Private Sub AboutJB_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub About_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim productName As String
         productName = ""
         ' Late-bound: sender is this form (MyBase.Load), so this reads the form's ProductName at

@@ -235,7 +235,7 @@ Partial Public Class PerMemCal
         Load_Title_File()
     End Sub
 
-    Private Sub Scheduler_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub PerMemCal_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim answer As DialogResult
         If BackgroundWorker1.IsBusy Then
             answer = MsgBox("The Program is busy..." & Chr(13) & _
