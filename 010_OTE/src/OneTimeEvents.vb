@@ -449,7 +449,7 @@ ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Background
             ' The last file is reopened only if it still exists. Any failure falls back to
             ' File_New so the form still loads.
             If System.IO.File.Exists(My.Settings.FilePath) Then
-                Dim fstr As String = CStr(My.Settings.FilePath)
+                Dim fstr As String = My.Settings.FilePath
                 CurFilePath = common.Basic.ExtractPath(fstr)
                 CurFile = common.Basic.ExtractFilename(fstr)
                 Me.Text = "Non-recurring - " & CurFile

@@ -143,7 +143,7 @@ WaitLoop:
             ' Style 68 is YesNo (4) plus Question (64); a result of 7 is No, which clears the flag
             ' and goes back to waiting.
             mesgbox = MsgBox("Are you sure you want to cancel..." & strTask, 68, "Management Suite")
-            If mesgbox = 7 Then 'Return vbNo
+            If mesgbox = MsgBoxResult.No Then 'Return vbNo
                 fluserCancel = False
                 GoTo WaitLoop  'This prevents user from stopping process
             End If
@@ -218,7 +218,7 @@ WaitLoop:
         ' Style 65 is OKCancel (1) plus Question (64); a result of 1 is OK. The wait cursor set
         ' here is cleared by Enable_All.
         mesgbox = MsgBox("Confirm: " & task, 65, "Management Suite")
-        If mesgbox = 1 Then 'Return vbOK
+        If mesgbox = MsgBoxResult.Ok Then 'Return vbOK
             Cursor = Cursors.WaitCursor
             Return True
         Else
