@@ -2,13 +2,13 @@ Public Class ButtonSize
     Private MyRemote As RemoteControl
     Private LastHeight As Integer
     Private LastWidth As Integer
-    Public Sub New(ByVal tmill As RemoteControl)
+    Public Sub New(ByVal remote As RemoteControl)
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        MyRemote = tmill
+        MyRemote = remote
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

@@ -356,8 +356,8 @@ Partial Public Class RemoteControl
     Private Sub AdToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AdToolStripMenuItem.Click
         ' After the modal dialog, focus goes back to the form and PictureBox1 so key presses reach
         ' the form's key handlers again.
-        Dim mydd As New AdvOptions
-        mydd.ShowDialog()
+        Dim optionsDialog As New AdvOptions
+        optionsDialog.ShowDialog()
         Me.Focus()
         PictureBox1.Focus()
 
@@ -410,13 +410,13 @@ Partial Public Class RemoteControl
 
     End Sub
 
-    Private Sub Button1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button28.MouseDown, Button26.MouseDown, Button24.MouseDown, Button22.MouseDown, Button2.MouseDown, Button3.MouseDown, Button4.MouseDown, Button5.MouseDown, Button6.MouseDown, Button7.MouseDown, Button8.MouseDown, Button9.MouseDown, Button10.MouseDown, Button1.MouseDown, Button11.MouseDown, Button12.MouseDown, Button13.MouseDown, Button14.MouseDown, Button15.MouseDown, Button16.MouseDown, Button17.MouseDown, Button18.MouseDown, Button19.MouseDown, Button20.MouseDown, Button21.MouseDown, Button23.MouseDown, Button25.MouseDown, Button27.MouseDown
+    Private Sub Buttons_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button28.MouseDown, Button26.MouseDown, Button24.MouseDown, Button22.MouseDown, Button2.MouseDown, Button3.MouseDown, Button4.MouseDown, Button5.MouseDown, Button6.MouseDown, Button7.MouseDown, Button8.MouseDown, Button9.MouseDown, Button10.MouseDown, Button1.MouseDown, Button11.MouseDown, Button12.MouseDown, Button13.MouseDown, Button14.MouseDown, Button15.MouseDown, Button16.MouseDown, Button17.MouseDown, Button18.MouseDown, Button19.MouseDown, Button20.MouseDown, Button21.MouseDown, Button23.MouseDown, Button25.MouseDown, Button27.MouseDown
         ' Starts the hold timer; the drag begins on its first tick, not here.
         buttonDown = sender
         Timer1.Enabled = True
     End Sub
 
-    Private Sub MillSuite_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button28.MouseMove, Button26.MouseMove, Button24.MouseMove, Button22.MouseMove, Button2.MouseMove, Button3.MouseMove, Button4.MouseMove, Button5.MouseMove, Button6.MouseMove, Button7.MouseMove, Button8.MouseMove, Button9.MouseMove, Button10.MouseMove, Button1.MouseMove, Button11.MouseMove, Button12.MouseMove, Button13.MouseMove, Button14.MouseMove, Button15.MouseMove, Button16.MouseMove, Button17.MouseMove, Button18.MouseMove, Button19.MouseMove, Button20.MouseMove, Button21.MouseMove, Button23.MouseMove, Button25.MouseMove, Button27.MouseMove
+    Private Sub Buttons_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button28.MouseMove, Button26.MouseMove, Button24.MouseMove, Button22.MouseMove, Button2.MouseMove, Button3.MouseMove, Button4.MouseMove, Button5.MouseMove, Button6.MouseMove, Button7.MouseMove, Button8.MouseMove, Button9.MouseMove, Button10.MouseMove, Button1.MouseMove, Button11.MouseMove, Button12.MouseMove, Button13.MouseMove, Button14.MouseMove, Button15.MouseMove, Button16.MouseMove, Button17.MouseMove, Button18.MouseMove, Button19.MouseMove, Button20.MouseMove, Button21.MouseMove, Button23.MouseMove, Button25.MouseMove, Button27.MouseMove
         Dim p As Point
         Dim lb As Control
         Dim l As Point
@@ -453,7 +453,7 @@ Partial Public Class RemoteControl
 
         End If
     End Sub
-    Private Sub MillSuite_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button28.MouseUp, Button26.MouseUp, Button24.MouseUp, Button22.MouseUp, Button2.MouseUp, Button3.MouseUp, Button4.MouseUp, Button5.MouseUp, Button6.MouseUp, Button7.MouseUp, Button8.MouseUp, Button9.MouseUp, Button10.MouseUp, Button1.MouseUp, Button11.MouseUp, Button12.MouseUp, Button13.MouseUp, Button14.MouseUp, Button15.MouseUp, Button16.MouseUp, Button17.MouseUp, Button18.MouseUp, Button19.MouseUp, Button20.MouseUp, Button21.MouseUp, Button23.MouseUp, Button25.MouseUp, Button27.MouseUp
+    Private Sub Buttons_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button28.MouseUp, Button26.MouseUp, Button24.MouseUp, Button22.MouseUp, Button2.MouseUp, Button3.MouseUp, Button4.MouseUp, Button5.MouseUp, Button6.MouseUp, Button7.MouseUp, Button8.MouseUp, Button9.MouseUp, Button10.MouseUp, Button1.MouseUp, Button11.MouseUp, Button12.MouseUp, Button13.MouseUp, Button14.MouseUp, Button15.MouseUp, Button16.MouseUp, Button17.MouseUp, Button18.MouseUp, Button19.MouseUp, Button20.MouseUp, Button21.MouseUp, Button23.MouseUp, Button25.MouseUp, Button27.MouseUp
         ' Stops following the cursor whether or not a drag began.
         Timer1.Enabled = False
         flButtonMove = False
@@ -465,7 +465,7 @@ Partial Public Class RemoteControl
         End If
     End Sub
 
-    Private Sub Scheduler_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button28.MouseLeave, Button26.MouseLeave, Button24.MouseLeave, Button22.MouseLeave, Button2.MouseLeave, Button3.MouseLeave, Button4.MouseLeave, Button5.MouseLeave, Button6.MouseLeave, Button7.MouseLeave, Button8.MouseLeave, Button9.MouseLeave, Button10.MouseLeave, Button1.MouseLeave, Button11.MouseLeave, Button12.MouseLeave, Button13.MouseLeave, Button14.MouseLeave, Button15.MouseLeave, Button16.MouseLeave, Button17.MouseLeave, Button18.MouseLeave, Button19.MouseLeave, Button20.MouseLeave, Button21.MouseLeave, Button23.MouseLeave, Button25.MouseLeave, Button27.MouseLeave
+    Private Sub Buttons_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button28.MouseLeave, Button26.MouseLeave, Button24.MouseLeave, Button22.MouseLeave, Button2.MouseLeave, Button3.MouseLeave, Button4.MouseLeave, Button5.MouseLeave, Button6.MouseLeave, Button7.MouseLeave, Button8.MouseLeave, Button9.MouseLeave, Button10.MouseLeave, Button1.MouseLeave, Button11.MouseLeave, Button12.MouseLeave, Button13.MouseLeave, Button14.MouseLeave, Button15.MouseLeave, Button16.MouseLeave, Button17.MouseLeave, Button18.MouseLeave, Button19.MouseLeave, Button20.MouseLeave, Button21.MouseLeave, Button23.MouseLeave, Button25.MouseLeave, Button27.MouseLeave
         Dim p As Point
         Dim lb As Button
         Dim h As Point

@@ -131,10 +131,10 @@ Public Class RemoteControlTests
         Dim panel As TableLayoutPanel = Member(rc, "TableLayoutPanel2")
         Dim one As Button = Member(rc, "Button1"), two As Button = Member(rc, "Button2")
         Cursor.Position = one.PointToScreen(New Point(5, 5))
-        Run(rc, "Button1_MouseDown", one, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Run(rc, "Buttons_MouseDown", one, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
         Run(rc, "Timer1_Tick", Nothing, EventArgs.Empty)         ' the 2 s hold lifts the button
         Cursor.Position = two.PointToScreen(New Point(5, 5))
-        Run(rc, "MillSuite_MouseUp", one, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Run(rc, "Buttons_MouseUp", one, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
         Assert.Equal(New TableLayoutPanelCellPosition(1, 0), panel.GetCellPosition(one))
         Assert.Equal(New TableLayoutPanelCellPosition(0, 0), panel.GetCellPosition(two))
         Settings.Reload()
