@@ -205,7 +205,7 @@ Partial Public Class RemoteControl
         Try
 
             If MyMillCom.DeviceHandle <> 0 Then
-                If keybuflength < 6 Then
+                If keybuflength < Key_Buf_MAX_Length Then
                     Key_Buf(keybuflength) = key
                     keybuflength += 1 ' Increment key buffer length
                 End If
