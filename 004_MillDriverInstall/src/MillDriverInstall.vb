@@ -85,7 +85,7 @@ Public Class MillDriverInstall
             Dim myInstallerInfo As INSTALLERINFO
             Dim pInfo As IntPtr
             Dim Result As Integer
-            Dim FML As Integer
+            Dim hDifxApi As Integer
 
             Dim strAdditionalInstallNotes As String = ""
 
@@ -182,16 +182,16 @@ Public Class MillDriverInstall
                 ' Loading the copied DLL by full path before the first DriverPackageInstall call
                 ' puts difxapi.dll in the process already, so the Declare binding can find it even
                 ' when System32 has no copy.
-                FML = LoadLibrary(tDest)
+                hDifxApi = LoadLibrary(tDest)
 
                 Result = DriverPackageInstall(inf, flag, pInfo, NeedsReboot)
 
                 ' Freed only after the call returns, because the native call reads this block.
                 Runtime.InteropServices.Marshal.FreeHGlobal(pInfo)
 
-                FML = 0
+                hDifxApi = 0
                 Try
-                    FreeLibrary(FML)
+                    FreeLibrary(hDifxApi)
                 Catch ex As Exception
                     Throw ex
                 End Try

@@ -28,7 +28,7 @@ Public Class MoveFiles
     End Sub
 
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MoveFiles_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Me.Hide()
 
@@ -189,7 +189,7 @@ Public Class MoveFiles
                             End If
 
                             If allusersquicklaunch = "1" Then
-                                Dim fullpathtoiecache As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) + "\Microsoft\Internet Explorer\Quick Launch"
+                                Dim quicklaunchpath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) + "\Microsoft\Internet Explorer\Quick Launch"
 
                                 Dim TempDesktopFolder As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.DesktopDirectory)
                                 Dim desktopdiscovery As String = TempDesktopFolder
@@ -220,7 +220,7 @@ Public Class MoveFiles
                                             ' of the current user name for the profile folder
                                             ' name. If the name is not in the path, the shortcut
                                             ' lands in the current user's folder again.
-                                            CreateShortcut(fullpathtoiecache.Replace(UserName, fd.Name), "Management Suite", DestDir + "MillenniumSuite.exe", Nothing, DestDir + iconname, Nothing)
+                                            CreateShortcut(quicklaunchpath.Replace(UserName, fd.Name), "Management Suite", DestDir + "MillenniumSuite.exe", Nothing, DestDir + iconname, Nothing)
                                         End If
                                     Next
                                 End If
@@ -391,7 +391,7 @@ Public Class MoveFiles
     Private Sub DeleteShortcuts()
         Try
             Dim allusersdesktop As String
-            Dim currenteduser As String
+            Dim currentuserprograms As String
             Dim allstartmenu As String
             Dim currentuserdesktop As String
             Dim quicklaunch As String
@@ -403,23 +403,23 @@ Public Class MoveFiles
             quicklaunch = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) + "\Microsoft\Internet Explorer\Quick Launch"
             DeleteShortcut(allusersdesktop, "Management Suite")
 
-            currenteduser = Environment.GetFolderPath(System.Environment.SpecialFolder.Programs)
+            currentuserprograms = Environment.GetFolderPath(System.Environment.SpecialFolder.Programs)
             allstartmenu = shell.SpecialFolders("AllUsersStartMenu").ToString() + "\Programs"
 
             DeleteShortcut(allstartmenu, "Management Suite")
-            Dim LongestPath As String = currentuserdesktop
+            Dim profilesroot As String = currentuserdesktop
             Try
                 Dim locbackslash As Integer
-                locbackslash = LongestPath.LastIndexOf("\") + 1
-                LongestPath = LongestPath.Substring(0, locbackslash - 1)
-                locbackslash = LongestPath.LastIndexOf("\") + 1
-                LongestPath = LongestPath.Substring(0, locbackslash)
+                locbackslash = profilesroot.LastIndexOf("\") + 1
+                profilesroot = profilesroot.Substring(0, locbackslash - 1)
+                locbackslash = profilesroot.LastIndexOf("\") + 1
+                profilesroot = profilesroot.Substring(0, locbackslash)
             Catch ex As Exception
 
             End Try
 
-            If Directory.Exists(LongestPath) Then
-                Dim udi As New DirectoryInfo(LongestPath)
+            If Directory.Exists(profilesroot) Then
+                Dim udi As New DirectoryInfo(profilesroot)
                 Dim UserName As String = System.Environment.UserName
                 For Each fd As FileSystemInfo In udi.GetFileSystemInfos()
 
@@ -427,18 +427,18 @@ Public Class MoveFiles
                         ' Shortcuts are removed from every profile folder, using the same name
                         ' substitution as install, so paths without the user name repeat the
                         ' current user's folder.
-                        DeleteShortcut(currenteduser.Replace(UserName, fd.Name), "Management Suite")
+                        DeleteShortcut(currentuserprograms.Replace(UserName, fd.Name), "Management Suite")
                         DeleteShortcut(currentuserdesktop.Replace(UserName, fd.Name), "Management Suite")
                         DeleteShortcut(quicklaunch.Replace(UserName, fd.Name), "Management Suite")
                         Try
                             ' Directory.Delete without recursion succeeds only on an empty folder,
                             ' so a Programs folder holding other entries is kept.
-                            Directory.Delete(currenteduser.Replace(UserName, fd.Name))
+                            Directory.Delete(currentuserprograms.Replace(UserName, fd.Name))
                         Catch ex As Exception
 
                         End Try
                         Try
-                            Dim ldel As String = currenteduser.Replace(UserName, fd.Name)
+                            Dim ldel As String = currentuserprograms.Replace(UserName, fd.Name)
                             Dim loc As Integer
 
                             loc = ldel.LastIndexOf("\") + 1
@@ -457,7 +457,7 @@ Public Class MoveFiles
 
             ' The current user's own shortcuts are removed even when the profile root was not
             ' found.
-            DeleteShortcut(currenteduser, "Management Suite")
+            DeleteShortcut(currentuserprograms, "Management Suite")
             DeleteShortcut(currentuserdesktop, "Management Suite")
             DeleteShortcut(quicklaunch, "Management Suite")
         Catch ex As Exception
