@@ -972,7 +972,7 @@ Exit_Done_NOK:
     End Function
 
 
-    Private Sub UpdateCarillon_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub UpdateFirmware_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If BackgroundWorker1.IsBusy Then
             Dim result As DialogResult
             result = MsgBox("The Program is busy..." & vbCr & "Exiting like this could lead to lost or corrupt data and is not recommended!" + vbNewLine + vbNewLine + "Press Yes to cancel current operation" + vbNewLine + vbNewLine + "Press No to continue" + vbNewLine + vbNewLine, MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question)
