@@ -103,12 +103,12 @@ Partial Public Class Backup
             Do
                 deviceBankByte = tempByte(cbank)
                 If deviceBankByte = 0 Then
-                    Draw_Bank_to_Panel2(CInt(cbank - 256), 0, Panel3)
+                    Draw_Bank_to_Panel2(cbank - 256, 0, Panel3)
                 ElseIf deviceBankByte = 1 Then
-                    Draw_Bank_to_Panel2(CInt(cbank - 256), 1, Panel3)
+                    Draw_Bank_to_Panel2(cbank - 256, 1, Panel3)
                     tBufSize = tBufSize + (256 * 264)
                 ElseIf deviceBankByte = 255 Then
-                    Draw_Bank_to_Panel2(CInt(cbank - 256), 255, Panel3)
+                    Draw_Bank_to_Panel2(cbank - 256, 255, Panel3)
                 Else
                     ' then the bank status in the header is invalid...that makes the file not a proper clone file
                     MyMillCom.ErrorFlag = True
@@ -187,15 +187,15 @@ Partial Public Class Backup
 
                 If Not bankSetSuccessful Then
                     If deviceBankByte <> 255 Then
-                        Draw_Bank_to_Panel2(CInt(bankCount), 256, Panel2)
+                        Draw_Bank_to_Panel2(bankCount, 256, Panel2)
                         MyMillCom.ErrorFlag = True
                         MyMillCom.ErrorString = "bank does not exist...restore failed!"
                         Exit Sub
                     Else
-                        Draw_Bank_to_Panel2(CInt(bankCount), 255, Panel2)
+                        Draw_Bank_to_Panel2(bankCount, 255, Panel2)
                     End If
                 ElseIf Not Set_Device_Bank_and_Erase(bankCount) Then
-                    Draw_Bank_to_Panel2(CInt(bankCount), 256, Panel2)
+                    Draw_Bank_to_Panel2(bankCount, 256, Panel2)
                     MyMillCom.ErrorFlag = True
                     MyMillCom.ErrorString = "failed erasing bank...restore failed!"
                     Exit Sub
@@ -264,9 +264,9 @@ Partial Public Class Backup
 
                     If MyMillCom.ErrorFlag Then Exit Sub
 
-                    Draw_Bank_to_Panel2(CInt(bankCount), 1, Panel2)
+                    Draw_Bank_to_Panel2(bankCount, 1, Panel2)
                 Else
-                    Draw_Bank_to_Panel2(CInt(bankCount), 0, Panel2)
+                    Draw_Bank_to_Panel2(bankCount, 0, Panel2)
                 End If
 
                 bankCount = bankCount + 1
@@ -449,7 +449,7 @@ Partial Public Class Backup
 
                 If Not Check_Bank_Exists(bankCount) Then
                     tempByte(cbank) = 255
-                    Draw_Bank_to_Panel2(CInt(bankCount), 255, Panel3)
+                    Draw_Bank_to_Panel2(bankCount, 255, Panel3)
                     UpdateProgress1(100, True)
                 Else
 
@@ -541,16 +541,16 @@ Partial Public Class Backup
                     If newbankFlag Then
                         If tBankByteIndex = 0 Then
                             tempByte(cbank) = 0
-                            Draw_Bank_to_Panel2(CInt(bankCount), 0, Panel3)
+                            Draw_Bank_to_Panel2(bankCount, 0, Panel3)
                         Else
                             tempByte(cbank) = 1
-                            Draw_Bank_to_Panel2(CInt(bankCount), 1, Panel3)
+                            Draw_Bank_to_Panel2(bankCount, 1, Panel3)
                         End If
                     ElseIf Not bankSetSuccessful Then
                         tempByte(cbank) = 255
-                        Draw_Bank_to_Panel2(CInt(bankCount), 255, Panel3)
+                        Draw_Bank_to_Panel2(bankCount, 255, Panel3)
                     Else
-                        Draw_Bank_to_Panel2(CInt(bankCount), 256, Panel3)
+                        Draw_Bank_to_Panel2(bankCount, 256, Panel3)
                         MyMillCom.ErrorFlag = True
                         MyMillCom.ErrorString = "failed cloning device..."
                         Exit Sub

@@ -465,7 +465,7 @@ BankBlank:
     Private Sub Backup_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim response As DialogResult
         If BackgroundWorker1.IsBusy Then
-            response = MsgBox("The Program is busy..." & Chr(CInt(&HD)) & _
+            response = MsgBox("The Program is busy..." & Chr(&HD) & _
             "Exiting like this could lead to lost or corrupt data and is not recommended!" & vbCrLf & vbCrLf & _
             "Press Yes to cancel current operation" & vbCrLf & vbCrLf & _
             "Press No to continue" & vbCrLf & vbCrLf, _
@@ -707,19 +707,19 @@ BankBlank:
                 ReDim tbytes(0 To 2)
                 tbytes = br.ReadBytes(3)
 
-                If tbytes(0) = CInt(&H53) Then  'S
+                If tbytes(0) = &H53 Then  'S
                     chkBackup(0).Enabled = True
                     chkBackup(0).Checked = True
                     chkRestoreFlgs(0) = True
                 End If
-                If tbytes(1) = CInt(&H54) Or tbytes(1) = CInt(&H4F) Then   'T  or O
+                If tbytes(1) = &H54 Or tbytes(1) = &H4F Then   'T  or O
                     chkBackup(1).Enabled = True
                     chkBackup(1).Checked = True
                     chkRestoreFlgs(1) = True
                 End If
                 ' The box is checked even without a record option, but the restore flag is set
                 ' only when the device has one.
-                If tbytes(2) = CInt(&H52) Then  'R
+                If tbytes(2) = &H52 Then  'R
                     chkBackup(2).Checked = True
                     If MyMillCom.DeviceRecordOption = "Yes" Or MyMillCom.DeviceRecordOption = "No" Then
                         chkBackup(2).Enabled = True
@@ -744,9 +744,9 @@ BankBlank:
                             br.BaseStream.Seek(bytecolumn, SeekOrigin.Begin)
                             ReDim tbytes(0 To 2)
                             tbytes = br.ReadBytes(2)
-                            If tbytes(1) = CInt(&H0) Then
+                            If tbytes(1) = &H0 Then
                                 Exit While
-                            ElseIf tbytes(1) = CInt(&H57) Then 'W  = 1st alt sch bank on 2200/2300
+                            ElseIf tbytes(1) = &H57 Then 'W  = 1st alt sch bank on 2200/2300
                                 ' An area in the file is enabled only when the device reports a
                                 ' nonzero bank for it.
                                 If MyMillCom.DeviceWSchBank <> 0 Then
@@ -755,28 +755,28 @@ BankBlank:
                                     chkRestoreFlgs(3) = True
                                 End If
                                 bytecolumn += 7
-                            ElseIf tbytes(1) = CInt(&H4F) Then 'O
+                            ElseIf tbytes(1) = &H4F Then 'O
                                 If MyMillCom.DeviceUOptsBank <> 0 Then
                                     chkBackup(4).Enabled = True
                                     chkBackup(4).Checked = True
                                     chkRestoreFlgs(4) = True
                                 End If
                                 bytecolumn += 7
-                            ElseIf tbytes(1) = CInt(&H44) Then 'D
+                            ElseIf tbytes(1) = &H44 Then 'D
                                 If MyMillCom.DeviceSDBankBeg <> 0 Then
                                     chkBackup(5).Enabled = True
                                     chkBackup(5).Checked = True
                                     chkRestoreFlgs(5) = True
                                 End If
                                 bytecolumn += 8
-                            ElseIf tbytes(1) = CInt(&H41) Then 'A
+                            ElseIf tbytes(1) = &H41 Then 'A
                                 If MyMillCom.DeviceASchBank <> 0 Then
                                     chkBackup(6).Enabled = True
                                     chkBackup(6).Checked = True
                                     chkRestoreFlgs(6) = True
                                 End If
                                 bytecolumn += 7
-                            ElseIf tbytes(1) = CInt(&H47) Then 'G
+                            ElseIf tbytes(1) = &H47 Then 'G
                                 If MyMillCom.DeviceUGrpBank <> 0 Then
                                     chkBackup(7).Enabled = True
                                     chkBackup(7).Checked = True
