@@ -14,7 +14,7 @@ Partial Public Class Backup
     ''' </summary>
     Private Sub Clone_File_Restore(ByVal cloneFilePath As String)
         Dim fs As System.IO.FileStream = Nothing
-        Dim bwr As System.IO.BinaryReader = Nothing
+        Dim cloneReader As System.IO.BinaryReader = Nothing
 
         Dim flashRestoreSuccessful As Boolean = False
         Dim bankCount As Integer = 0                    ' count of flash banks written
@@ -73,9 +73,9 @@ Partial Public Class Backup
 
             fs = New System.IO.FileStream(cloneFilePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
-            bwr = New System.IO.BinaryReader(fs)
+            cloneReader = New System.IO.BinaryReader(fs)
 
-            If bwr.BaseStream.Length < 520 Then
+            If cloneReader.BaseStream.Length < 520 Then
                 ' then the header data is missing from the file...that makes the file not a proper clone file
                 MyMillCom.ErrorFlag = True
                 MyMillCom.ErrorString = "file is corrupt...restore failed! - E0"
@@ -83,7 +83,7 @@ Partial Public Class Backup
             End If
 
             ' Read the range of bytes sequentially starting at 0 for the length of temp, from the stream and write them into temp.
-            bwr.BaseStream.Read(tempByte, 0, tempByte.Length)
+            cloneReader.BaseStream.Read(tempByte, 0, tempByte.Length)
 
             DES = New System.Security.Cryptography.DESCryptoServiceProvider()
             mStream = New System.IO.MemoryStream()
@@ -138,7 +138,7 @@ Partial Public Class Backup
             TableLayoutPanel7.Visible = True
             Panel3.Visible = True
 
-            If bwr.BaseStream.Length <> tBufSize Then
+            If cloneReader.BaseStream.Length <> tBufSize Then
                 ' then the file length does not match the banks listed in the header
                 MyMillCom.ErrorFlag = True
                 MyMillCom.ErrorString = "file is corrupt...restore failed! - E2"
@@ -157,7 +157,7 @@ Partial Public Class Backup
 
             tBufSize = 128 * 264
             ReDim tBankData(tBufSize - 1)
-            bwr.Read(tBankData, 0, tBufSize)
+            cloneReader.Read(tBankData, 0, tBufSize)
 
             blockData = System.Text.Encoding.Default.GetString(tBankData)
             tBufSize = 256 * 264
@@ -207,7 +207,7 @@ Partial Public Class Backup
                     Wait_Device_Ready()
 
                     ReDim tBankData(tBufSize - 1)
-                    bwr.Read(tBankData, 0, tBufSize)
+                    cloneReader.Read(tBankData, 0, tBufSize)
                     blockData = System.Text.Encoding.Default.GetString(tBankData)
 
                     If Not MyMillCom.Set_Flash_Bank_Index(0) Then
@@ -282,7 +282,7 @@ Partial Public Class Backup
             flashRestoreSuccessful = True
 
             fs.Close()
-            bwr.Close()
+            cloneReader.Close()
             Exit Sub
 
         Catch ioex As System.IO.IOException
@@ -295,8 +295,8 @@ Partial Public Class Backup
             If fs IsNot Nothing Then
                 fs.Close()
             End If
-            If bwr IsNot Nothing Then
-                bwr.Close()
+            If cloneReader IsNot Nothing Then
+                cloneReader.Close()
             End If
             If Not MyMillCom.ErrorFlag Then
                 MyMillCom.Reset_Seasn_Select()
