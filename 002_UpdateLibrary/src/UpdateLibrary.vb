@@ -836,8 +836,7 @@ SkipBankFind:
                                     While cache2 < 46
                                         Wait_Device_Ready()
                                         Array.Copy(buff, chunck, newbuff, 0, 256) 'cache
-                                        Dim tempstr As String = System.Text.Encoding.Default.GetString(newbuff)
-                                        If MyMillCom.Write_Block_to_Device(tempstr) = False Then
+                                        If MyMillCom.Write_Block_to_Device(System.Text.Encoding.Default.GetString(newbuff)) = False Then
                                             Exit Sub
                                         End If
                                         chunck = chunck + 256
@@ -846,14 +845,12 @@ SkipBankFind:
                                     Wait_Device_Ready()
                                     ReDim newbuff(15)
                                     Array.Copy(buff, chunck, newbuff, 0, 16)
-                                    Dim tempstr2 As String = System.Text.Encoding.Default.GetString(newbuff)
-                                    If MyMillCom.Write_Block_to_Device(tempstr2) = False Then
+                                    If MyMillCom.Write_Block_to_Device(System.Text.Encoding.Default.GetString(newbuff)) = False Then
                                         Exit Sub
                                     End If
                                 Else
                                     Wait_Device_Ready()
-                                    Dim tempstr3 As String = System.Text.Encoding.Default.GetString(buff)
-                                    If MyMillCom.Write_Block_to_Device(tempstr3) = False Then
+                                    If MyMillCom.Write_Block_to_Device(System.Text.Encoding.Default.GetString(buff)) = False Then
                                         Exit Sub
                                     End If
                                 End If
@@ -912,8 +909,7 @@ SkipBankFind:
                                 ms.Close()
 
                                 Wait_Device_Ready()
-                                Dim tempstr3 As String = System.Text.Encoding.Default.GetString(buff)
-                                If MyMillCom.Write_Block_to_Device(tempstr3) = False Then
+                                If MyMillCom.Write_Block_to_Device(System.Text.Encoding.Default.GetString(buff)) = False Then
                                     Exit Sub
                                 End If
                                 crir2 += ic2

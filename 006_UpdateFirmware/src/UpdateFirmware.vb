@@ -673,8 +673,7 @@ Prog2:          fFirmware = ExtractFilename(tFileandPath)
 
                         Wait_Device_Ready()
 
-                        Dim String1 As String = System.Text.Encoding.Default.GetString(bytes)
-                        If MyMillCom.Write_Block_to_Device(String1) = False Then
+                        If MyMillCom.Write_Block_to_Device(System.Text.Encoding.Default.GetString(bytes)) = False Then
                             MyMillCom.ErrorFlag = True
                             MyMillCom.ErrorString = "failed writing block"
                             Exit Sub
@@ -884,8 +883,7 @@ WriteNext:
             tempbuffer = blockreader.ReadBytes(reclen)
             Wait_Device_Ready()
 
-            Dim ttempstring As String = System.Text.Encoding.Default.GetString(tempbuffer)
-            If MyMillCom.Write_Block_to_Device(ttempstring) = False Then
+            If MyMillCom.Write_Block_to_Device(System.Text.Encoding.Default.GetString(tempbuffer)) = False Then
                 GoTo Exit_Done_NOK
             End If
 
