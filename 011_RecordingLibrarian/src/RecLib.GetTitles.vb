@@ -537,16 +537,16 @@ Partial Public Class RecLib
             libroot = library.Item("LibraryTitles")
             ' Slot limit is 1024, or 2000 when the first two characters of DeviceModel, read as a
             ' number, exceed 21. A non-numeric prefix makes Convert.ToInt16 throw.
-            Dim let_math As Integer = 1024
+            Dim slotLimit As Integer = 1024
             If Convert.ToInt16(MyMillCom.DeviceModel.Substring(0, 2)) > 21 Then
-                let_math = 2000
+                slotLimit = 2000
             End If
 
             While (One_Line = False)
                 Dim cellAlphaNum As String = Nothing
                 Dim cellAlphaNumLetter As String = Nothing
 
-                If count < let_math Then
+                If count < slotLimit Then
                     ' Each slot has a 5-byte cell at count*5 and a 20-byte title at 10240 +
                     ' count*20. For slot 3 that is bytes 15-19 and 10300-10319. Even 2000 slots
                     ' end at byte 50240, inside the 65536 read.
