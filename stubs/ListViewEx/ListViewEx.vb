@@ -1,5 +1,5 @@
 ' Stands in for the third-party ListViewEx control, which cannot be had. Only what
-' 011_RecordingLibrarian and 012_SDTitleLoader use: a ListView whose cells are edited in place.
+' RecordingLibrarian and SDTitleLoader use: a ListView whose cells are edited in place.
 ' A click on a cell raises SubItemClicked; StartEditing raises SubItemBeginEditing and lays the
 ' given editor control, on the list's parent, over the cell with the cell's text; Enter or
 ' leaving the editor raises SubItemEndEditing and writes its DisplayText into the cell, Escape

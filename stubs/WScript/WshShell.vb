@@ -1,5 +1,5 @@
 ' Stands in for the Windows Script Host shell object (COM ProgId "WScript.Shell", interop class
-' IWshRuntimeLibrary.WshShell), which Linux does not have. Only what 008_MoveFiles calls:
+' IWshRuntimeLibrary.WshShell), which Linux does not have. Only what MoveFiles calls:
 ' SpecialFolders(name) and CreateShortcut(path); CreateObject("WScript.Shell") finds this class by
 ' its ProgId. A shortcut's Save writes a freedesktop.org desktop entry at the shortcut's path.
 ' The all-users folders lie in the system-wide data folder (the first entry of $XDG_DATA_DIRS,

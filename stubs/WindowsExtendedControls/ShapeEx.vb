@@ -1,5 +1,5 @@
 ' Stands in for the third-party WindowsExtendedControls library (its ShapeEx control), which
-' cannot be had. Only what the lamps of 014_RemoteControl and 011_RecordingLibrarian use: a control that paints its circle filled
+' cannot be had. Only what the lamps of RemoteControl and RecordingLibrarian use: a control that paints its circle filled
 ' with FillColor (at AlphaBlend opacity) and outlined with the BorderOptions pen, and is clicked
 ' through Control.Click. The gradient, hatch, shadow, texture and text options are accepted as
 ' the designer sets them (all empty there) and not drawn.

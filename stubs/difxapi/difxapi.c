@@ -1,5 +1,5 @@
 /*
- * difxapi.c - stand-in for the Windows DLLs that 004_MillDriverInstall calls: DIFxAPI.dll's
+ * difxapi.c - stand-in for the Windows DLLs that MillDriverInstall calls: DIFxAPI.dll's
  * DriverPackageInstall and kernel32's LoadLibraryA/FreeLibrary. Neither exists here; Mono maps
  * both names to this library through the <dllmap>s in MillDriverInstall.exe.config, and the
  * project builds it with gcc next to the exe.
