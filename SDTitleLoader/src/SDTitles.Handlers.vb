@@ -140,7 +140,7 @@ WaitLoop:
         Loop
         If fluserCancel Then
             Dim mesgbox As Integer = 0
-            ' Style 68 is YesNo (4) plus Question (64); a result of 7 is No, which clears the flag
+            ' Style 68 is YesNo (4) plus Information (64); a result of 7 is No, which clears the flag
             ' and goes back to waiting.
             mesgbox = MsgBox("Are you sure you want to cancel..." & strTask, 68, "Management Suite")
             If mesgbox = MsgBoxResult.No Then 'Return vbNo
@@ -215,7 +215,7 @@ WaitLoop:
         'Prompt the user for a start task
         Dim mesgbox As Integer = 0
         fluserStartCancel = False
-        ' Style 65 is OKCancel (1) plus Question (64); a result of 1 is OK. The wait cursor set
+        ' Style 65 is OKCancel (1) plus Information (64); a result of 1 is OK. The wait cursor set
         ' here is cleared by Enable_All.
         mesgbox = MsgBox("Confirm: " & task, 65, "Management Suite")
         If mesgbox = MsgBoxResult.Ok Then 'Return vbOK
