@@ -79,6 +79,17 @@ Public Module Basic
         Return value And &HF0
     End Function
 
+    ''' <summary>
+    ''' A copy of a ListView row with its sub-item Tags. (Mono's ListViewItem.Clone drops sub-item Tags
+    ''' and leaves the copy's sub-items drawn at the original's row.)
+    ''' </summary>
+    Public Function Copy_Item(ByVal lvi As ListViewItem) As ListViewItem
+        Copy_Item = New ListViewItem(lvi.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(x) x.Text).ToArray())
+        For n As Integer = 0 To lvi.SubItems.Count - 1
+            Copy_Item.SubItems(n).Tag = lvi.SubItems(n).Tag
+        Next
+    End Function
+
     Public Sub Exception_Handler(ByVal ex As Exception)
         MessageBox.Show(ex.Message & vbCrLf & vbCrLf & ex.StackTrace, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub

@@ -734,7 +734,7 @@ Public Class ChangeTimeSlot
             ' swallowed, for example when there is no active schedule.
             If CType(MyScheduler.ActiveMdiChild, SchedList).ListView2.SelectedItems.Count > 0 Then
                 For Each Timeslot As ListViewItem In CType(MyScheduler.ActiveMdiChild, SchedList).ListView2.SelectedItems
-                    ListView1.Items.Add(CType(MyScheduler.ActiveMdiChild, SchedList).Copy_Slot(Timeslot))
+                    ListView1.Items.Add(Copy_Item(Timeslot))
                 Next
             End If
             Me.Text = "Change Timeslots - " & CType(MyScheduler.ActiveMdiChild, SchedList).Text

@@ -793,17 +793,6 @@ Public Class SchedList
     End Sub
 
 
-    ''' <summary>
-    ''' A copy of a slot row, its slot index kept in the Time sub-item's Tag. (Mono's
-    ''' ListViewItem.Clone drops sub-item tags and leaves the copy's sub-items drawn at the
-    ''' original's row.)
-    ''' </summary>
-    Public Function Copy_Slot(ByVal item As ListViewItem) As ListViewItem
-        Dim nLv As New ListViewItem(item.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(x) x.Text).ToArray())
-        nLv.SubItems(1).Tag = item.SubItems(1).Tag
-        Return nLv
-    End Function
-
     Private Sub ViewAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewAll.Click
         View_All()
     End Sub
@@ -819,7 +808,7 @@ Public Class SchedList
         ViewSlotsWithSelectionsORCHMSTK.Checked = False
         ListView2.Items.Clear()
         For i As Integer = 0 To ListView1.Items.Count - 1
-            Dim nLv As ListViewItem = Copy_Slot(ListView1.Items(i))
+            Dim nLv As ListViewItem = Copy_Item(ListView1.Items(i))
             ListView2.Items.Add(nLv)
             If ListView1.Items(i).Selected Then
                 nLv.Selected = True
@@ -846,7 +835,7 @@ Public Class SchedList
             ' A slot is listed when its first selection group is not "0000" and its mode is CHM or
             ' STK. Selections need at least 4 characters and mode at least 3, or Substring throws.
             If ListView1.Items(i).SubItems(4).Text.Substring(0, 4) <> "0000" And (ListView1.Items(i).SubItems(3).Text.Substring(0, 3) = "CHM" Or ListView1.Items(i).SubItems(3).Text.Substring(0, 3) = "STK") Then
-                Dim nLv As ListViewItem = Copy_Slot(ListView1.Items(i))
+                Dim nLv As ListViewItem = Copy_Item(ListView1.Items(i))
                 ListView2.Items.Add(nLv)
                 If ListView1.Items(i).Selected Then
                     nLv.Selected = True
@@ -870,7 +859,7 @@ Public Class SchedList
         ListView2.Items.Clear()
         For i As Integer = 0 To ListView1.Items.Count - 1
             If ListView1.Items(i).SubItems(4).Text.Substring(0, 4) <> "0000" Or ListView1.Items(i).SubItems(3).Text.Substring(0, 3) = "CHM" Or ListView1.Items(i).SubItems(3).Text.Substring(0, 3) = "STK" Then
-                Dim nLv As ListViewItem = Copy_Slot(ListView1.Items(i))
+                Dim nLv As ListViewItem = Copy_Item(ListView1.Items(i))
                 ListView2.Items.Add(nLv)
                 If ListView1.Items(i).Selected Then
                     nLv.Selected = True
@@ -894,7 +883,7 @@ Public Class SchedList
         ListView2.Items.Clear()
         For i As Integer = 0 To ListView1.Items.Count - 1
             If ListView1.Items(i).SubItems(4).Text.Substring(0, 4) <> "0000" Then
-                Dim nLv As ListViewItem = Copy_Slot(ListView1.Items(i))
+                Dim nLv As ListViewItem = Copy_Item(ListView1.Items(i))
                 ListView2.Items.Add(nLv)
                 If ListView1.Items(i).Selected Then
                     nLv.Selected = True
@@ -918,7 +907,7 @@ Public Class SchedList
         ListView2.Items.Clear()
         For i As Integer = 0 To ListView1.Items.Count - 1
             If ListView1.Items(i).SubItems(3).Text.Substring(0, 3) = "CHM" Or ListView1.Items(i).SubItems(3).Text.Substring(0, 3) = "STK" Then
-                Dim nLv As ListViewItem = Copy_Slot(ListView1.Items(i))
+                Dim nLv As ListViewItem = Copy_Item(ListView1.Items(i))
                 ListView2.Items.Add(nLv)
                 If ListView1.Items(i).Selected Then
                     nLv.Selected = True

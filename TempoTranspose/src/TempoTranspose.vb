@@ -235,17 +235,6 @@ waitnormal:
 
     End Sub
 
-    ''' <summary>
-    ''' A copy of a row with its sub-item Tags. (Mono's ListViewItem.Clone drops sub-item Tags and
-    ''' leaves the copy's sub-items drawn at the original's row.)
-    ''' </summary>
-    Private Function Copy_Item(ByVal lvi As ListViewItem) As ListViewItem
-        Copy_Item = New ListViewItem(lvi.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(x) x.Text).ToArray())
-        For n As Integer = 0 To lvi.SubItems.Count - 1
-            Copy_Item.SubItems(n).Tag = lvi.SubItems(n).Tag
-        Next
-    End Function
-
     Private Sub ListView1_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ListView1.ColumnClick
 
         Dim lv1 As ListView = CType(sender, ListView)
