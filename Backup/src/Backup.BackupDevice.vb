@@ -84,12 +84,17 @@ Partial Public Class Backup
             '
 
         Catch ex As Exception
-            'WE'LL JUST PASS ON IT
+            'WITHOUT A CONFIGURATION THE BACKUP CANNOT BE TRUSTED
+            MessageBox.Show(ex.Message)
+            If flMillSetup = False Then Put_Unit_in_Normal_Mode()
+            MyMillCom.ErrorFlag = True
+            MyMillCom.ErrorString = ex.Message
+            Exit Sub
         End Try
         '
         If MyMillCom.DeviceRecordOption = "Yes" Or MyMillCom.DeviceRecordOption = "No" Then
-            ' Configuration errors are ignored above, so this uses whatever value MyMillCom
-            ' already holds. Any value other than "Yes" or "No" skips the record buffer and user
+            ' Configuration errors end the backup above, so this uses the value just read.
+            ' Any value other than "Yes" or "No" skips the record buffer and user
             ' recordings, and user recordings are read only for "Yes".
             RecordOption = True
         Else
@@ -549,8 +554,6 @@ Partial Public Class Backup
             End If
             '
             Wait_Device_Ready()
-            ' SET THE MILL BACK TO NORMAL MODE
-            If flMillSetup = False Then Normal_Mode()
             ClearStatus()
             '
         Catch myex As Threading.ThreadAbortException
@@ -564,13 +567,18 @@ Partial Public Class Backup
             flSaving2200 = False
             If Not fs Is Nothing Then fs.Close()
             If Not mybin Is Nothing Then mybin.Close()
+            ' SET THE MILL BACK TO NORMAL MODE, ALSO AFTER A CANCEL OR AN ERROR, WHICH STAYS REPORTED
+            Dim flError As Boolean = MyMillCom.ErrorFlag
+            fluserCancel2 = False
+            If flMillSetup = False Then Put_Unit_in_Normal_Mode()
+            MyMillCom.ErrorFlag = MyMillCom.ErrorFlag Or flError
             '
             If Not fluserCancel And Not completed_types = "" Then
                 ' An exception caught above does not set fluserCancel, so sections finished before
                 ' it are still reported and the file is kept and parsed.
                 MessageBox.Show(completed_types, "Backup results...", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ElseIf Not fluserCancel Then
-                MessageBox.Show("The parts you have chosen to backup are blank and will not be backed up.  The file will be discarded.", "Nothing to backup...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If Not MyMillCom.ErrorFlag Then MessageBox.Show("The parts you have chosen to backup are blank and will not be backed up.  The file will be discarded.", "Nothing to backup...", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ' With nothing saved, treat the run as cancelled so the empty file is deleted
                 ' below.
                 fluserCancel = True

@@ -101,6 +101,20 @@ Public Class BackupTests
     End Sub
 
     <Fact>
+    Public Sub Backup_that_cannot_create_its_file_reports_the_error_and_gives_the_unit_back()
+        form.BackupFilePath = Path.Combine(NewTempDir(), "missing", "unit.cbk")
+        Using answers As New DialogAnswers(DialogResult.OK)
+            form.Start_BackWorker()
+            Run(form, "Backup_Device")
+            WaitWorker(form)
+            Assert.Equal({""}, answers.Seen)     ' the error alone, not "Nothing to backup..."
+        End Using
+        Assert.StartsWith("Ready...Error: ", CStr(Member(form, "StatusAll").Text))
+        unit.Set_Device_Status()
+        Assert.Equal("Normal", unit.DeviceMode)
+    End Sub
+
+    <Fact>
     Public Sub Restore_writes_the_file_sections_back_into_the_unit()
         Dim uopts As Integer = CInt(unit.DeviceUOptsBank)
         Poke(256, 0, "SCHEDULE")
