@@ -54,8 +54,7 @@ Partial Public Class Backup
         If MyMillCom.Put_Unit_in_Slave_Mode(True, False) = False Then
             Exit Sub
         End If
-        ' A failure to read the configuration is ignored. The restore continues with whatever
-        ' configuration values MyMillCom holds at that point.
+        ' A failure to read the configuration ends the restore before anything is written.
         Try
             If flMillSetup = True Then
                 MyMillCom.Get_Device_Configuration()
@@ -63,7 +62,11 @@ Partial Public Class Backup
                 Me.MyMillSuite.Get_Unknown_Configurations_Click(Nothing, Nothing)
             End If
         Catch errMsg1 As Exception
-
+            MessageBox.Show(errMsg1.Message)
+            MyMillCom.ErrorFlag = True
+            MyMillCom.ErrorString = errMsg1.Message
+            Stop_BackWorker()
+            Exit Sub
         End Try
 
         ' Either answer counts as a reported record option. Any other value skips the record
@@ -212,6 +215,8 @@ Partial Public Class Backup
                         If tempstr <> ">" Then
                             GoTo Invalid_file
                         End If
+                    Else
+                        GoTo Invalid_file
                     End If
 
                     ''***********************************************************
@@ -325,6 +330,8 @@ Next_schedule_bank:
                         If tempstr <> ">" Then
                             GoTo Invalid_file
                         End If
+                    Else
+                        GoTo Invalid_file
                     End If
                     ''get ending header string of setup
                     If chkBackup(1).Checked Then
@@ -429,6 +436,8 @@ Next_setup_bank:
                         If tempstr <> ">" Then
                             GoTo Invalid_file
                         End If
+                    Else
+                        GoTo Invalid_file
                     End If
 
                     '******************************************************************
@@ -509,6 +518,9 @@ Next_setup_bank:
                                 buf_index_end = Bytes_to_integer(tempbytes(0), tempbytes(1))
                                 block_size = buf_index_end - buf_index_beg + 1
                                 UpdateProgress1(0, True)
+                                If binreader.BaseStream.Length < (return_count + block_size) Then
+                                    GoTo Invalid_file
+                                End If
                                 return_count = return_count + block_size
                                 temp_array = binreader.ReadBytes(block_size)
                                 If bank_temp = MyMillCom.DeviceUBankBeg Then
@@ -517,6 +529,9 @@ Next_setup_bank:
                                     ' Record Buffer" followed by two spaces, and the 40 bytes from
                                     ' 16380 are set to 255. The block must hold at least 16420
                                     ' bytes for these writes.
+                                    If temp_array.Length < 10241 OrElse (temp_array(10240) = 255 AndAlso temp_array.Length < 16420) Then
+                                        GoTo Invalid_file
+                                    End If
                                     If temp_array(10240) = 255 Then
                                         temp_array(10240) = 85    'U
                                         temp_array(10241) = 115   's
