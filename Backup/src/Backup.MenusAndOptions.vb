@@ -449,10 +449,10 @@ Partial Public Class Backup
                 UpdateMainStatus("Cloning...")
                 Clone_File(SavedFilename)
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Finally
                 ' The worker is stopped in Finally so it ends even when the clone throws. Errors
-                ' from the clone itself show no message.
+                ' from the clone itself are shown in a message box.
                 Stop_BackWorker()
             End Try
         End If
@@ -478,7 +478,7 @@ Partial Public Class Backup
                 UpdateMainStatus("Restoring...")
                 Clone_File_Restore(SavedFilename)
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Finally
                 Stop_BackWorker()
             End Try
