@@ -159,7 +159,7 @@ Partial Public Class Backup
             ReDim tBankData(tBufSize - 1)
             cloneReader.Read(tBankData, 0, tBufSize)
 
-            blockData = System.Text.Encoding.Default.GetString(tBankData)
+            blockData = System.Text.Encoding.GetEncoding(28591).GetString(tBankData)
             tBufSize = 256 * 264
 
             Do While (bankCount < 256)
@@ -208,7 +208,7 @@ Partial Public Class Backup
 
                     ReDim tBankData(tBufSize - 1)
                     cloneReader.Read(tBankData, 0, tBufSize)
-                    blockData = System.Text.Encoding.Default.GetString(tBankData)
+                    blockData = System.Text.Encoding.GetEncoding(28591).GetString(tBankData)
 
                     If Not MyMillCom.Set_Flash_Bank_Index(0) Then
                         Exit Sub
@@ -231,7 +231,7 @@ Partial Public Class Backup
                         End If
 
                         tempBlockData = blockData.Substring(fBufStringIdx, bufSize)
-                        tBankData = System.Text.Encoding.Default.GetBytes(tempBlockData)
+                        tBankData = System.Text.Encoding.GetEncoding(28591).GetBytes(tempBlockData)
 
                         DES = New System.Security.Cryptography.DESCryptoServiceProvider()
                         mStream = New System.IO.MemoryStream()
