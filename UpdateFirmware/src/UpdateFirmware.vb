@@ -18,8 +18,9 @@ Public Class UpdateFirmware
     Public Sub Start_BackWorker()
         Try
             Disable_All()
-            BackgroundWorker1.RunWorkerAsync()
+            If Not BackgroundWorker1.IsBusy Then BackgroundWorker1.RunWorkerAsync()
         Catch ex As Exception
+            Exception_Handler(ex)
         End Try
     End Sub
     Public Sub Stop_BackWorker()

@@ -44,10 +44,10 @@ Public Class UpdateLibrary
     Public Sub Start_BackWorker()
         Try
             Disable_All()
-            BackgroundWorker1.RunWorkerAsync()
+            If Not BackgroundWorker1.IsBusy Then BackgroundWorker1.RunWorkerAsync()
 
         Catch ex As Exception
-
+            Exception_Handler(ex)
         End Try
     End Sub
 
