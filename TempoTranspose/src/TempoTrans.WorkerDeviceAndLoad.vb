@@ -121,7 +121,7 @@ Partial Public Class TempoTrans
             Me.Invoke(myDelegate)
         Else
             MyMillCom.ErrorFlag = False
-            MyMillCom.ErrorString = False
+            MyMillCom.ErrorString = ""
             MyMillCom.CurrentStatus = ""
             fluserCancel = False
             StatusMode.Visible = True
