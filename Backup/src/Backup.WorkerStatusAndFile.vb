@@ -304,7 +304,7 @@ normalmode:
         End While
         Thread.Sleep(1000)
         MyMillCom.Set_Device_Status()
-        If MyMillCom.DeviceMode = "Slave" Then GoTo normalmode
+        If MyMillCom.DeviceMode = "Slave" And Not MyMillCom.ErrorFlag Then GoTo normalmode
     End Sub
 
     ''' <summary>

@@ -594,10 +594,10 @@ Partial Public Class OneTimeEvents
         If File_Has_Changed() Then
             Dim x = MessageBox.Show("File has changed..." & vbNewLine + vbNewLine + CurFilePath + CurFile + vbNewLine + vbNewLine + _
                     "Do you want to save the file?", "File has changed...", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information)
-            ' After Yes, the caller goes on whatever the save outcome. No discards the changes,
-            ' and only Cancel stops it.
+            ' After Yes, the caller goes on only when the save succeeded. No discards the changes,
+            ' and Cancel stops it.
             If x = DialogResult.Yes Then
-                Save_or_SaveAs()
+                If Not Save_or_SaveAs() Then Return False
             ElseIf x = DialogResult.Cancel Then
                 Return False
             End If
@@ -620,10 +620,10 @@ Partial Public Class OneTimeEvents
             Else
                 Return False
             End If
-            Return True
+            Return Not File_Has_Changed()
         End If
         Save_File()
-        Return True
+        Return Not File_Has_Changed()
     End Function
 
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
@@ -673,6 +673,7 @@ Partial Public Class OneTimeEvents
             File_Saved()
         Catch ex As Exception
             File_Changed()
+            MessageBox.Show(ex.Message, "File IO Error...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 

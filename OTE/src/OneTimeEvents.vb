@@ -534,8 +534,8 @@ ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Background
 
     ''' <summary>
     ''' This has no timeout. It leaves the first loop only when the mode reads "Normal" or ErrorFlag
-    ''' is set. After a 1 s settle, a "Slave" reading starts over, and DoEvents keeps the UI
-    ''' responsive meanwhile.
+    ''' is set. After a 1 s settle, a "Slave" reading with no error starts over, and DoEvents keeps
+    ''' the UI responsive meanwhile.
     ''' </summary>
     Private Sub Normal_Mode()
 10:
@@ -547,7 +547,7 @@ ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Background
         End While
         System.Threading.Thread.Sleep(1000)
         MyMillCom.Set_Device_Status()
-        If MyMillCom.DeviceMode = "Slave" Then GoTo 10
+        If MyMillCom.DeviceMode = "Slave" And MyMillCom.ErrorFlag = False Then GoTo 10
     End Sub
 
 #Region "Menu Items"

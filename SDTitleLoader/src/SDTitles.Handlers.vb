@@ -76,10 +76,10 @@ TryAgain:
             MyMillCom.Set_Device_Status()
         End While
         ' After a one second pause the mode is read again, and if the device has gone back to
-        ' "Slave" the wait starts over.
+        ' "Slave" with no error the wait starts over.
         System.Threading.Thread.Sleep(1000)
         MyMillCom.Set_Device_Status()
-        If MyMillCom.DeviceMode = "Slave" Then
+        If MyMillCom.DeviceMode = "Slave" And MyMillCom.ErrorFlag = False Then
             GoTo TryAgain
         End If
     End Sub

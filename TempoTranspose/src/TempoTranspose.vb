@@ -68,7 +68,7 @@ waitnormal:
         Loop
         Thread.Sleep(1000)      ' to make sure the cycle has stabilized after going normal
         MyMillCom.Set_Device_Status()
-        If MyMillCom.DeviceMode = "Slave" Then GoTo waitnormal ' Sometimes after going normal mode it bounces into slave mode. Make sure it stays in Normal.
+        If MyMillCom.DeviceMode = "Slave" And MyMillCom.ErrorFlag = False Then GoTo waitnormal ' Sometimes after going normal mode it bounces into slave mode. Make sure it stays in Normal.
     End Sub
 
     Private Sub TempoTrans_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -164,7 +164,6 @@ waitnormal:
                     MessageBoxIcon.Information)
                 Exit Sub
             End If
-            File_Changed()
             Dim itm As New ListViewItem(str)
             itm.SubItems.Item(0).Tag = Bin_to_BCD(Convert.ToByte(CboxSel1.Text.ToString.Substring(0, 2))) + Bin_to_BCD(Convert.ToByte(CboxSel1.Text.ToString.Substring(2, 2)))
             Dim tempoVal As Int32 = 60560 + (Val(Label1.Text.Substring(0, Label1.Text.Length - 1)) * 50)
@@ -179,6 +178,7 @@ waitnormal:
             End If
             itm.SubItems.Item(2).Tag = Chr(y)
             ListView1.Items.Add(itm)
+            File_Changed()
             ListView1.Items(ListView1.Items.Count - 1).EnsureVisible()
             If Not SelItems Is Nothing Then
                 If Not SelItems.Contains(CboxSel1.Text.ToString) Then
@@ -191,7 +191,7 @@ waitnormal:
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub
@@ -528,7 +528,7 @@ waitnormal:
                 MessageBoxButtons.YesNoCancel, _
                 MessageBoxIcon.Information)
             If response = DialogResult.Yes Then
-                Save_or_SaveAs()
+                If Save_or_SaveAs() = False Then Exit Sub
             ElseIf response = DialogResult.Cancel Then
                 Exit Sub
             End If
@@ -550,10 +550,10 @@ waitnormal:
             Else
                 Return False
             End If
-            Return True
+            Return Not File_Has_Changed()
         End If
         Save_File()
-        Return True
+        Return Not File_Has_Changed()
     End Function
 
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
@@ -686,6 +686,7 @@ waitnormal:
 
         Catch ex As Exception
             File_Changed()
+            MessageBox.Show(ex.Message, "File IO Error...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub

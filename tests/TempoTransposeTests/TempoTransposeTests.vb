@@ -119,6 +119,19 @@ Public Class TempoTransposeTests
     End Sub
 
     <Fact>
+    Public Sub New_keeps_the_entries_when_their_save_is_cancelled()
+        Dim tt As TempoTrans = Open()
+        Add(tt, "1203", -2, "Hymn")
+        ' Yes to saving the changes, then Cancel in the Save As dialog.
+        Using New DialogAnswers(DialogResult.Yes, DialogResult.Cancel)
+            Run(tt, "NewScheduleToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        End Using
+        Assert.Equal({"1203"}, Column(Member(tt, "ListView1"), 0))
+        Assert.EndsWith("*", tt.Text)
+        Quit(tt)
+    End Sub
+
+    <Fact>
     Public Sub Selection_box_takes_digits_only()
         Dim tt As TempoTrans = Open()
         Dim key = Function(c As Char)
