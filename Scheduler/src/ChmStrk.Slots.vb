@@ -356,7 +356,7 @@ Partial Public Class ChmStrk
                     ept.Y = 13
                     selR = CanvasSelRectangle(spt, ept, 0)
                     gr.DrawRectangle(Pens.Blue, selR)
-                    gr.FillRectangle(New SolidBrush(Color.Blue), selR)
+                    gr.FillRectangle(Brushes.Blue, selR)
                     'NOTCH-8 bar2 (fill)
                 Case 7
                     spt.X = 2
@@ -365,7 +365,7 @@ Partial Public Class ChmStrk
                     ept.Y = 18
                     selR = CanvasSelRectangle(spt, ept, 0)
                     gr.DrawRectangle(Pens.Blue, selR)
-                    gr.FillRectangle(New SolidBrush(Color.Blue), selR)
+                    gr.FillRectangle(Brushes.Blue, selR)
                     'NOTCH-7 bar2 (fill)
                 Case 6
                     spt.X = 2
@@ -374,7 +374,7 @@ Partial Public Class ChmStrk
                     ept.Y = 23
                     selR = CanvasSelRectangle(spt, ept, 0)
                     gr.DrawRectangle(Pens.Blue, selR)
-                    gr.FillRectangle(New SolidBrush(Color.Blue), selR)
+                    gr.FillRectangle(Brushes.Blue, selR)
                     'NOTCH-6 bar2 (fill)
                 Case 5
                     spt.X = 2
@@ -383,7 +383,7 @@ Partial Public Class ChmStrk
                     ept.Y = 28
                     selR = CanvasSelRectangle(spt, ept, 0)
                     gr.DrawRectangle(Pens.Blue, selR)
-                    gr.FillRectangle(New SolidBrush(Color.Blue), selR)
+                    gr.FillRectangle(Brushes.Blue, selR)
                     'NOTCH-5 bar2 (fill)
                 Case 4
                     spt.X = 2
@@ -392,7 +392,7 @@ Partial Public Class ChmStrk
                     ept.Y = 33
                     selR = CanvasSelRectangle(spt, ept, 0)
                     gr.DrawRectangle(Pens.Blue, selR)
-                    gr.FillRectangle(New SolidBrush(Color.Blue), selR)
+                    gr.FillRectangle(Brushes.Blue, selR)
                 Case 3
                     'NOTCH-4 bar2 (fill)
                     spt.X = 2
@@ -401,7 +401,7 @@ Partial Public Class ChmStrk
                     ept.Y = 38
                     selR = CanvasSelRectangle(spt, ept, 0)
                     gr.DrawRectangle(Pens.Blue, selR)
-                    gr.FillRectangle(New SolidBrush(Color.Blue), selR)
+                    gr.FillRectangle(Brushes.Blue, selR)
                 Case 2
                     'NOTCH-3 bar2 (fill)
                     spt.X = 2
@@ -410,7 +410,7 @@ Partial Public Class ChmStrk
                     ept.Y = 43
                     selR = CanvasSelRectangle(spt, ept, 0)
                     gr.DrawRectangle(Pens.Blue, selR)
-                    gr.FillRectangle(New SolidBrush(Color.Blue), selR)
+                    gr.FillRectangle(Brushes.Blue, selR)
                 Case 1
                     'NOTCH-2 bar2 (fill)
                     spt.X = 2
@@ -419,7 +419,7 @@ Partial Public Class ChmStrk
                     ept.Y = 48
                     selR = CanvasSelRectangle(spt, ept, 0)
                     gr.DrawRectangle(Pens.Blue, selR)
-                    gr.FillRectangle(New SolidBrush(Color.Blue), selR)
+                    gr.FillRectangle(Brushes.Blue, selR)
                 Case 0
                     spt.X = 0
                     spt.Y = 0
@@ -427,10 +427,13 @@ Partial Public Class ChmStrk
                     ept.Y = bar1.Height
                     selR = CanvasSelRectangle(spt, ept, 0)
                     gr.DrawRectangle(Pens.White, selR)
-                    gr.FillRectangle(New SolidBrush(Color.White), selR)
+                    gr.FillRectangle(Brushes.White, selR)
             End Select
         Next
+        gr.Dispose()
+        Dim oldImage As Image = bar1.BackgroundImage
         bar1.BackgroundImage = BarImage
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
     Private Sub Change_Bar(ByVal rect As RectangleShape, ByVal idx As Integer)
