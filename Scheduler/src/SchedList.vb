@@ -100,7 +100,7 @@ Public Class SchedList
                     Select Case MessageBox.Show("Schedule has changed!" & vbNewLine & vbNewLine & tFileName & vbNewLine & vbNewLine & _
                                                 "Would you like to save the schedule?", "Schedule has changed", MessageBoxButtons.YesNoCancel)
                         Case Windows.Forms.DialogResult.Yes
-                            Me.Save_Schedule()
+                            If Not Me.Save_Schedule() Then e.Cancel = True
                         Case Windows.Forms.DialogResult.Cancel
                             ' Cancel keeps the tab open with its changes.
                             e.Cancel = True
@@ -155,7 +155,7 @@ Public Class SchedList
                 Dim devData(8) As Byte
                 ' Level 1..8 becomes 0..7 before the mode offset is added.
                 Dim tpos As Byte = System.Convert.ToByte(lsvItem.SubItems(2).Text) - 1
-                If tpos > 7 Or tpos < 0 Then tpos = 6   'we dont want to set a invalid pause/greeting level so we set it to off
+                If tpos > 7 Or tpos < 0 Then tpos = 5   'we dont want to set a invalid pause/greeting level so we set it to off
 
                 ' CHM adds 8 and STK adds 24. Level 3 CHM gives 2+8=10 and level 3 STK gives
                 ' 2+24=26. Create_Device_Schedule reads these back as 10 mod 8 + 1 = 3, with 10 in
@@ -229,6 +229,7 @@ Public Class SchedList
             ' 6048 is 672 slots times 9 bytes.
             If DevSchStr.Length <> 6048 Then
                 Me.Close()
+                Return False
             End If
 
             Dim ss1 As Integer = 0

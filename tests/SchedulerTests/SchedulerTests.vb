@@ -216,7 +216,22 @@ Public Class SchedulerTests
         Dim b = Text.Encoding.Default.GetBytes(tab.Send_Schedule_to_String())
         Assert.Equal(6048, b.Length)
         Assert.Equal(New Byte() {0, &HA0, 5, &HA1, 3, &H12, &H34, 0, &HA0}, b.Take(9))
-        Assert.Equal({10, 26, 6, 5}, {b(9), b(18), b(27), b(36)}.Select(Function(x) CInt(x)))
+        Assert.Equal({10, 26, 5, 5}, {b(9), b(18), b(27), b(36)}.Select(Function(x) CInt(x)))
+        Quit(s)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingAChangedTab_YesThenCancelTheSaveDialog_KeepsTheTab()
+        Dim s = OpenScheduler()
+        Dim tab = NewTab(s)
+        SetSlot(tab, 5, "3", "CHM", Blank)
+        tab.Text &= "*"
+        Using answers As New DialogAnswers(DialogResult.Yes, DialogResult.Cancel)
+            tab.Close()
+            Assert.Equal(2, answers.Seen.Count)
+        End Using
+        Assert.False(tab.IsDisposed)
+        Assert.Equal("Sun|1:15 AM|3|CHM|" & Blank, Rows(tab)(5))
         Quit(s)
     End Sub
 
