@@ -257,7 +257,7 @@ normalmode:
 
     ''' <summary>
     ''' Waits with no timeout until DeviceStatus is Ready; DoEvents keeps the window responsive
-    ''' meanwhile. A set fluserCancel2 ends the wait and is reset to False.
+    ''' meanwhile. A set fluserCancel2 ends the wait, is reset to False and makes it return False.
     ''' </summary>
     Public Function Wait_Device_Ready() As Boolean
         MyMillCom.Set_Device_Status()
@@ -265,10 +265,11 @@ normalmode:
             My.Application.DoEvents()
             If fluserCancel2 Then
                 fluserCancel2 = False
-                Exit While
+                Return False
             End If
             MyMillCom.Set_Device_Status()
         End While
+        Return True
     End Function
 
     ''' <summary>
@@ -313,7 +314,7 @@ normalmode:
     ''' </summary>
     Public Function Set_Device_Bank_and_Erase(ByVal bank As Integer) As Boolean   'erase bank not to be removed
         Dim tries As Integer = 0
-        Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
         If bank = 256 Then
             If Not MyMillCom.Set_Flash_Bank(255) Then Return False
         ElseIf common.Basic.Good_Firmware(MyMillCom.DeviceRevision, "0309") Then
@@ -321,13 +322,13 @@ normalmode:
         Else
             If Not MyMillCom.Set_Flash_Bank(bank) Then Return False
         End If
-        Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
         If Not MyMillCom.Flash_Bank_Status_Blank Then
             If MyMillCom.ErrorFlag Then Return False
             Do
-                Wait_Device_Ready()
+                If Not Wait_Device_Ready() Then Return False
                 If Not MyMillCom.Flash_Erase_Bank Then Return False   'false may mean that it tried to erase bank that dosen't exist
-                Wait_Device_Ready()
+                If Not Wait_Device_Ready() Then Return False
                 If MyMillCom.Flash_Bank_Status_Blank Then GoTo BankBlank
                 If MyMillCom.ErrorFlag Then Return False
                 tries += 1
@@ -339,7 +340,7 @@ normalmode:
             Return False
         End If
 BankBlank:
-        Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
         If Not MyMillCom.Set_Flash_Bank_Index(0) Then Return False
         Return True
     End Function

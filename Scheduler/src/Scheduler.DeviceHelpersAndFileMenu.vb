@@ -262,7 +262,7 @@ cancel2:
 
     ''' <summary>
     ''' Only Ready status or a user cancel through fluserCancel2 ends this loop; ErrorFlag does not.
-    ''' The shown callers ignore the returned value.
+    ''' It returns True on Ready and False on a user cancel.
     ''' </summary>
     Public Function Wait_Device_Ready() As Boolean
         MyMillCom.Set_Device_Status()                       'get the mode and the status
@@ -270,15 +270,16 @@ cancel2:
             My.Application.DoEvents()
             If fluserCancel2 = True Then
                 fluserCancel2 = False
-                Exit Do
+                Return False
             End If
             MyMillCom.Set_Device_Status()    'dont know why
         Loop
+        Return True
     End Function
     Public Function Set_Device_Bank_and_Index(ByVal bank As Integer, ByVal index As Integer) As Boolean
-        Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
         If Not MyMillCom.Set_Flash_Bank(bank) Then Return False
-        Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
         If Not MyMillCom.Set_Flash_Bank_Index(index) Then Return False
         Return True
     End Function
@@ -320,18 +321,18 @@ cancel2:
     Public Function Set_Device_Bank_and_Erase(ByVal bank As Integer) As Boolean
         Dim counter As Integer = 0
         UpdateStatus("setting bank " & Trim(Str(bank)))
-        Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
         If Not MyMillCom.Set_Flash_Bank(bank) Then Return False         'set the bank we want to erase
 
         UpdateStatus("erasing bank " & Trim(Str(bank)))
-        Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
         If Not MyMillCom.Flash_Bank_Status_Blank Then                   'first check to see if it is blank
             ' A non-blank answer can also mean the status request itself failed, so ErrorFlag is
             ' checked before erasing.
             If MyMillCom.ErrorFlag = True Then Return False             'could be a problem? never had a problem doing a status is it is blank so better check it
-10:         Wait_Device_Ready()
+10:         If Not Wait_Device_Ready() Then Return False
             If Not MyMillCom.Flash_Erase_Bank Then Return False         'if not blank then erase it
-            Wait_Device_Ready()
+            If Not Wait_Device_Ready() Then Return False
             If Not MyMillCom.Flash_Bank_Status_Blank Then               'check it after erasing it
                 If MyMillCom.ErrorFlag = True Then Return False         'could be a problem
                 counter += 1
@@ -346,7 +347,7 @@ cancel2:
                 GoTo 10                                                 'back and try again
             End If
         End If
-        Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
         If Not MyMillCom.Set_Flash_Bank_Index(0) Then Return False      'go back to first index of the bank
 
         Return True                                                     'done
@@ -595,6 +596,7 @@ cancel2:
                 MessageBox.Show("No saved device schedule found", "No saved device schedule found", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -655,6 +657,7 @@ cancel2:
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
         ' The worker starts only after confirmation. Finally always stops it and restores the
@@ -668,6 +671,8 @@ cancel2:
             End If
 
         Catch ex As Exception
+            MyMillCom.ErrorFlag = True
+            MyMillCom.ErrorString = ex.Message
         Finally
             Stop_BackWorker()
             Me.Cursor = Cursors.Default

@@ -205,7 +205,7 @@ Partial Public Class Scheduler
                 End If
             End If
         Catch ex As Exception
-            'NOP 
+            MessageBox.Show(ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
 
@@ -215,7 +215,8 @@ Partial Public Class Scheduler
             Put_Device_Schedule_Start()
 
         Catch ex As Exception
-            'NOP
+            MyMillCom.ErrorFlag = True
+            MyMillCom.ErrorString = ex.Message
         Finally
             ' Reset here so the next Put click does not inherit a remove request.
             flRemove = False
@@ -450,7 +451,7 @@ Partial Public Class Scheduler
                     My.Application.DoEvents()
                     cWriteCount = sMaxBlockSize - iPos
                     If cWriteCount > 256 Then cWriteCount = 256
-                    Wait_Device_Ready()
+                    If Not Wait_Device_Ready() Then Exit Sub
                     strTemp = strTemp & MyMillCom.Read_Block_from_Device(cWriteCount)
                     iPos = iPos + cWriteCount
                     UpdateProgress1(Abs(iPos / 65536) * 100, True)

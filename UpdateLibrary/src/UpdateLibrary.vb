@@ -267,10 +267,11 @@ Public Class UpdateLibrary
             My.Application.DoEvents()
             If fluserCancel2 Then
                 fluserCancel2 = False
-                Exit While
+                Return False
             End If
             MyMillCom.Set_Device_Status()
         End While
+        Return True
     End Function
 
     Public Function Set_Device_Bank_and_Index(ByVal bank As Integer, ByVal index As Integer) As Boolean
@@ -303,18 +304,18 @@ Again:
     Public Function Set_Device_Bank_and_Erase(ByVal bank As Integer) As Boolean
         Dim CountTries As Integer = 0
 
-        Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
         If MyMillCom.Set_Flash_Bank(bank) = False Then Return False
 
-        Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
         If MyMillCom.Flash_Bank_Status_Blank = False Then
             If MyMillCom.ErrorFlag Then Return False
             While CountTries <> 5
 
-                Wait_Device_Ready()
+                If Not Wait_Device_Ready() Then Return False
                 If MyMillCom.Flash_Erase_Bank = False Then Return False
 
-                Wait_Device_Ready()
+                If Not Wait_Device_Ready() Then Return False
                 If MyMillCom.Flash_Bank_Status_Blank = True Then GoTo SetIndex
 
                 If MyMillCom.ErrorFlag Then
@@ -328,7 +329,7 @@ Again:
         End If
 
 SetIndex:
-        Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
         If MyMillCom.Set_Flash_Bank_Index(0) = False Then Return False
 
         Return True
