@@ -188,9 +188,11 @@ Partial Public Class Scheduler
                     End If
                 Else
                     ScheduleBank = 255  ' schedule will go to the device
+                    If flRemove = True Then Exit Sub
                 End If
             Else
                 ScheduleBank = 255  ' schedule will go to the device
+                If flRemove = True Then Exit Sub
             End If
 
             If flRemoveMacros = True Then
@@ -305,7 +307,7 @@ Partial Public Class Scheduler
 
 
         Catch ex As Exception
-
+            Exception_Handler(ex)
         End Try
     End Sub
 
