@@ -15,6 +15,7 @@ Partial Public Class Scheduler
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Page setup error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -44,8 +45,8 @@ Partial Public Class Scheduler
     End Sub
 
     Private Function Open_PrintDialog() As Boolean
-        ' If anything here throws, the function ends without a Return and yields False, so nothing
-        ' is printed.
+        ' If anything here throws, the error is passed on to the caller, which reports it, and
+        ' nothing is printed.
         Try
 
             PrintDialog1.PrinterSettings = PrintSettings
@@ -95,6 +96,7 @@ Partial Public Class Scheduler
 
 
         Catch ex As Exception
+            Throw
         End Try
     End Function
 

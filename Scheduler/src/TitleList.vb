@@ -478,6 +478,7 @@ Public Class TitleList
                 PrintSettings = PageSetupDialog1.PrinterSettings
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Page setup error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -506,7 +507,8 @@ Public Class TitleList
         Try
             PrintDialog1.PrinterSettings = PrintSettings
             Dim OldLandscape As Boolean = PrintSettings.DefaultPageSettings.Landscape
-            ' On Cancel, or if anything throws, the function returns False and nothing is printed.
+            ' On Cancel the function returns False and nothing is printed; an error is passed on to
+            ' the caller, which reports it.
             If PrintDialog1.ShowDialog = DialogResult.OK Then
                 PrintSettings = PrintDialog1.PrinterSettings
                 ' When the orientation changes, the margins turn a quarter turn with the page,
@@ -532,7 +534,7 @@ Public Class TitleList
                 Return False
             End If
         Catch ex As Exception
-
+            Throw
         End Try
     End Function
 

@@ -578,6 +578,7 @@ waitnormal:
                 PrintSettings = PageSetupDialog1.PrinterSettings
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Page setup error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -637,6 +638,7 @@ waitnormal:
                 Return True
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return False
     End Function
