@@ -256,12 +256,13 @@ normalmode:
     End Function
 
     ''' <summary>
-    ''' Waits with no timeout until DeviceStatus is Ready; DoEvents keeps the window responsive
-    ''' meanwhile. A set fluserCancel2 ends the wait, is reset to False and makes it return False.
+    ''' Waits with no timeout until DeviceStatus is Ready or ErrorFlag is set; DoEvents keeps the
+    ''' window responsive meanwhile. A set fluserCancel2 ends the wait, is reset to False and makes
+    ''' it return False.
     ''' </summary>
     Public Function Wait_Device_Ready() As Boolean
         MyMillCom.Set_Device_Status()
-        While MyMillCom.DeviceStatus <> "Ready"  'check for device ready
+        While MyMillCom.DeviceStatus <> "Ready" And MyMillCom.ErrorFlag = False  'check for device ready
             My.Application.DoEvents()
             If fluserCancel2 Then
                 fluserCancel2 = False

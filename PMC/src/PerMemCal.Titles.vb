@@ -63,8 +63,8 @@ Partial Public Class PerMemCal
     Private Sub Wait_Device_Ready()
         'Check to make sure device is ready
         MyMillCom.Set_Device_Status()
-        Do While Not (MyMillCom.DeviceStatus = "Ready")
-            ' The wait ends on Ready or on a confirmed cancel, which it consumes.
+        Do While Not (MyMillCom.DeviceStatus = "Ready" Or MyMillCom.ErrorFlag)
+            ' The wait ends on Ready, on an error or on a confirmed cancel, which it consumes.
             My.Application.DoEvents()
             If fluserCancel2 Then fluserCancel2 = False : Exit Do
             MyMillCom.Set_Device_Status()

@@ -150,7 +150,8 @@ Partial Public Class RecLib
     End Function
 
     ''' <summary>
-    ''' Polls until the status is "Ready". Cancelling clears the flag and leaves the loop.
+    ''' Polls until the status is "Ready" or ErrorFlag is set. Cancelling clears the flag and
+    ''' leaves the loop.
     ''' </summary>
     Function Wait_Device_Ready() As Boolean
         MyMillCom.Set_Device_Status()

@@ -261,12 +261,12 @@ cancel2:
     End Function
 
     ''' <summary>
-    ''' Only Ready status or a user cancel through fluserCancel2 ends this loop; ErrorFlag does not.
-    ''' It returns True on Ready and False on a user cancel.
+    ''' Ready status, ErrorFlag or a user cancel through fluserCancel2 ends this loop.
+    ''' It returns False only on a user cancel.
     ''' </summary>
     Public Function Wait_Device_Ready() As Boolean
         MyMillCom.Set_Device_Status()                       'get the mode and the status
-        Do Until MyMillCom.DeviceStatus = "Ready"
+        Do Until MyMillCom.DeviceStatus = "Ready" Or MyMillCom.ErrorFlag = True
             My.Application.DoEvents()
             If fluserCancel2 = True Then
                 fluserCancel2 = False

@@ -349,7 +349,7 @@ Start_Normal:
 
         'Check to make sure device is ready
         MyMillCom.Set_Device_Status()
-        Do While Not (MyMillCom.DeviceStatus = "Ready")
+        Do While Not (MyMillCom.DeviceStatus = "Ready" Or MyMillCom.ErrorFlag)
 
             'Check for user cancel
             My.Application.DoEvents()

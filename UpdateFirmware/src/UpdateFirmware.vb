@@ -293,7 +293,7 @@ Cmd2Normal:
     Public Function Wait_Device_Ready() As Boolean
         Dim tReturn As Boolean
         MyMillCom.Set_Device_Status()
-        Do Until MyMillCom.DeviceStatus = "Ready"
+        Do Until MyMillCom.DeviceStatus = "Ready" Or MyMillCom.ErrorFlag = True
             My.Application.DoEvents()
             If fluserCancel2 = True Then
                 fluserCancel2 = False
@@ -611,6 +611,9 @@ PMC_Start:
                 Dim endstringf As Integer = 264
 
                 Load_Almanac()
+                If MyMillCom.ErrorFlag = True Then
+                    Exit Sub
+                End If
                 Wait_Device_Ready()
                 UpdateProgress2(0, True)
                 UpdateProgress1(0, True)
@@ -799,7 +802,9 @@ Prog2:          fFirmware = ExtractFilename(tFileandPath)
             End If
 
         Catch ex As Exception
-
+            MyMillCom.ErrorFlag = True
+            MyMillCom.ErrorString = "failed loading almanac"
+            Exception_Handler(ex)
         End Try
 
 
@@ -840,6 +845,7 @@ Prog2:          fFirmware = ExtractFilename(tFileandPath)
         fFirmware = tFilePath
 
 
+        Try
         data = New StreamReader(tFilePath)
 
         chk = New StreamReader(tFilePath)
@@ -892,6 +898,13 @@ WriteNext:
             total_progress2 = Math.Abs(ftotalprocessed / totallen) * 100
             UpdateProgress2(total_progress2, True)
         End While
+        Catch
+            If data IsNot Nothing Then data.Close()
+            If chk IsNot Nothing Then chk.Close()
+            If blockstream IsNot Nothing Then blockstream.Close()
+            If blockreader IsNot Nothing Then blockreader.Close()
+            Throw
+        End Try
 
         data.Close()
         chk.Close()

@@ -263,7 +263,7 @@ Public Class UpdateLibrary
 
     Public Function Wait_Device_Ready() As Boolean
         MyMillCom.Set_Device_Status()
-        While MyMillCom.DeviceStatus <> "Ready"
+        While MyMillCom.DeviceStatus <> "Ready" And MyMillCom.ErrorFlag = False
             My.Application.DoEvents()
             If fluserCancel2 Then
                 fluserCancel2 = False

@@ -138,6 +138,22 @@ Public Class UpdateFirmwareTests
     End Sub
 
     <Fact>
+    Public Sub Waiting_for_ready_ends_when_the_unit_is_gone()
+        Dim unit As MILLENNIUMCOM = OpenUnit()
+        Using form As New UpdateFirmware.UpdateFirmware(unit, NewSuite(unit), False)
+            ' The unit plays (not Ready), then goes away; a cancel after 5 s ends a wait that goes on.
+            Assert.True(unit.Play_Selection("0001"))
+            unit.Close_Device()
+            Using cancel As New System.Windows.Forms.Timer With {.Interval = 5000, .Enabled = True}
+                AddHandler cancel.Tick, Sub() SetField(form, "fluserCancel2", True)
+                Dim sw As Stopwatch = Stopwatch.StartNew()
+                Run(form, "Wait_Device_Ready")
+                Assert.True(sw.Elapsed.TotalSeconds < 5)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Help_dialog_shows_its_text()
         Dim unit As MILLENNIUMCOM = OpenUnit()
         Try
