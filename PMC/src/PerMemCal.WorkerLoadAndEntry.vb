@@ -15,6 +15,7 @@ Partial Public Class PerMemCal
             Me.Cursor = Cursors.WaitCursor
             MyMillCom.ErrorFlag = False
             fluserCancel = False
+            fluserCancel2 = False
             MenuStrip1.Enabled = False
             SplitContainer1.Enabled = False
             'Start the asynchronous operation.

@@ -678,6 +678,7 @@ Partial Public Class RecLib
             Me.Cursor = Cursors.WaitCursor
             MyMillCom.ErrorFlag = False
             fluserCancel = False
+            fluserCancel2 = False
         End If
     End Sub
 

@@ -91,6 +91,7 @@ Partial Public Class Scheduler
         ' final status.
         MyMillCom.ErrorFlag = False
         fluserCancel = False
+        fluserCancel2 = False
         EditStrip.Enabled = False
         FileStrip.Enabled = False
         MenuStrip1.Enabled = False

@@ -146,6 +146,7 @@ Public Class TowerBellsSetup
         Else
 
             MainStatus = ""
+            Dim flCanceled As Boolean = fluserCancel
 
             ' An error takes priority over cancel messages. fluserStartCancel is the cancel from
             ' the confirm prompt, which shows plain Ready.
@@ -165,7 +166,7 @@ Public Class TowerBellsSetup
             strTask = ""
 
             'Enable All
-            If flStart And fluserCancel2 Then
+            If (flStart And fluserCancel2) Or flCanceled Then
                 'forced close due to closing, closing component now...
                 Me.Close()
             Else
@@ -184,6 +185,7 @@ Public Class TowerBellsSetup
             Me.Cursor = Cursors.WaitCursor
             MyMillCom.ErrorFlag = False
             fluserCancel = False
+            fluserCancel2 = False
             TableLayoutPanel2.Enabled = False
 
         End If
@@ -353,26 +355,26 @@ Start_Normal:
 
             'Check for user cancel
             My.Application.DoEvents()
-            ' The wait ends on Ready or on a confirmed cancel, which it consumes.
-            If fluserCancel2 Then fluserCancel2 = False : Exit Do
+            ' The wait ends on Ready, on an error or on a confirmed cancel, which it consumes.
+            If fluserCancel2 Then fluserCancel2 = False : Return False
 
             'Set the Status and then check the status response
             MyMillCom.Set_Device_Status()
         Loop
 
-        Return Nothing
+        Return True
     End Function
 
     Public Function Set_Device_Bank_and_Index(ByVal bank As Integer, ByVal index As Integer) As Boolean
 
         'Check to make sure device is ready
-        Call Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
 
         'Set the bank
         If Not MyMillCom.Set_Flash_Bank(bank) Then Return False
 
         'Check to make sure device is ready
-        Call Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
 
         'Set the bank index
         If Not MyMillCom.Set_Flash_Bank_Index(index) Then Return False
@@ -404,13 +406,13 @@ Start_Normal:
         Dim retries As Integer = 0
 
         'Check to make sure device is ready
-        Call Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
 
         'Set the bank
         If Not MyMillCom.Set_Flash_Bank(bank) Then Return False
 
         'Check to make sure device is ready
-        Call Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
 
         'Check Bank
         If MyMillCom.Flash_Bank_Status_Blank Then GoTo RESET_BANK_INDEX
@@ -421,13 +423,13 @@ Start_Normal:
 START_ERASE_LOOP:
 
         'Check to make sure device is ready
-        Call Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
 
         'Delete Bank Image
         If Not MyMillCom.Flash_Erase_Bank() Then Return False
 
         'Check to make sure device is ready
-        Call Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
 
         'Check Bank
         If MyMillCom.Flash_Bank_Status_Blank Then GoTo RESET_BANK_INDEX
@@ -456,7 +458,7 @@ START_ERASE_LOOP:
         'Check to make sure device is ready
 RESET_BANK_INDEX:
 
-        Call Wait_Device_Ready()
+        If Not Wait_Device_Ready() Then Return False
 
         'Set the bank index
         If Not MyMillCom.Set_Flash_Bank_Index(0) Then Return False

@@ -108,6 +108,7 @@ Flag1:
         Me.Cursor = Cursors.WaitCursor
         MyMillCom.ErrorFlag = False
         fluserCancel = False
+        fluserCancel2 = False
         CMDAutoUpdate.Enabled = False
         CMDPMCUpdate.Enabled = False
         UpdateProgress1(0, True)

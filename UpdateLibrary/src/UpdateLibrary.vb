@@ -124,6 +124,7 @@ Public Class UpdateLibrary
             Me.Cursor = Cursors.WaitCursor
             MyMillCom.ErrorFlag = False
             fluserCancel = False
+            fluserCancel2 = False
             CMDAutoUpdate.Enabled = False
             CMDPMCUpdate.Enabled = False
             UpdateProgress1(0, True)
