@@ -65,6 +65,7 @@ Public Class MoveFiles
                                 ' DestDir. Files one level down are taken; deeper folders are not
                                 ' walked.
                                 For Each fd As FileSystemInfo In di.GetFileSystemInfos()
+                                  Try
                                     If fd.Name.ToLower = "firmware" Then
                                         Dim sdi As New DirectoryInfo(fd.FullName)
                                         For Each sfd As FileSystemInfo In sdi.GetFileSystemInfos()
@@ -153,6 +154,8 @@ Public Class MoveFiles
                                             End If
                                         Next
                                     End If
+                                  Catch ex As Exception
+                                  End Try
 
                                 Next
                             End If
