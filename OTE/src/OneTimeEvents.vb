@@ -137,7 +137,7 @@ ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Background
             ' Error state and the cancel flag are reset before the worker starts, so a stale error
             ' is not shown when the new task completes.
             MyMillCom.ErrorFlag = False
-            MyMillCom.ErrorString = False
+            MyMillCom.ErrorString = ""
             MyMillCom.CurrentStatus = ""
             fluserCancel = False
             StatusMode.Visible = True
@@ -628,8 +628,8 @@ ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Background
             ' There are six entries, one per ListView1 column, 0 year through 5 title.
             Dim eventlist(0 To 5) As String
 
-            ' The 500 limit is checked before the caption, so it blocks an Edit as well as an Add.
-            If ListView1.Items.Count >= 500 Then
+            ' The 500 limit applies only to an Add, since an Edit does not add an event.
+            If ListView1.Items.Count >= 500 AndAlso Button1.Text <> "Edit" Then
                 MessageBox.Show("Max of 500 events reached." & vbCrLf & vbCrLf & "Event will not be added to list.", "Max of 500 events reached...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If

@@ -380,9 +380,8 @@ Start:
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Try
             Dim Str(4) As String
-            ' The cap is checked before the mode, so edits are also refused once the list holds
-            ' 500 events.
-            If Me.ListView1.Items.Count >= 500 Then
+            ' The cap applies only to an Add, since an Edit does not add an event.
+            If Me.ListView1.Items.Count >= 500 AndAlso Me.Button1.Text <> "Edit" Then
                 MessageBox.Show("Max of 500 events reached." & vbCrLf & vbCrLf & _
                         "Event will not be added to list.", "Max of 500 events reached...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub

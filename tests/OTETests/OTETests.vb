@@ -100,6 +100,25 @@ Public Class OTETests
     End Sub
 
     <Fact>
+    Public Sub Edit_is_taken_when_the_list_holds_500_events()
+        Dim f = Open()
+        Add3(f)
+        Dim lv As ListView = Member(f, "ListView1")
+        For i As Integer = 4 To 500
+            lv.Items.Add(CType(lv.Items(2).Clone(), ListViewItem))
+        Next
+        lv.Items(1).Selected = True
+        CType(Member(f, "CheckBox3"), CheckBox).Checked = True
+        Using answers As New DialogAnswers() With {.Otherwise = DialogResult.OK}
+            Add(f, 0, "Jan", "1", "9:30 AM", "9999", "x")
+            Assert.Empty(answers.Seen)
+        End Using
+        Assert.Equal(500, lv.Items.Count)
+        Assert.Equal((Now.Year + 2) & "|Dec|31|9:30 AM|2001|Hymn", Rows(f)(1))
+        Quit(f)
+    End Sub
+
+    <Fact>
     Public Sub Column_click_sorts_up_then_down_then_back_keeping_the_tags()
         Dim f = Open()
         Add3(f)
