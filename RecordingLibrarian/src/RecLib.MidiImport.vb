@@ -536,17 +536,15 @@ Partial Public Class RecLib
 
                                             ' A later tempo change: the same position is scaled
                                             ' with the new tempo and with the previous one, and
-                                            ' the gap is added to the running offset. Example: a
-                                            ' base of 250 gives 207 at 500000 and 250 at 605000,
-                                            ' so 43 is added to TickMovedPerNoteOff.
+                                            ' the previous less the new is added to the running
+                                            ' offset, so that the events before and after the
+                                            ' change stay in step. Example: a base of 250 gives
+                                            ' 207 at 500000 and 250 at 605000, so a change from
+                                            ' 500000 to 605000 takes 43 off TickMovedPerNoteOff.
                                             TickAdder = ((CurTempo * TempLong) + (FileTicks)) * (UnitTempo / 605000)
                                             FileTempoLong = ((CurTempo * TempLong) + (FileTicks)) * (FileTempo / 605000)
                                             AdderTemp = TickMovedPerNoteOff
-                                            If (FileTempoLong < TickAdder) Then
-                                                TickMovedPerNoteOff = TickAdder - FileTempoLong
-                                            Else
-                                                TickMovedPerNoteOff = FileTempoLong - TickAdder
-                                            End If
+                                            TickMovedPerNoteOff = FileTempoLong - TickAdder
                                             TickMovedPerNoteOff = TickMovedPerNoteOff + AdderTemp
                                             TickAdder = TickAdder + TickMovedPerNoteOff
                                             arrLog(1) = TickAdder
@@ -725,6 +723,7 @@ Partial Public Class RecLib
                 ' Success means only that tempMidifile.MID exists.
                 If My.Computer.FileSystem.FileExists(sTempMidifile) Then
                     ' use midi file passed
+                    myProcess.Dispose()
                     Convert_Midi_TO_CMS_Format = True
                     Exit Function
                 End If
@@ -737,6 +736,7 @@ Partial Public Class RecLib
             MsgBox("Cannot convert midi file!" & vbCr & vbCr & "Applications missing!", MsgBoxStyle.Information, "failed converting midi file...")
         End If
 
+        myProcess.Dispose()
         CheckTempo = 0
         Return False
     End Function
@@ -797,12 +797,14 @@ Partial Public Class RecLib
 
             Get_Display()
             If MyMillCom.Set_Flash_Bank(&HFF) = False Then
+                Put_Unit_in_Normal_Mode()
                 MyMillCom.ErrorFlag = True
                 MyMillCom.ErrorString = "failed setting bank"
                 Return False
             End If
 
             If MyMillCom.Set_Flash_Bank_Index(&H2000) = False Then
+                Put_Unit_in_Normal_Mode()
                 MyMillCom.ErrorFlag = True
                 MyMillCom.ErrorString = "failed setting index"
                 Return False
@@ -819,6 +821,7 @@ Partial Public Class RecLib
                 End If
                 CurFF = MidiStr.Substring(CurPointer, BytesToRead)
                 If MyMillCom.Write_Block_to_Device(CurFF) = False Then
+                    Put_Unit_in_Normal_Mode()
                     MyMillCom.ErrorFlag = True
                     MyMillCom.ErrorString = "failed writing block"
                     Return False
@@ -830,12 +833,14 @@ Partial Public Class RecLib
 
             ' The length goes to &H4028 only after every data block has been written.
             If MyMillCom.Set_Flash_Bank_Index(&H4028) = False Then
+                Put_Unit_in_Normal_Mode()
                 MyMillCom.ErrorFlag = True
                 MyMillCom.ErrorString = "failed setting index"
                 Return False
             End If
 
             If MyMillCom.Write_Block_to_Device(RecLenStr) = False Then
+                Put_Unit_in_Normal_Mode()
                 MyMillCom.ErrorFlag = True
                 MyMillCom.ErrorString = "failed writing block"
                 Return False

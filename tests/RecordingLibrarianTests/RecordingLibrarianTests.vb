@@ -278,4 +278,25 @@ Public Class RecordingLibrarianTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub A_slower_later_tempo_stretches_only_what_follows_it()
+        NewRootDir()
+        Dim f = Open(OpenUnit())
+        ' 120 per quarter at 605000 (times kept), then 1210000 from tick 120: the note off there
+        ' stays at 120 and the note on 120 ticks later comes 240 after it.
+        Dim trk As New List(Of Byte) From {0, &HFF, &H51, 3, &H9, &H3B, &H48, 0, &H90, &H3C, &H40, &H78, &HFF, &H51, 3, &H12, &H76, &H90,
+                                           0, &H80, &H3C, 0, &H78, &H90, &H3E, &H40, 0, &HFF, &H2F, 0}
+        Dim b As New List(Of Byte)(Encoding.ASCII.GetBytes("MThd"))
+        b.AddRange({0, 0, 0, 6, 0, 0, 0, 1, 0, 120})
+        b.AddRange(Encoding.ASCII.GetBytes("MTrk"))
+        b.AddRange({0, 0, 0, CByte(trk.Count)})
+        b.AddRange(trk)
+        Dim file = Path.Combine(NewTempDir(), "song.mid")
+        IO.File.WriteAllBytes(file, b.ToArray())
+        Assert.True(Run(f, "Convert_Midi_TO_CMS_Format", file, 0))
+        Dim csv = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\MillSuite\tempModified.csv"
+        Assert.Equal({"0", "120", "360"}, IO.File.ReadAllLines(csv).Select(Function(l) l.Split(","c)).Where(Function(a) a(2) = " Note_on_c").Select(Function(a) a(1).Trim()))
+        f.Close()
+    End Sub
+
 End Class
