@@ -75,7 +75,8 @@ Partial Public Class PerMemCal
     ''' <summary>
     ''' Order matters here: the library banks must be parsed first, because only Process_TitleBlock
     ''' creates the .dtl file that the user-recording and SD steps then load and append to. Every
-    ''' Exit Sub still reaches the Finally block, but it skips Set_Title_Lookup and Normal_Mode.
+    ''' Exit Sub still reaches the Finally block, but it skips Set_Title_Lookup, and Normal_Mode
+    ''' unless the user cancelled.
     ''' </summary>
     Private Sub Get_Titles()
         Try
@@ -124,6 +125,7 @@ Partial Public Class PerMemCal
                         My.Application.DoEvents()
                         If fluserCancel2 = True Then
                             fluserCancel2 = False
+                            Normal_Mode()
                             Exit Sub
                         End If
                         ' The bank size, 65536, divides evenly by 256, so every read is a full
@@ -190,6 +192,7 @@ Partial Public Class PerMemCal
                             My.Application.DoEvents()
                             If fluserCancel2 = True Then
                                 fluserCancel2 = False
+                                Normal_Mode()
                                 Exit Sub
                             End If
                             cnt = &H10000 - indx
@@ -261,6 +264,7 @@ Partial Public Class PerMemCal
                                 My.Application.DoEvents()
                                 If fluserCancel2 = True Then
                                     fluserCancel2 = False
+                                    Normal_Mode()
                                     Exit Sub
                                 End If
                                 cnt = &H10000 - indx

@@ -84,7 +84,7 @@ Partial Public Class RecLib
             value_string = "00" + value_string
         ElseIf value_string.Length = 1 Then
             value_string = "000" + value_string
-        Else
+        ElseIf value_string.Length > 4 Then
             value_string = "0000"
         End If
         Return value_string
@@ -156,7 +156,7 @@ Partial Public Class RecLib
     Function Wait_Device_Ready() As Boolean
         MyMillCom.Set_Device_Status()
         ' Not working in wrong mode 6/28/07
-        Do Until MyMillCom.DeviceStatus = "Ready"
+        Do Until (MyMillCom.DeviceStatus = "Ready") Or (MyMillCom.ErrorFlag = True)
             My.Application.DoEvents()
             If fluserCancel2 = True Then
                 fluserCancel2 = False
@@ -433,6 +433,9 @@ Partial Public Class RecLib
                             My.Application.DoEvents()
                             If fluserCancel2 = True Then
                                 fluserCancel2 = False
+                                If Not flSavingChanges Then
+                                    Put_Unit_in_Normal_Mode()
+                                End If
                                 Exit Sub
                             End If
 
@@ -477,6 +480,12 @@ Partial Public Class RecLib
                 End If
             End If
         Catch ex As Exception
+            If Not flSavingChanges Then
+                Put_Unit_in_Normal_Mode()
+            End If
+            MyMillCom.ErrorFlag = True
+            MyMillCom.ErrorString = "failed getting user recordings"
+            MyMillSuite.Exception_Handler(ex)
             Exit Sub
         Finally
             ' The Finally block runs on every path, including cancel and errors, so the timer is

@@ -90,10 +90,11 @@ Partial Public Class TempoTrans
                         While blockIndex < 65536
                             ' DoEvents lets the cancel button set fluserCancel2 during the read.
                             ' The flag is cleared before leaving so the next run is not cancelled
-                            ' at once. A cancelled run skips Set_Title_Lookup and Normal_Mode.
+                            ' at once. A cancelled run skips Set_Title_Lookup but not Normal_Mode.
                             My.Application.DoEvents()
                             If fluserCancel2 = True Then
                                 fluserCancel2 = False
+                                Normal_Mode()
                                 Exit Sub
                             End If
 
@@ -157,6 +158,7 @@ Partial Public Class TempoTrans
                             My.Application.DoEvents()
                             If fluserCancel2 = True Then
                                 fluserCancel2 = False
+                                Normal_Mode()
                                 Exit Sub
                             End If
 
@@ -227,6 +229,7 @@ Partial Public Class TempoTrans
                                     My.Application.DoEvents()
                                     If fluserCancel2 = True Then
                                         fluserCancel2 = False
+                                        Normal_Mode()
                                         Exit Sub
                                     End If
 
