@@ -85,6 +85,7 @@ Partial Public Class RecLib
                                         MyMillCom.ErrorFlag = True
                                         MyMillCom.ErrorString = "bank failed to erase"
                                     End If
+                                    Exit Sub
                                 End If
                             Else
                                 MyMillCom.ErrorFlag = True
@@ -140,12 +141,15 @@ Partial Public Class RecLib
 
 
         Catch ex As Exception
-
+            MyMillCom.ErrorFlag = True
+            MyMillCom.ErrorString = "failed saving changes"
         Finally
             flSavingChanges = False
             ' Runs after every exit, including the Exit Sub lines and caught exceptions, so the
-            ' device always leaves slave mode here.
+            ' device always leaves slave mode here. An error set above stays reported.
+            Dim flError As Boolean = MyMillCom.ErrorFlag
             Put_Unit_in_Normal_Mode()
+            MyMillCom.ErrorFlag = MyMillCom.ErrorFlag Or flError
         End Try
 
     End Sub
@@ -257,6 +261,7 @@ Partial Public Class RecLib
                                         For j = 0 To 19
                                             SysexArray(k + j) = tHexArray(j)
                                         Next
+                                        flSameAttrib = True
                                     End If
 
                                 End If
