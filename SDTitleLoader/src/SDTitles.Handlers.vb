@@ -395,21 +395,25 @@ WaitLoop:
     End Sub
     ''' <summary>
     ''' The hidden file is kept ReadOnly and Hidden, so its attributes are reset to Normal first;
-    ''' deleting a read-only file fails and the error is swallowed, which would leave the old data
+    ''' deleting a read-only file fails, which would leave the old data
     ''' on disk.
     ''' </summary>
     Private Sub Save_DataBase_to_XML()
         Try
+            dsSDCards.AcceptChanges()
+            ' The data is written to a temporary file first; the old file is replaced only after
+            ' that write succeeds.
+            dsSDCards.WriteXml(FullPath & ".tmp")
             If System.IO.File.Exists(FullPath) Then
                 IO.File.SetAttributes(FullPath, IO.FileAttributes.Normal)
                 IO.File.Delete(FullPath)
             End If
-            dsSDCards.AcceptChanges()
-            dsSDCards.WriteXml(FullPath)
+            IO.File.Move(FullPath & ".tmp", FullPath)
             ' Restores the hidden, read-only marking so the file stays out of sight until the next
             ' save clears it again.
             IO.File.SetAttributes(FullPath, IO.FileAttributes.ReadOnly Or IO.FileAttributes.Hidden)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "File IO Error...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub
@@ -443,9 +447,9 @@ WaitLoop:
         End If
         If TextBox1.Text.Length > 0 Then
             Dim tsel As Integer
-            ' Text that is not a whole number throws here. An empty box adds nothing and shows no
-            ' message.
-            tsel = Convert.ToInt32(TextBox1.Text)
+            ' Text that is not a whole number is treated as out of range. An empty box adds nothing
+            ' and shows no message.
+            If Not Integer.TryParse(TextBox1.Text, tsel) Then tsel = -1
             If tsel < 6000 Or tsel > 6499 Then
                 MessageBox.Show("Sel# must be a number from 6000-6499")
                 Exit Sub
@@ -531,8 +535,8 @@ WaitLoop:
             If TextBox4.Text.Length > 0 Then
                 Dim tsel As Integer
                 ' A selection outside 6000 to 6499, or an empty one, restores the old text.
-                ' Non-numeric text throws here.
-                tsel = Convert.ToInt32(TextBox4.Text)
+                ' Non-numeric text is treated as out of range.
+                If Not Integer.TryParse(TextBox4.Text, tsel) Then tsel = -1
                 If tsel < 6000 Or tsel > 6499 Then
                     e.DisplayText = txtboxstr
                     Exit Sub
@@ -609,6 +613,7 @@ WaitLoop:
                 Save_DataBase_to_XML()
             End If
         Catch ex As Exception
+            Throw
         End Try
     End Sub
     Private Sub Show_List()
@@ -651,11 +656,13 @@ WaitLoop:
     End Sub
     Private Sub Save_FileDataBase_to_XML(ByVal path As String)
         Try
-            ' Any existing file is deleted before writing. Errors are swallowed, so a failed save
-            ' shows no message.
+            ' The list is written to a temporary file first; any existing file is replaced only
+            ' after that write succeeds. Errors go to the caller, which shows them.
+            dsSDFile.WriteXml(path & ".tmp")
             If System.IO.File.Exists(path) Then System.IO.File.Delete(path)
-            dsSDFile.WriteXml(path)
+            System.IO.File.Move(path & ".tmp", path)
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub

@@ -77,6 +77,18 @@ Public Class SDTitleLoaderTests
     End Sub
 
     <Fact>
+    Public Sub A_selection_that_is_not_a_number_is_refused_with_a_message()
+        NewRootDir()
+        Dim f = Open(OpenUnit())
+        Using answers As New DialogAnswers(DialogResult.OK)
+            Add(f, "60a1", "Carol", "")
+            Assert.Equal(1, answers.Seen.Count)
+        End Using
+        Assert.Empty(Rows(f))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Delete_and_delete_all_are_kept()
         NewRootDir()
         Dim f = Open(OpenUnit())
