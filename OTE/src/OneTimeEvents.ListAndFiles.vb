@@ -30,16 +30,18 @@ Partial Public Class OneTimeEvents
     Private Sub Add_Item_to_List(ByVal str() As String)
 		Dim Item As ListViewItem
         Try
-            ' A new entry needs at least 4 characters in the selection, because the first two
-            ' pairs of digits are parsed as numbers. In edit mode the selection is not checked and
-            ' not used.
-            If (Not flEdit) AndAlso CboxSel1.Text.ToString.Length < 4 Then
+            ' A new entry needs at least 4 characters in the selection, the first four numeric,
+            ' because the first two pairs of digits are parsed as numbers. In edit mode the
+            ' selection is not checked and not used.
+            Dim selByte As Byte
+            If (Not flEdit) AndAlso (CboxSel1.Text.ToString.Length < 4 OrElse _
+               Not Byte.TryParse(CboxSel1.Text.ToString.Substring(0, 2), selByte) OrElse _
+               Not Byte.TryParse(CboxSel1.Text.ToString.Substring(2, 2), selByte)) Then
                 MessageBox.Show("Selection not valid!", "Selection not valid!", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return
             End If
 
-            ' The title is marked changed before any parsing. A parse failure below ends silently
-            ' in the Catch with no item added.
+            ' The title is marked changed before any parsing.
             File_Changed()
 
             ' Edit mode writes only the checked fields, and it writes them to every selected row.
@@ -76,7 +78,7 @@ Partial Public Class OneTimeEvents
 
 
             ' Two 2-digit numbers become two BCD chars. For example, "1203" gives Chr(&H12) &
-            ' Chr(&H03). Non-digits throw and end in the Catch.
+            ' Chr(&H03). Non-digits are refused by the check above.
             Item.SubItems(4).Tag = Bin_to_BCD(Convert.ToByte(CboxSel1.Text.ToString.Substring(0, 2))) & _
             Bin_to_BCD(Convert.ToByte(CboxSel1.Text.ToString.Substring(2, 2)))
 

@@ -310,12 +310,12 @@ Start:
             MyMillCom.Put_Device_Normal()
             MyMillCom.Set_Device_Status()
         Loop
-        ' After a one-second settle the mode is read again. A fall back to "Slave" starts the wait
-        ' over.
+        ' After a one-second settle the mode is read again. A fall back to "Slave" with no error
+        ' starts the wait over.
         Thread.Sleep(1000)
 
         MyMillCom.Set_Device_Status()
-        If MyMillCom.DeviceMode = "Slave" Then
+        If MyMillCom.DeviceMode = "Slave" AndAlso MyMillCom.ErrorFlag = False Then
             GoTo Start
         End If
 
@@ -406,9 +406,12 @@ Start:
 
         Try
             If Not flEdit Then
-                ' A new item needs at least four characters to build the selection tag. Edit mode
-                ' skips this check because it never touches the selection.
-                If Me.CboxSel1.Text.ToString.Length < 4 Then
+                ' A new item needs at least four characters, the first four numeric, to build the
+                ' selection tag. Edit mode skips this check because it never touches the selection.
+                Dim selByte As Byte
+                If Me.CboxSel1.Text.ToString.Length < 4 OrElse _
+                   Not Byte.TryParse(Me.CboxSel1.Text.ToString.Substring(0, 2), selByte) OrElse _
+                   Not Byte.TryParse(Me.CboxSel1.Text.ToString.Substring(2, 2), selByte) Then
                     MessageBox.Show("Selection not valid!", "Selection not valid!", MessageBoxButtons.OK, _
                                     MessageBoxIcon.Information)
                     Exit Sub
@@ -441,7 +444,7 @@ Start:
                 lstV.SubItems(2).Tag = Get_Time_Tag()
                 ' The selection code is stored as two BCD bytes from the first four digits, e.g.
                 ' "1234" -> &H12, &H34. Any digits after the fourth are ignored. A non-numeric
-                ' code throws and is swallowed, so no item is added.
+                ' code is refused by the check above.
                 lstV.SubItems(3).Tag = Bin_to_BCD(Convert.ToByte(Me.CboxSel1.Text.ToString.Substring(0, 2))) & Bin_to_BCD(Convert.ToByte(Me.CboxSel1.Text.ToString.Substring(2, 2)))
                 Me.ListView1.Items.Add(lstV)
                 Me.ListView1.Items(Me.ListView1.Items.Count - 1).EnsureVisible()

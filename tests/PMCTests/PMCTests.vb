@@ -73,8 +73,11 @@ Public Class PMCTests
         ' Hours 10-12 add &H10 to the AM (&H80) or PM (&HA0) byte.
         Add(f, "Dec", "Last Sat", "12", "30", "AM", "9999", "")
         Assert.Equal("Dec=" & Chr(&H12) & "|Last Sat=" & Chr(&HE7) & "|12:30 AM=" & Chr(&H92) & Chr(&H30) & "|9999=" & Chr(&H99) & Chr(&H99) & "|=", Rows(Member(f, "ListView1"))(0))
-        ' A selection that is not a number adds nothing.
-        Add(f, "Dec", "1", "1", "00", "AM", "12ab", "")
+        ' A selection that is not a number adds nothing and says so.
+        Using answers As New DialogAnswers(DialogResult.OK)
+            Add(f, "Dec", "1", "1", "00", "AM", "12ab", "")
+            Assert.Equal({"Selection not valid!"}, answers.Seen)
+        End Using
         Assert.Equal(1, Member(f, "ListView1").Items.Count)
         f.Dispose()
     End Sub
@@ -193,6 +196,17 @@ Public Class PMCTests
         f.Close()
         Assert.True(f.IsDisposed)
         Assert.True(options.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub Normal_mode_wait_ends_when_the_unit_stops_answering()
+        Dim f = Open_New()
+        Assert.True(f.MyMillCom.Put_Unit_in_Slave_Mode(False, False))
+        f.MyMillCom.Close_Device()      ' the cable pulled: every status read now fails
+        Dim wait As New Threading.Thread(Sub() Run(f, "Normal_Mode")) With {.IsBackground = True}
+        wait.Start()
+        Assert.True(wait.Join(10000))
+        f.Dispose()
     End Sub
 
 End Class
