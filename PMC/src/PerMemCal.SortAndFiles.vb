@@ -515,9 +515,10 @@ Partial Public Class PerMemCal
         If File_Has_Changed() Then
             Dim rsp As DialogResult = MessageBox.Show("File has changed..." + vbCrLf + vbCrLf + CurFilePath + CurFile + vbCrLf + vbCrLf + "Do you want to save the file?", "File has changed...", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information)
 
-            ' "No" discards the changes. Only "Cancel" keeps the current schedule.
+            ' "No" discards the changes. "Cancel", or a save that is cancelled or fails, keeps the
+            ' current schedule.
             If rsp = Windows.Forms.DialogResult.Yes Then
-                Save_or_SaveAs()
+                If Not Save_or_SaveAs() Then Exit Sub
             ElseIf rsp = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
@@ -546,9 +547,9 @@ Partial Public Class PerMemCal
             Else
                 Return False
             End If
-            Return True
+            Return Not File_Has_Changed()
         End If
-        Return True
+        Return Not File_Has_Changed()
     End Function
 
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
@@ -636,6 +637,7 @@ Partial Public Class PerMemCal
             My.Settings.Save()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "File Save Error...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             ' On any failure the title gets its "*" back, so the schedule still counts as unsaved.
             File_Changed()
         End Try

@@ -146,6 +146,19 @@ Public Class PMCTests
         g.Close()
     End Sub
 
+    <Fact>
+    Public Sub New_keeps_the_events_when_their_save_is_cancelled()
+        Dim f = Open_New()
+        Add(f, "Sep", "20", "11", "45", "PM", "2009", "Hymn")
+        ' Yes to saving the changes, then Cancel in the Save As dialog.
+        Using New DialogAnswers(DialogResult.Yes, DialogResult.Cancel)
+            Member(f, "NewScheduleToolStripMenuItem").PerformClick()
+        End Using
+        Assert.Equal({Sep_20}, Rows(Member(f, "ListView1")))
+        Assert.Equal("Annual Events - Untitled.pmc*", f.Text)
+        f.Dispose()
+    End Sub
+
     ''' <summary>A 54-character catalog record: 12 characters of code, 40 of text.</summary>
     Private Shared Function Rec(ByVal code As String, ByVal text As String) As String
         Return code.PadRight(12) & text.PadRight(40) & "  "
