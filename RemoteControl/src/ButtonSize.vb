@@ -21,6 +21,8 @@ Public Class ButtonSize
         My.Settings.ButtonHeight = NumericUpDown1.Value
         My.Settings.ButtonWidth = NumericUpDown2.Value
         My.Settings.Save()
+        LastHeight = My.Settings.ButtonHeight
+        LastWidth = My.Settings.ButtonWidth
         MyRemote.Set_Button_Size()
         Me.Close()
     End Sub
@@ -38,7 +40,7 @@ Public Class ButtonSize
         ' Stored values outside 10 to 1000 make the Value setter throw.
         NumericUpDown1.Value = My.Settings.ButtonHeight
         NumericUpDown2.Value = My.Settings.ButtonWidth
-        ' Snapshot taken once per load; Cancel restores it, undoing any Apply made since.
+        ' Snapshot taken once per load; Cancel or closing without OK restores it, undoing any Apply made since.
         LastHeight = My.Settings.ButtonHeight
         LastWidth = My.Settings.ButtonWidth
     End Sub
@@ -48,5 +50,13 @@ Public Class ButtonSize
         My.Settings.ButtonWidth = LastWidth
         MyRemote.Set_Button_Size()
         Me.Close()
+    End Sub
+
+    Private Sub ButtonSize_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        If My.Settings.ButtonHeight <> LastHeight Or My.Settings.ButtonWidth <> LastWidth Then
+            My.Settings.ButtonHeight = LastHeight
+            My.Settings.ButtonWidth = LastWidth
+            MyRemote.Set_Button_Size()
+        End If
     End Sub
 End Class

@@ -176,6 +176,21 @@ Public Class RemoteControlTests
     End Sub
 
     <Fact>
+    Public Sub Button_size_applied_then_closed_without_OK_is_undone()
+        Open()
+        Dim dlg As New RemoteControl.ButtonSize(rc)
+        dlg.Show()
+        CType(Member(dlg, "NumericUpDown1"), NumericUpDown).Value = 60
+        Press(dlg, "Button3")                                     ' Apply
+        Assert.Equal(60, CType(Member(rc, "Button5"), Button).Height)
+        dlg.Close()                                               ' the title-bar close box
+        Assert.Equal(100, CType(Member(rc, "Button5"), Button).Height)
+        Assert.True(Quit())
+        Settings.Reload()
+        Assert.Equal(100, Settings.ButtonHeight)
+    End Sub
+
+    <Fact>
     Public Sub Advanced_options_defaults_reach_the_bound_rates_and_are_saved_on_close()
         Settings.Reset()
         Settings.KeyRate = 900
