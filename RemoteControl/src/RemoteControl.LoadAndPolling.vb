@@ -140,6 +140,15 @@ Partial Public Class RemoteControl
     End Sub
 
 
+    Private Sub Set_Light_Color(ByVal a As WindowsExtendedControls.ShapeEx, ByVal b As WindowsExtendedControls.ShapeEx, ByVal c As Color)
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of WindowsExtendedControls.ShapeEx, WindowsExtendedControls.ShapeEx, Color)(AddressOf Set_Light_Color), a, b, c)
+        Else
+            a.FillColor = c
+            b.FillColor = c
+        End If
+    End Sub
+
     ''' <summary>
     ''' Runs on the "Remote Running" thread and loops until FormClosing sets flExiting. Each pass
     ''' sends any queued key, then refreshes the display unless halted, then applies any requested
@@ -159,7 +168,7 @@ Partial Public Class RemoteControl
                 End If
                 ' This only matches the exact text with its leading and trailing spaces, as
                 ' written by Set_Display.
-                If Label5.Text = " Record Performance " Or Label1.Text = " Record Performance " Then
+                If CBool(Me.Invoke(New Func(Of Boolean)(Function() Label5.Text = " Record Performance " Or Label1.Text = " Record Performance "))) Then
                     Call Halt_Display()
                 End If
                 If HaltCom.Checked = False Then
@@ -180,28 +189,24 @@ Partial Public Class RemoteControl
                     If common.Basic.Good_Firmware(MyMillCom.DeviceRevision, "0509") Then
                         ' The fill colour doubles as the mute state: Yellow means unmuted, and the
                         ' dim FromArgb(64, 64, 0) means muted.
-                        If OutsideLight.FillColor = Color.Yellow Then
+                        If CBool(Me.Invoke(New Func(Of Boolean)(Function() OutsideLight.FillColor = Color.Yellow))) Then
                             MyMillCom.Mute_Outside()
-                            OutsideLight.FillColor = Color.FromArgb(64, 64, 0)
-                            ShapeEx7.FillColor = Color.FromArgb(64, 64, 0)
+                            Set_Light_Color(OutsideLight, ShapeEx7, Color.FromArgb(64, 64, 0))
                         Else
                             MyMillCom.unMute_Outside()
-                            OutsideLight.FillColor = Color.Yellow
-                            ShapeEx7.FillColor = Color.Yellow
+                            Set_Light_Color(OutsideLight, ShapeEx7, Color.Yellow)
                         End If
                     End If
                 End If
                 If fl_in Then
                     fl_in = False
                     If common.Basic.Good_Firmware(MyMillCom.DeviceRevision, "0509") Then
-                        If InsideLight.FillColor = Color.Yellow Then
+                        If CBool(Me.Invoke(New Func(Of Boolean)(Function() InsideLight.FillColor = Color.Yellow))) Then
                             MyMillCom.Mute_Inside()
-                            InsideLight.FillColor = Color.FromArgb(64, 64, 0)
-                            ShapeEx8.FillColor = Color.FromArgb(64, 64, 0)
+                            Set_Light_Color(InsideLight, ShapeEx8, Color.FromArgb(64, 64, 0))
                         Else
                             MyMillCom.unMute_Inside()
-                            InsideLight.FillColor = Color.Yellow
-                            ShapeEx8.FillColor = Color.Yellow
+                            Set_Light_Color(InsideLight, ShapeEx8, Color.Yellow)
                         End If
                     End If
                 End If
