@@ -470,12 +470,12 @@ cont:
 
         Try
             If myMillCom.DeviceHandle <> 0 Then
-                keybuflength -= 1
                 myMillCom.Send_KeyPressed(Key_Buf(0)) 'send first key from buffer
                 For i = 0 To Key_Buf_MAX_Length - 2
                     Key_Buf(i) = Key_Buf(i + 1)  'move buffer down 1
                 Next
                 Key_Buf(Key_Buf_MAX_Length - 1) = Nothing
+                keybuflength -= 1
             End If
         Catch EX As Exception
         End Try

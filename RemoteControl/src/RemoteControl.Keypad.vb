@@ -228,12 +228,12 @@ Partial Public Class RemoteControl
 
         Try
             If MyMillCom.DeviceHandle <> 0 Then
-                keybuflength -= 1
                 MyMillCom.Send_KeyPressed(Key_Buf(0)) 'send first key from buffer
                 For i = 0 To 4
                     Key_Buf(i) = Key_Buf(i + 1)  'move buffer down 1
                 Next
                 Key_Buf(5) = Nothing
+                keybuflength -= 1
             End If
         Catch EX As Exception
         Finally
@@ -593,7 +593,6 @@ Partial Public Class RemoteControl
                 ' still has a cell.
                 Me.Controls.Add(buttonDown)
                 CType(buttonDown, Button).BringToFront()
-            End If
 
             Button17.Visible = True
             Button18.Visible = True
@@ -607,6 +606,7 @@ Partial Public Class RemoteControl
             Button26.Visible = True
             Button27.Visible = True
             Button28.Visible = True
+            End If
             Me.TableLayoutPanel2.ResumeLayout(False)
         End If
 

@@ -144,6 +144,18 @@ Public Class RemoteControlTests
     End Sub
 
     <Fact>
+    Public Sub A_press_that_slides_off_the_button_before_the_hold_time_shows_no_spare_buttons()
+        Open()
+        Dim one As Button = Member(rc, "Button1")
+        Run(rc, "Buttons_MouseDown", one, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Cursor.Position = CType(Member(rc, "Button2"), Button).PointToScreen(New Point(5, 5))
+        Run(rc, "Timer1_Tick", Nothing, EventArgs.Empty)         ' the hold time ends off the button
+        Run(rc, "Buttons_MouseUp", one, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Assert.False(CType(Member(rc, "Button17"), Button).Visible)
+        Assert.True(Quit())
+    End Sub
+
+    <Fact>
     Public Sub Vertical_layout_is_saved_and_restore_all_defaults_brings_back_the_horizontal_one()
         Open()
         Dim panel As TableLayoutPanel = Member(rc, "TableLayoutPanel2")
