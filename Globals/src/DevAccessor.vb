@@ -520,7 +520,11 @@ Public Class DevAccessor
                             Add_User_to_List(usUsernt, -1, UsersFileList.Count - 1, i)
                         End If
 
-                        Write_User_to_File(usUsernt, -1)
+                        ' A user file that cannot be written here does not stop the users being read.
+                        Try
+                            Write_User_to_File(usUsernt, -1)
+                        Catch ex As Exception
+                        End Try
 
                     Else
                         Dim IsTheUserActive As Boolean = isUserActive(SingleUserBlock)
@@ -533,7 +537,10 @@ Public Class DevAccessor
                             SaltedNewSingleUserBlock = setUserRemoved(SaltedNewSingleUserBlock)
                             SaltedNewSingleUserBlock = scramble(SaltedNewSingleUserBlock, genSalt())
 
-                            Write_User_to_File(SaltedNewSingleUserBlock, index_of_SingleUserBlock)
+                            Try
+                                Write_User_to_File(SaltedNewSingleUserBlock, index_of_SingleUserBlock)
+                            Catch ex As Exception
+                            End Try
 
                             UsersFileList.RemoveAt(index_of_SingleUserBlock)
                             UsersFileList.Insert(index_of_SingleUserBlock, SaltedNewSingleUserBlock)
@@ -594,6 +601,7 @@ Public Class DevAccessor
             End If
             sWriter.Write(b)
         Catch ex As Exception
+            Throw
         Finally
             If Not sWriter Is Nothing Then sWriter.Close()
         End Try
