@@ -12,6 +12,7 @@ Public Class ScrollingMarque
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
+        tmrMain.Interval = m_ScrollSpeed * 10
         AddHandler Me.Paint, AddressOf OnPaint
     End Sub
 
@@ -147,11 +148,15 @@ Public Class ScrollingMarque
     'Render the shadow text (if enabled)
     If m_TextShadow = True Then
         ' The shadow is drawn first, 3 pixels up and left, so the primary text paints over it.
-        newGraphic.DrawString(m_MarqueeText, Me.Font, New System.Drawing.SolidBrush(m_ShadowColor), startPosition - 3, topPos - 3)
+        Using shadowBrush As New System.Drawing.SolidBrush(m_ShadowColor)
+            newGraphic.DrawString(m_MarqueeText, Me.Font, shadowBrush, startPosition - 3, topPos - 3)
+        End Using
     End If
 
     'Render the primary text
-    newGraphic.DrawString(m_MarqueeText, Me.Font, New System.Drawing.SolidBrush(Me.ForeColor), startPosition, topPos)
+    Using textBrush As New System.Drawing.SolidBrush(Me.ForeColor)
+        newGraphic.DrawString(m_MarqueeText, Me.Font, textBrush, startPosition, topPos)
+    End Using
   End Sub
 
     Private Sub tmrMain_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrMain.Tick
