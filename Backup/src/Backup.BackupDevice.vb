@@ -37,11 +37,9 @@ Partial Public Class Backup
         Dim index As Integer
         Dim fs As FileStream
         Dim ii As Integer
-        Dim revision_number As Integer
         Dim fileinfo3 As Byte()
         Dim bytestoread As Integer
         Dim uArr As String 'USED TO SAVE USER RECORDINGS
-        Dim uc As Integer
         Dim uRevFlag As Boolean
         Dim completed_types As String
         Dim upperTitleBytes As String

@@ -2475,7 +2475,6 @@ Public Class MILLENNIUMCOM
     Public Function Get_Device_Record() As Boolean
 
         Dim jkb As String = ""
-        Dim junk As String = ""
         Dim rdata As String = ""
 
         If _devModel = "???" Then

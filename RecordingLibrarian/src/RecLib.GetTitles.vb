@@ -227,7 +227,7 @@ Partial Public Class RecLib
     ''' setting the index or writing fails.
     ''' </summary>
     Private Function isKeypadLocked() As Boolean
-        Dim index, count, window, start, Length, amount, i As Integer
+        Dim index, count, window, start, Length, i As Integer
         Dim blockread As String
         start = 0
         Length = 1
@@ -303,8 +303,7 @@ Partial Public Class RecLib
     ''' still 0.
     ''' </summary>
     Private Function lockKeypad() As Boolean
-        Dim index, count, window, amount, i, bank As Integer
-        Dim blockread As String
+        Dim index, window, i, bank As Integer
         bank = &HFF
         index = &H7FB1 ' 32657
         ' save user settings
@@ -371,7 +370,7 @@ Partial Public Class RecLib
             ' turn off device display while upload occurs
             Get_Display()
             ' attempt to read 64K of info from flash mem
-            Dim index, count, window, start, end1, amount As Integer
+            Dim count, start, end1 As Integer
             Dim blockread As String = Nothing
             start = 0
             ' &H10000 is 65536 bytes, read as 256 blocks of 256 bytes.

@@ -52,10 +52,8 @@ Partial Public Class RecLib
             Dim FileTempo As Object
             Dim DwordData As Integer
             Dim ByteData As Integer
-            Dim LText As String
             Dim Copybyte As Integer
             Dim MidTrk As String
-            Dim MidTrk2 As String
             Dim MidData() As Byte
 
             strTask = "Import Midi File into Buffer"
@@ -474,7 +472,6 @@ Partial Public Class RecLib
                 Dim iNewLine As Integer
                 Dim bFound As Boolean
                 Dim bTempoFound As Boolean
-                Dim ModStr As String
                 Dim TickMovedPerNoteOff As Integer
                 Dim FileTempo As Object
 
@@ -520,7 +517,6 @@ Partial Public Class RecLib
                                         Dim FileTempoLong As Long
                                         Dim FileTicks As Integer
                                         Dim FileTickRemainder As Integer
-                                        Dim CrossOverTicks As Long
                                         Dim TickAdder As Long
                                         Dim AdderTemp As Integer
 
@@ -869,7 +865,6 @@ Partial Public Class RecLib
         Dim TestLet As String = "B"
         Dim CurLet As String
         Dim CurNum As Integer = 0
-        Dim LastLine As Integer
 
         ' put cnt for total number of titles
         OutString = Change_DEC_to_STR(ListView1.Items.Count + 3)

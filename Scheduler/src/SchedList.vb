@@ -236,7 +236,6 @@ Public Class SchedList
             Dim ss2 As Integer = 6048
             Dim flevent As Boolean = False
             Dim SchedsArray(8) As Byte
-            Dim tada1 As Boolean = False
             Dim slotIndex As Integer = 0
 
             ' The empty week is built first so each decoded record overwrites the matching slot in

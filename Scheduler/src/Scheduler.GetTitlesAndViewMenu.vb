@@ -242,7 +242,6 @@ Partial Public Class Scheduler
             Dim elemX As XmlElement
             Dim celem As XmlElement
             Dim recndx As Integer
-            Dim Mendx As Integer
             Dim tempstr As String
             Dim elemtext As String
             Dim wknbytes() As Byte
