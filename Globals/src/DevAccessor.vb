@@ -600,8 +600,6 @@ Public Class DevAccessor
                 sWriter.BaseStream.Seek(lPos, SeekOrigin.Begin)
             End If
             sWriter.Write(b)
-        Catch ex As Exception
-            Throw
         Finally
             If Not sWriter Is Nothing Then sWriter.Close()
         End Try
