@@ -1135,6 +1135,7 @@ Public Class MILLENNIUMCOM
                 ' MilDownloadLen is 0 on reaching this state, so adding the count sets it to the
                 ' number of flashing characters for state &H10.
                 _numCharsFlashing = indata
+                _devFlashChars = ""
                 MilDownloadLen = MilDownloadLen + _numCharsFlashing
                 instate += 1
             Case &HF
@@ -1325,8 +1326,9 @@ Public Class MILLENNIUMCOM
             If (FT_Status <> FT_OK) Then
                 _flgerror = True
                 _errString = Get_Error_String(0, FT_Status)
+            Else
+                _flgerror = False
             End If
-            _flgerror = False
             ' The expected reply size is taken only now, after the write, from the value the unit_
             ' helper set.
             bytesToGet = tmpbytesToGet
@@ -1345,7 +1347,7 @@ Public Class MILLENNIUMCOM
     ''' set, so this can run while the main thread is inside an exchange. It returns a slave unit
     ''' that is ready to normal mode unless flIgnoreResetSlave is set.
     ''' </summary>
-    Private Sub timerSlaveTicks(ByVal sender As Object, ByVal e As ElapsedEventArgs) Handles timerTimeout.Elapsed
+    Private Sub timerSlaveTicks(ByVal sender As Object, ByVal e As ElapsedEventArgs) Handles timerSlaveTimeout.Elapsed
         If flIgnoreResetSlave = False Then
             If DeviceMode = "Slave" And DeviceStatus = "Ready" Then
                 Put_Unit_in_Normal_Mode_NO_Ready()
@@ -1850,7 +1852,7 @@ Public Class MILLENNIUMCOM
         Dim ftSerialNumber As String = Space(16)
         ftData.Signature1 = &H0
         ftData.Signature2 = &HFFFFFFFF
-        ftData.Version = 5  'EEPROM structure with FT232R extensions
+        ftData.Version = 1  'EEPROM structure with FT2232C extensions, the last that FT_PROGRAM_DATA holds
         ftData.Manufacturer = ftManufacturer
         ftData.ManufacturerID = ftManufacturerId
         ftData.Description = ftDescription
@@ -2783,10 +2785,10 @@ Public Class MILLENNIUMCOM
 
         unit_Get_Schedule_Status()
         If _flgerror = True Then
-            Return ("")
+            Return (False)
         End If
 
-        Return (_devSchStatus)
+        Return (True)
 
     End Function
 

@@ -74,4 +74,39 @@ Public Class MillenniumComTests
         unit.Close_Device()
     End Sub
 
+    <Fact>
+    Public Sub The_schedule_status_read_without_slave_mode_answers_True_or_False()
+        Dim unit As MILLENNIUMCOM = TestUnit.OpenUnit()
+        Assert.True(unit.Get_Schedule_Status_Byte_No_Slave())
+        unit.Close_Device()
+        Assert.False(unit.Get_Schedule_Status_Byte_No_Slave())
+    End Sub
+
+    <Fact>
+    Public Sub The_flashing_characters_are_those_of_the_last_display_read()
+        Dim unit As MILLENNIUMCOM = TestUnit.OpenUnit()
+        Assert.True(unit.Send_KeyPressed("1"))
+        Assert.True(unit.Get_Device_Display())
+        Assert.True(unit.Get_Device_Display())
+        Assert.Equal("_", unit.DisplayFlashingChars)
+        unit.Close_Device()
+    End Sub
+
+    <Fact>
+    Public Sub A_slave_unit_left_idle_is_put_back_in_normal_mode()
+        Dim unit As MILLENNIUMCOM = TestUnit.OpenUnit()
+        Assert.True(unit.Put_Unit_in_Slave_Mode(False, False))
+        unit.Set_Device_Status()
+        ' The five-minute idle timer, shortened. It stops once it has put the unit back.
+        Dim idle As Timers.Timer = CType(GetType(MILLENNIUMCOM).GetProperty("timerSlaveTimeout", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(unit), Timers.Timer)
+        idle.Interval = 500
+        For waited As Integer = 0 To 200
+            If Not idle.Enabled Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        unit.Set_Device_Status()
+        Assert.Equal("Normal", unit.DeviceMode)
+        unit.Close_Device()
+    End Sub
+
 End Class
