@@ -224,12 +224,12 @@ Partial Public Class RecLib
 
         If e.SubItem = 2 Then   'Random Number Index
             If ListView1.SelectedItems(0).SubItems(3).Tag <> "Editing" Then
-                ' SubItems(0).Tag holds the row's original random category text, so an edit that
-                ' ends with no real change can restore it.
-                ListView1.SelectedItems(0).SubItems(0).Tag = e.Item.SubItems(e.SubItem).Text
+                ' SubItems(0).Tag holds the row's original random category text, kept while a change
+                ' is pending, so an edit that ends with no real change can restore it.
+                If ListView1.SelectedItems(0).SubItems(2).Tag <> "Editing" Then ListView1.SelectedItems(0).SubItems(0).Tag = e.Item.SubItems(e.SubItem).Text
                 Build_ComboBox()
 
-                RandomIndex = Get_Random_Index(e.Item.SubItems(e.SubItem).Text)
+                RandomIndex = Get_Random_Index(ListView1.SelectedItems(0).SubItems(0).Tag)
                 ' 254 and 255 are sentinels outside the list positions. They start the combo with
                 ' nothing selected instead of matching an item.
                 Select Case RandomIndex

@@ -161,10 +161,13 @@ Partial Public Class RecLib
             Next
             If fl_not_sent Then
                 Dim msg As DialogResult = Ask_User_to_Put_Changes_into_Device()
-                ' Yes keeps the form open so the changes can be sent.
+                ' Yes keeps the form open so the changes can be sent; Cancel keeps it open as it is.
                 If msg = Windows.Forms.DialogResult.Yes Then
                     e.Cancel = True
                     Button5_Click(Nothing, Nothing)
+                    Exit Sub
+                ElseIf msg = Windows.Forms.DialogResult.Cancel Then
+                    e.Cancel = True
                     Exit Sub
                 End If
             End If

@@ -90,7 +90,18 @@ Public Class RecordingLibrarianTests
         ' Title and random category of 8001 through the cell editors, then 8002 marked erased.
         Edit(f, lv, 1, 1, Sub() Member(f, "TextBox4").Text = "Carol of the Bells")
         Edit(f, lv, 1, 2, Sub() Member(f, "ComboBox1").SelectedItem = "Advent")
+        ' Edited again, "(No Change)" gives back the unit's category; the same choice twice stays a change.
+        Edit(f, lv, 1, 2, Sub() Member(f, "ComboBox1").SelectedItem = "(No Change)")
+        Assert.Equal({"Christmas", "Title Changed"}, {lv.Items(1).SubItems(2).Text, lv.Items(1).SubItems(4).Text})
+        Edit(f, lv, 1, 2, Sub() Member(f, "ComboBox1").SelectedItem = "Advent")
+        Edit(f, lv, 1, 2, Sub() Member(f, "ComboBox1").SelectedItem = "Advent")
         Edit(f, lv, 2, 3, Sub() Member(f, "ComboBox2").SelectedItem = "Yes")
+        ' Closing with the changes not put into the unit, answered Cancel, keeps the form and them.
+        Using answers As New DialogAnswers(DialogResult.Cancel)
+            f.Close()
+            Assert.Equal({"Changes not put into device!!!"}, answers.Seen)
+        End Using
+        Assert.True(f.Visible)
         Assert.Equal("Title Changed, Random Changed", lv.Items(1).SubItems(4).Text)
         Assert.Equal("Erasing Selection", lv.Items(2).SubItems(4).Text)
 
