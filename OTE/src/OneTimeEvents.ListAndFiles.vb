@@ -373,9 +373,9 @@ Partial Public Class OneTimeEvents
                         If listview1Save.Items.ContainsKey(itemKey) = True Then
 
                             listview1Save.Items.Item(itemKey).Selected = objY.Selected
-                            listview1Save.Items.Item(itemKey).SubItems(3).Text = objY.SubItems(3).Text
+                            For k As Integer = 0 To 3 : listview1Save.Items.Item(itemKey).SubItems(k).Text = objY.SubItems(k).Text : Next
                             listview1Save.Items.Item(itemKey).Tag = "x"
-                            listview1Save.Items.Item(itemKey).SubItems(3).Tag = objY.SubItems(3).Tag
+                            For k As Integer = 0 To 3 : listview1Save.Items.Item(itemKey).SubItems(k).Tag = objY.SubItems(k).Tag : Next
                         End If
                         objY.Remove()
                     End If

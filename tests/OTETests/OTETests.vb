@@ -131,6 +131,18 @@ Public Class OTETests
         click()
         Assert.Equal({"0123", "2001", "0042"}, Rows(f).Select(Function(r) r.Split("|"c)(4)))
         Assert.Equal(before, Tags(f))
+
+        ' A month and day edited while sorted are kept when the order goes back.
+        click()
+        CType(Member(f, "ListView1"), ListView).Items(0).Selected = True
+        CType(Member(f, "CheckBox2"), CheckBox).Checked = True
+        Add(f, 0, "Feb", "2", "9:30 AM", "9999", "x")
+        Dim edited As String = Tags(f)(0)
+        click()
+        click()
+        Dim row() As String = Rows(f)(2).Split("|"c)
+        Assert.Equal({"Feb", "2", "0042"}, {row(1), row(2), row(4)})
+        Assert.Equal(edited, Tags(f)(2))
         Quit(f)
     End Sub
 
