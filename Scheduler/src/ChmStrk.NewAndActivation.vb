@@ -41,7 +41,7 @@ Partial Public Class ChmStrk
 
         ' Copies pixels straight from the screen, so the cells must already be drawn and visible.
         ' That is why this runs on activation and not in the constructor.
-        g1.CopyFromScreen(dstPoint, dstPoint, skrn)
+        g1.CopyFromScreen(dstPoint, Point.Empty, skrn)
 
         Dim i As Integer
         For i = 0 To ShapeContainer1.Shapes.Count - 1
