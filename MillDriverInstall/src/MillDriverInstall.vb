@@ -196,6 +196,8 @@ Public Class MillDriverInstall
                     Throw ex
                 End Try
 
+                ' A nonzero result is a Windows error code; the Catch below shows it.
+                If Result <> 0 Then Throw New System.ComponentModel.Win32Exception(Result)
             End If
         Catch ex As Exception
             ' Shown on the form's thread: Mono's Windows Forms fails on a dialog from this worker thread.

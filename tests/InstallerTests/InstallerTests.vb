@@ -60,17 +60,21 @@ Public Class InstallerTests
     End Sub
 
     <Fact>
-    Public Sub Driver_install_refuses_a_folder_without_the_inf_and_waits_on_its_error_dialog()
-        Dim dir As String = InstallFolder(False)
-        Dim store As String = Path.Combine(NewTempDir(), "store")
-        Dim p As Process = Start("MillDriverInstall.exe", {"PROCESSOR_ARCHITECTURE", "x86", "DIFX_STORE", store}, "a", "b", "src", dir)
-        Try
-            Assert.False(p.WaitForExit(5000))
-            Assert.False(File.Exists(Path.Combine(dir, "difxapi.dll")))
-            Assert.False(File.Exists(store))
-        Finally
-            If Not p.HasExited Then p.Kill()
-        End Try
+    Public Sub Driver_install_that_fails_waits_on_its_error_dialog()
+        ' A folder without the inf is refused before the install; a driver store that cannot be
+        ' written (its folder is missing) makes the install itself fail.
+        For Each withInf As Boolean In {False, True}
+            Dim dir As String = InstallFolder(withInf)
+            Dim store As String = Path.Combine(NewTempDir(), If(withInf, "missing/store", "store"))
+            Dim p As Process = Start("MillDriverInstall.exe", {"PROCESSOR_ARCHITECTURE", "x86", "DIFX_STORE", store}, "a", "b", "src", dir)
+            Try
+                Assert.False(p.WaitForExit(5000))
+                Assert.Equal(withInf, File.Exists(Path.Combine(dir, "difxapi.dll")))
+                Assert.False(File.Exists(store))
+            Finally
+                If Not p.HasExited Then p.Kill()
+            End Try
+        Next
     End Sub
 
     <Fact>
