@@ -46,9 +46,7 @@ Public Class ButtonSize
     End Sub
 
     Private Sub Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        My.Settings.ButtonHeight = LastHeight
-        My.Settings.ButtonWidth = LastWidth
-        MyRemote.Set_Button_Size()
+        ' FormClosing restores the snapshot.
         Me.Close()
     End Sub
 
